@@ -7,13 +7,13 @@ Public Class Dcm_tdospre
 
  '-- global declarations---------------------------------------------------------
 
- Public dcm As BrileRio.DataControlManager
+ Public dcm As DataControlManager
  Public tableName As String
  Public id As Integer
 
  '-- constructor-----------------------------------------------------------------
 
- Sub New(ByVal dcm As BrileRio.DataControlManager, Optional ByVal id As Integer = 0)
+ Sub New(ByVal dcm As DataControlManager, Optional ByVal id As Integer = 0)
   tableName = "tdospre"
 
   If (dcm Is Nothing) Then

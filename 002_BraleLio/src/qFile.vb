@@ -775,11 +775,11 @@ End Function
           End If
         Case "<", ">"               'Replace '<' With '^, Replace '>' With '^'
           wletdst = "^"
-        Case Chr$(34)                  ' Replace '"' With '^'
+        Case Chr(34)                  ' Replace '"' With '^'
           wletdst = "^"
         Case ChrW(8217)                'Remove Microsoft Style Apostrophe
           wletdst = ""
-        Case Chr$(39)                  'Remove Apostrophe
+        Case Chr(39)                  'Remove Apostrophe
           wletdst = ""
         Case vbTab                    'Eliminate tabs
           wletdst = ""

@@ -5,6 +5,11 @@ Imports System.Windows.Forms
 Public Class Db
 
     Public Registry As New Regsettings
+    Public ReadOnly Property QQ As Regsettings
+        Get
+            Return Registry
+        End Get
+    End Property
 
     Public ReadOnly DbDateMax As Date = DateAdd(DateInterval.Year, -1, DateTimePicker.MaximumDateTime)
     Public ReadOnly DbDateMin As Date = DateAdd(DateInterval.Year, 1, DateTimePicker.MinimumDateTime)
