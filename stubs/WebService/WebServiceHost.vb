@@ -169,6 +169,7 @@ Public Class WebServiceHost
                                         w.WriteStartElement(op & "Result", ServiceNs)
                                         If TypeOf result Is DataSet Then
                                             ' Schema then diffgram: the form a .NET proxy reads a DataSet from.
+                                            CType(result, DataSet).AcceptChanges()
                                             CType(result, DataSet).WriteXmlSchema(w)
                                             CType(result, DataSet).WriteXml(w, XmlWriteMode.DiffGram)
                                         ElseIf TypeOf result Is Byte() Then
