@@ -633,13 +633,13 @@ Partial Public Class docMerger
                                     ' the last one if there are fewer, and Substring(cropEnd + 2)
                                     ' is the text after it. For "a{ß}b{ß}c", cropEnd ends at 6 and
                                     ' the tail is "c".
-                                    cropEnd = InStr(CStr(startParLoop.Range.Text), "{ß}", False)
+                                    cropEnd = InStr(CStr(startParLoop.Range.Text), "{ß}")
 
-                                    If (InStr(CStr(startParLoop.Range.Text.Substring(cropEnd + 2)), "{ß}", False) > 0L) Then
+                                    If (InStr(CStr(startParLoop.Range.Text.Substring(cropEnd + 2)), "{ß}") > 0L) Then
 
-                                        cropEnd = cropEnd + 2 + InStr(CStr(startParLoop.Range.Text.Substring(cropEnd + 2)), "{ß}", False)
+                                        cropEnd = cropEnd + 2 + InStr(CStr(startParLoop.Range.Text.Substring(cropEnd + 2)), "{ß}")
                                         If (InStr(startParLoop.Range.Text.Substring(cropEnd + 2), "{ß}") > 0L) Then
-                                            cropEnd = cropEnd + 2 + InStr(CStr(startParLoop.Range.Text.Substring(cropEnd + 2)), "{ß}", False)
+                                            cropEnd = cropEnd + 2 + InStr(CStr(startParLoop.Range.Text.Substring(cropEnd + 2)), "{ß}")
                                         End If
                                     End If
                                     ' Text after the end tag is removed while further keys remain.

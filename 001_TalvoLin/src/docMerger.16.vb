@@ -478,6 +478,12 @@ Partial Public Class docMerger
                 mText = newText
                 oText = oldText
             End Sub
+            ' Each match, even one spread over several runs, gets the new text as it is (no "$"
+            ' substitutions).
+            Public Function Replacing(ByVal args As ReplacingArgs) As ReplaceAction Implements IReplacingCallback.Replacing
+                args.Replacement = mText
+                Return ReplaceAction.Replace
+            End Function
         End Class
     End Class
 #End Region
