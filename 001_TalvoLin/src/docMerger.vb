@@ -397,20 +397,20 @@ Partial Public Class docMerger
                             Dim sibling As Node = tmpNode.NextSibling
 
 
-                            If tmpNode.NodeType = NodeType.Run Then
+                            If tmpNode.NodeType = NodeType.FieldStart Then
                                 Try
                                     tmpNode.Remove()
                                     tmpNode = sibling
                                     isAllBold = True
                                 Catch ex As Exception
                                 End Try
-                            ElseIf tmpNode.NodeType = NodeType.FieldStart Then
+                            ElseIf tmpNode.NodeType = NodeType.FieldSeparator Then
                                 Try
                                     tmpNode.Remove()
                                     tmpNode = sibling
                                 Catch ex As Exception
                                 End Try
-                            ElseIf tmpNode.NodeType = NodeType.FieldSeparator Then
+                            ElseIf tmpNode.NodeType = NodeType.FieldEnd Then
                                 Try
                                     tmpNode.Remove()
                                     tmpNode = sibling

@@ -1,0 +1,107 @@
+Imports System.IO
+Imports Aspose.Words
+Imports DocumentFormat.OpenXml.Packaging
+Imports TalvoLin
+Imports W = DocumentFormat.OpenXml.Wordprocessing
+
+Public Class DocMergerMergeTests
+
+    Private Shared ReadOnly Data As String = String.Join(vbCrLf, {
+        "// IncDos",
+        "Z.1.23  : ""Jan Peeters"";",
+        "Z.1.24  : ""PEETERS"";",
+        "Z.1.    : ""RecTag"";",
+        "FLD.1   : ""ACME NV"";",
+        "FLD.2   : """";",
+        "FLD.3   : ""Kerkstraat 1"";",
+        "FLD.    : ""RecTag"";",
+        "ART.1.NAME : ""Bolt"";",
+        "ART.1.PRICE : ""1,50"";",
+        "ART.1.  : ""RecTag"";",
+        "ART.2.NAME : ""Nut"";",
+        "ART.2.PRICE : ""0,20"";",
+        "ART.2.  : ""RecTag"";",
+        "wll_rectop( '1' );",
+        "FLD.1   : ""R-one"";",
+        "FLD.    : ""RecTag"";",
+        "wll_rectop( '2' );",
+        "FLD.1   : ""R-two"";",
+        "FLD.    : ""RecTag"";", ""})
+
+    ''' <summary>
+    ''' The steps MergeDocuments takes after its licence check for one record and no merge
+    ''' target, in its order: prerequisites, fields, DoReplace, save and reload, clean-up visitors,
+    ''' marker removal, printer trays, hyperlinks, save.
+    ''' </summary>
+    Friend Shared Sub MergeAsTheProgramDoes(m As docMerger, templatePath As String, dataPath As String, outPath As String)
+        Dim current As String = m.GetCurrentCicData(File.ReadAllText(dataPath))
+        SetCurrentCicData(m, current)
+        Dim doc As Document = m.LoadAsposeDocument(templatePath, m.GetLoadOptions())
+        m.DoPrerequisites(doc, current, 12)
+        m.DoReplaceFields(doc, False)
+        m.DoReplace(doc, current)
+        doc.Save(outPath)
+        doc = m.LoadAsposeDocument(outPath, m.GetLoadOptions())
+        doc.Accept(New RemoveEmptyRow())
+        doc.Accept(New RemoveEmptyRowConditional())
+        doc.Accept(New RemoveEmptyParagraph())
+        For Each marker In {"^[STARTREPLACE]", "[ENDREPLACE]", "[REEKSSTART]", "[REEKSEND]", "{!lc=1}", "{!lc=0}"}
+            doc.Range.Replace(marker, "", m.getReplaceOptions())
+        Next
+        doc.Range.Replace("[|SCS|]", "{?", m.getReplaceOptions())
+        doc.Range.Replace("[|SCE|]", "}", m.getReplaceOptions())
+        m.DoPrinterTrays(doc)
+        m.DoReplaceFields(doc, True)
+        doc.Save(outPath)
+    End Sub
+
+    <Fact>
+    Public Sub DoReplaceFillsATemplateFromCicDataAndTheSavedDocxReadsBack()
+        Dim tpl = TempFile("template.docx"), dataPath = TempFile("data.txt"), outPath = TempFile("letter.docx")
+        File.WriteAllText(dataPath, Data)
+        MakeDocx(tpl, "Ref {#Z.1.23}",
+            P("Dear {#Z.1.23},"), P("Line {\2}"), P("Street {#3}, {$date}"),
+            P("{ßif <1> ""=""ACME NV""}ACME only{ß}"), P("{ßif <1> ""=""OTHER""}Not shown{ß}"),
+            P("{ßfi,x}"), P("Rec {#1}"), P("{ß}"),
+            P("{@ 2}Hidden block{@}"), P("{@ 3}Shown block{@}"),
+            P("{Phone: <2>}"), P("{Street: <3>}"),
+            P("{!lc=1}{#Z.1.24} {!lc=0}"), P("Remark {?Your text}"),
+            P("{ßfk,x,ART.*}"), P("Item {#NAME}"), P("{ß}"),
+            Tbl({"Name", "{#1}"}, {"Empty", "{\2}"}),
+            Tbl({"Art", "Price"}, {"{ßfk,x,ART.*}{#NAME}", "{#PRICE}{ß}"}),
+            FieldP("Visit ", " HYPERLINK ""http://example.org/"" ", "site", " now"),
+            P("{!firsttray3}{!othertray2}Bye"))
+
+        MergeAsTheProgramDoes(New docMerger, tpl, dataPath, outPath)
+
+        Dim today = Now.ToString("dd\/MM\/yyyy")
+        Assert.Equal({"Dear Jan Peeters,", "Street Kerkstraat 1, " & today, "ACME only", "Rec R-one", "Rec R-two",
+                      "Shown block", "Street: Kerkstraat 1", "Peeters ", "Remark {?Your text}", "Item Bolt", "Item Nut",
+                      "Name|ACME NV", "Art|Price", "Bolt|1,50", "Nut|0,20", "Visit site now", "Bye"}, BodyLines(outPath))
+        Using wd = WordprocessingDocument.Open(outPath, False)
+            Dim main = wd.MainDocumentPart
+            Assert.Equal("Ref Jan Peeters", main.HeaderParts.Single().Header.InnerText)
+            Assert.Contains(main.Document.Body.Descendants(Of W.FieldCode)(), Function(c) c.Text.Contains("HYPERLINK ""http://example.org/"""))
+            Dim tray = main.Document.Body.Descendants(Of W.PaperSource)().Single()
+            Assert.Equal({3, 2}, {CInt(tray.First.Value), CInt(tray.Other.Value)})
+            Assert.Equal("Jan Peeters", wd.PackageProperties.Creator)
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub MergeEntryPointsRunUpToTheLicenceCheckAndReportItsRefusal()
+        Dim tpl = TempFile("template.docx"), dataPath = TempFile("data.txt"), outPath = TempFile("letter.docx")
+        File.WriteAllText(dataPath, Data)
+        MakeDocx(tpl, Nothing, P("Dear {#Z.1.23},"))
+        Dim m As New docMerger
+
+        Dim result = m.MergeDocuments(tpl, "", outPath, "", 12, 1, "", dataPath)
+        Assert.StartsWith("[ERROR]", result)
+        Assert.Contains("refused", result)
+        ' Merge swallows the refusal; DoMergeDocuments hands back the path it was given.
+        m.Merge(tpl, outPath, 12, 1, "", dataPath)
+        Assert.Equal(outPath, m.DoMergeDocuments(tpl, "", outPath, "", 12, 1, "", dataPath))
+        Assert.False(File.Exists(outPath))
+    End Sub
+
+End Class
