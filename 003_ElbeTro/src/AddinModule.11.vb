@@ -2,7 +2,7 @@ Option Compare Text
 
 Imports Microsoft.Office.Core
 Imports Win = System.Windows
-Imports System.Windows.Forms.IWin32Window
+Imports System.Windows.Forms
 Imports Word = Microsoft.Office.Interop.Word
 
 Partial Public Class AddinModule

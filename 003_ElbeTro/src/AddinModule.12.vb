@@ -32,9 +32,9 @@ Partial Public Class AddinModule
             End Try
 
 
-            If boolIsO365 = False Then
-                If strDosIdValue = "-1" Then
-                    strDosIdValue = "-2"
+            If docProps.boolIsO365 = False Then
+                If docProps.strDosIdValue = "-1" Then
+                    docProps.strDosIdValue = "-2"
                 End If
             End If
 
@@ -86,20 +86,20 @@ Partial Public Class AddinModule
             'set a temp name with timestamp to avoid collision with older files
             ExcelApp.ActiveWorkbook.BuiltinDocumentProperties("Title") = "CICDocMerge|" & Now.Ticks
             'store a flag with same value - this flag will be used to prevent collisions after server side save process
-            strdocTitle = "CICDocMerge|" & Now.Ticks
+            docProps.strdocTitle = "CICDocMerge|" & Now.Ticks
             'store saving metadata in doc comments for later use
             Try
 
-                If CDbl(strDosIdValue) > 1 Then
-                    ExcelApp.ActiveWorkbook.BuiltinDocumentProperties("Comments") = strDosIdValue & "|" & savePathValue & "|" & intTypeIdValue & "|" &
-                                                                            strEmailValue & "|" & intPageCountValue & "|" & strSynopsisValue & "|" &
-                                                                            intUseDescValue & "|" & strUseDocValue & "|" & intParentAgeIdValue & "|" &
-                                                                            intSublevelValue
+                If CDbl(docProps.strDosIdValue) > 1 Then
+                    ExcelApp.ActiveWorkbook.BuiltinDocumentProperties("Comments") = docProps.strDosIdValue & "|" & docProps.savePathValue & "|" & docProps.intTypeIdValue & "|" &
+                                                                            docProps.strEmailValue & "|" & docProps.intPageCountValue & "|" & docProps.strSynopsisValue & "|" &
+                                                                            docProps.intUseDescValue & "|" & docProps.strUseDocValue & "|" & docProps.intParentAgeIdValue & "|" &
+                                                                            docProps.intSublevelValue
 
-                    strDocComments = ExcelApp.ActiveWorkbook.BuiltinDocumentProperties("Comments").Value.ToString
-                ElseIf strDosIdValue = "-2" Then
-                    If Not boolIsO365 Then
-                        strDosIdValue = Nothing
+                    docProps.strDocComments = ExcelApp.ActiveWorkbook.BuiltinDocumentProperties("Comments").Value.ToString
+                ElseIf docProps.strDosIdValue = "-2" Then
+                    If Not docProps.boolIsO365 Then
+                        docProps.strDosIdValue = Nothing
                     End If
 
                     ExcelApp.ActiveWorkbook.BuiltinDocumentProperties("Comments") = ""
@@ -113,14 +113,14 @@ Partial Public Class AddinModule
             Dim strSaveAsCiceroTitle As String = ""
             Dim strSaveAsCiceroComments As String = ""
 
-            If boolIsO365 Then
+            If docProps.boolIsO365 Then
                 strSaveAsCiceroTitle = ExcelApp.ActiveWorkbook.BuiltinDocumentProperties("Title").Value.ToString
                 strSaveAsCiceroComments = ExcelApp.ActiveWorkbook.BuiltinDocumentProperties("Comments").Value.ToString
                 'Save a copy with currently defined values
                 'On this temp save as path, set a flag to prevent collisions in the Excel Write
-                If Not CDbl(strDosIdValue) = 1 Then
-                    ExcelApp.ActiveWorkbook.BuiltinDocumentProperties("Title") = strdocTitle
-                    ExcelApp.ActiveWorkbook.BuiltinDocumentProperties("Comments") = strDocComments
+                If Not CDbl(docProps.strDosIdValue) = 1 Then
+                    ExcelApp.ActiveWorkbook.BuiltinDocumentProperties("Title") = docProps.strdocTitle
+                    ExcelApp.ActiveWorkbook.BuiltinDocumentProperties("Comments") = docProps.strDocComments
                 End If
 
 
@@ -132,7 +132,7 @@ Partial Public Class AddinModule
                 ExcelApp.ActiveWorkbook.SaveAs(Replace(PathTemp, "\\", "\"), FileFormat:=Excel.XlFileFormat.xlOpenXMLWorkbook)
             End If
 
-            If Not boolIsO365 Then
+            If Not docProps.boolIsO365 Then
                 CleanUpRecentFiles(True)
                 ClearDocProps()
             End If
@@ -230,7 +230,7 @@ Partial Public Class AddinModule
                     'OK_EXCELSDONOTDELETE-1234|FILENAME
                     'OK_EXCELSDONOTDELETE-1234$BOOKED$FILENAME
                     'OK_EXCELSDONOTDELETE-1234|BOOKED|FILENAME
-                    If boolIsO365 = False Then
+                    If docProps.boolIsO365 = False Then
                         boolUseV2 = True
                         Try
                             Dim newFn As String = ""
@@ -259,14 +259,14 @@ Partial Public Class AddinModule
                     End Try
 
                     'only open if answered
-                    If Not strReturn = "" And Not boolIsO365 Then
+                    If Not strReturn = "" And Not docProps.boolIsO365 Then
                         'open
-                        savePathValue = "BOOKED|" & strReturn
+                        docProps.savePathValue = "BOOKED|" & strReturn
 
-                    ElseIf Not strReturn = "" And boolIsO365 And savePathValue = "" Then
+                    ElseIf Not strReturn = "" And docProps.boolIsO365 And docProps.savePathValue = "" Then
 
                         Try
-                            savePathValue = documentWebServiceReturnString.Substring(3).Split("|")(2)
+                            docProps.savePathValue = documentWebServiceReturnString.Substring(3).Split("|")(2)
                         Catch ex As Exception
 
                         End Try
@@ -295,7 +295,7 @@ Partial Public Class AddinModule
                 End If
 
 
-                If Not boolIsO365 Then
+                If Not docProps.boolIsO365 Then
                     Try
 
                         Dim newPath As String = PathTemp.Substring(0, PathTemp.LastIndexOf("\"))
@@ -314,7 +314,7 @@ Partial Public Class AddinModule
                         End Try
 
                         Try
-                            If System.IO.File.Exists(newPath) And Not boolIsO365 Then
+                            If System.IO.File.Exists(newPath) And Not docProps.boolIsO365 Then
                                 System.IO.File.Delete(newPath)
                             End If
 
@@ -346,7 +346,7 @@ Partial Public Class AddinModule
                                 If strCheckDrive = "WEBDAV" Then
                                     'O365
                                     Try
-                                        savePathValue = ""
+                                        docProps.savePathValue = ""
                                         Dim strRealPathExcel As String = ""
                                         Try
                                             strRealPathExcel = IIf(boolUseV2, documentWebServiceReturnString.Substring(3).Split("|")(1), documentWebServiceReturnString.Substring(3))
@@ -355,10 +355,10 @@ Partial Public Class AddinModule
                                             strRealPathExcel = documentWebServiceReturnString.Substring(3)
                                         End Try
                                         ExcelApp.ActiveWorkbook.SaveAs(strRealPathExcel, Excel.XlFileFormat.xlOpenXMLWorkbook)
-                                        boolIsO365 = True
+                                        docProps.boolIsO365 = True
                                         If boolUseV2 Then
-                                            strDosIdValue = documentWebServiceReturnString.Substring(3).Split("|")(0)
-                                            savePathValue = documentWebServiceReturnString.Substring(3).Split("|")(2)
+                                            docProps.strDosIdValue = documentWebServiceReturnString.Substring(3).Split("|")(0)
+                                            docProps.savePathValue = documentWebServiceReturnString.Substring(3).Split("|")(2)
                                         End If
                                         CleanUpRecentFiles(True)
 
@@ -381,23 +381,23 @@ Partial Public Class AddinModule
                                         End Try
                                         If System.IO.File.Exists(strNewPath) Then
 
-                                            savePathValue = ""
+                                            docProps.savePathValue = ""
                                             ExcelApp.ActiveWorkbook.SaveAs(strNewPath, Excel.XlFileFormat.xlOpenXMLWorkbook)
                                             ClearDocProps()
                                             CleanUpRecentFiles(True)
                                         Else
-                                            boolSkipAfterSaveValue = True
+                                            docProps.boolSkipAfterSaveValue = True
                                             ExcelApp.ActiveWorkbook.SaveAs(newPath, Excel.XlFileFormat.xlOpenXMLWorkbook)
-                                            boolSkipAfterSaveValue = False
+                                            docProps.boolSkipAfterSaveValue = False
 
                                             SetLock(newPath)
                                             CleanUpRecentFiles(True)
                                         End If
 
                                     Else
-                                        boolSkipAfterSaveValue = True
+                                        docProps.boolSkipAfterSaveValue = True
                                         ExcelApp.ActiveWorkbook.SaveAs(newPath, Excel.XlFileFormat.xlOpenXMLWorkbook)
-                                        boolSkipAfterSaveValue = False
+                                        docProps.boolSkipAfterSaveValue = False
 
                                         SetLock(Replace(aFn(0), "OK_", ""))
                                         CleanUpRecentFiles(True)
@@ -408,10 +408,10 @@ Partial Public Class AddinModule
 
 
                             Else
-                                boolSkipAfterSaveValue = True
+                                docProps.boolSkipAfterSaveValue = True
                                 ExcelApp.ActiveWorkbook.SaveAs(newPath, Excel.XlFileFormat.xlOpenXMLWorkbook)
 
-                                boolSkipAfterSaveValue = False
+                                docProps.boolSkipAfterSaveValue = False
 
                                 SetLock(newPath)
                                 CleanUpRecentFiles(True)
@@ -419,10 +419,10 @@ Partial Public Class AddinModule
 
 
                         Catch ex As Exception
-                            boolSkipAfterSaveValue = True
+                            docProps.boolSkipAfterSaveValue = True
                             ExcelApp.ActiveWorkbook.SaveAs(newPath, Excel.XlFileFormat.xlOpenXMLWorkbook)
 
-                            boolSkipAfterSaveValue = False
+                            docProps.boolSkipAfterSaveValue = False
 
                             SetLock(newPath)
                             CleanUpRecentFiles(True)

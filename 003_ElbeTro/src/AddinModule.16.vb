@@ -442,7 +442,7 @@ Partial Public Class AddinModule
                             Case ADXOfficeHostApp.ohaWord
                                 Cursor.Current = Cursors.WaitCursor
                                 ' Plain F9 saves and merges fields only when canUseF9Value is set.
-                                ' Shift+F9 saves and runs DistributeSynopsis whenever the text
+                                ' Shift+F9 saves and runs DoSynopsis(True) whenever the text
                                 ' contains "{$logstart}", whether or not canUseF9Value is set.
                                 If docProps.canUseF9Value Then
                                     If e.VirtualKey = 120 And Not e.Shift Then
@@ -450,12 +450,12 @@ Partial Public Class AddinModule
                                         HandleFieldItems(False)
                                     ElseIf e.VirtualKey = 120 And e.Shift And InStr(WordApp.ActiveDocument.Range().Text, "{$logstart}", CompareMethod.Text) > 0 Then
                                         WordApp.ActiveDocument.Save()
-                                        DistributeSynopsis()
+                                        DoSynopsis(True)
                                     End If
                                 Else
                                     If e.VirtualKey = 120 And e.Shift And InStr(WordApp.ActiveDocument.Range().Text, "{$logstart}", CompareMethod.Text) > 0 Then
                                         WordApp.ActiveDocument.Save()
-                                        DistributeSynopsis()
+                                        DoSynopsis(True)
                                     End If
                                 End If
                                 Cursor.Current = Cursors.Default

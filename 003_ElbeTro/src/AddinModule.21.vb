@@ -257,7 +257,7 @@ Partial Public Class AddinModule
             If CBool(st.GetRegSetting("isEnabled", "")) Then
                 Try
                     Try
-                        Dim sDosString As String = UpdateGARRETECItem(item.EntryID, item.Start, item.End, 1, 0, 0, GetUserPrimaryAddressByObject(item, 1), item.location, item.Body, False)
+                        Dim sDosString As String = UpdateCICEROItem(item.EntryID, item.Start, item.End, 1, 0, 0, GetUserPrimaryAddressByObject(item, 1), item.location, item.Body, False)
                         If sDosString <> "" AndAlso InStr(sDosString, "|") > 0 Then
                             Dim strDosId As String = sDosString.Split("|"c)(0)
                             Try

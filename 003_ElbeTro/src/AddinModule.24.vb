@@ -39,6 +39,13 @@ Partial Public Class AddinModule
         End Try
     End Function
 
+    ''' <summary>
+    ''' True while at least minCount processes run under the given name (no path, no ".exe").
+    ''' </summary>
+    Public Function IsProcessRunning(ByVal processName As String, ByVal minCount As Integer) As Boolean
+        Return Process.GetProcessesByName(processName).Length >= minCount
+    End Function
+
     Public Function ClearValue(ByVal strValue As String)
         Try
             ' Only line feed, vertical tab, form feed and carriage return are removed; tabs and

@@ -177,6 +177,64 @@ Partial Public Class AddinModule
         End Try
     End Sub
 
+    ''' <summary>
+    ''' Word twin of HandleFieldItemsMail on the active document: selects the first brace field,
+    ''' deletes it when it was selected by the last call, and strips the log markers when no field
+    ''' remains. doSave saves the document afterwards.
+    ''' </summary>
+    Private Sub HandleFieldItems(ByVal doSave As Boolean)
+        Try
+            Dim rng As Word.Range
+            Try
+                WordApp.Selection.GoTo(Word.WdGoToItem.wdGoToLine, Word.WdGoToDirection.wdGoToFirst)
+            Catch ex As Exception
+            End Try
+            WordApp.Selection.Find.Text = "{?"
+            WordApp.Selection.Find.MatchCase = False
+            WordApp.Selection.Find.Forward = True
+            If WordApp.Selection.Find.Execute() Then
+                Dim start As Integer = WordApp.Selection.Start
+                WordApp.Selection.MoveRight(1)
+                WordApp.Selection.Find.Text = "}"
+                WordApp.Selection.Find.Execute()
+                Dim [end] As Integer = WordApp.Selection.End
+                rng = WordApp.ActiveDocument.Range(Start:=start, [End]:=[end])
+                rng.Select()
+                If start = docProps.startSelectIdValue And [end] = docProps.endSelectIdValue And rng.Text = docProps.selectedTextValue Then
+                    rng.Text = ""
+                    docProps.startSelectIdValue = 0
+                    docProps.endSelectIdValue = 0
+                    docProps.selectedTextValue = Nothing
+                    HandleFieldItems(doSave)
+                    Exit Sub
+                End If
+                docProps.startSelectIdValue = start
+                docProps.endSelectIdValue = [end]
+                docProps.selectedTextValue = rng.Text
+            Else
+                docProps.startSelectIdValue = 0
+                docProps.endSelectIdValue = 0
+                docProps.selectedTextValue = Nothing
+                For Each marker As String In New String() {"{$logstart}", "{$logstop}"}
+                    rng = WordApp.ActiveDocument.Content
+                    rng.Find.Text = marker
+                    rng.Find.Replacement.Text = ""
+                    rng.Find.MatchCase = False
+                    rng.Find.Execute(Replace:=Word.WdReplace.wdReplaceAll)
+                Next
+                If docProps.isDocMergerDocValue Then
+                    docProps.canUseF9Value = False
+                    docProps.hasMergeSessionValue = False
+                End If
+            End If
+            If doSave Then WordApp.ActiveDocument.Save()
+        Catch exc As Exception
+            docProps.startSelectIdValue = 0
+            docProps.endSelectIdValue = 0
+            docProps.selectedTextValue = Nothing
+        End Try
+    End Sub
+
 #End Region
 
 

@@ -500,7 +500,7 @@ Public Class standard
         Dim wSplit, wSeparator As String
 
         Try
-            If Year(CDate(Wdate)) = 1900 And Month(CDate(Wdate)) = 1 And Day(CDate(Wdate)) = 1 Then
+            If Year(CDate(Wdate)) = 1900 And Month(CDate(Wdate)) = 1 And DateAndTime.Day(CDate(Wdate)) = 1 Then
                 Return 0
             End If
         Catch ex As Exception
@@ -508,7 +508,7 @@ Public Class standard
         End Try
 
         Try
-            If Year(CDate(Wdate)) = 0 And Month(CDate(Wdate)) = 1 And Day(CDate(Wdate)) = 1 Then
+            If Year(CDate(Wdate)) = 0 And Month(CDate(Wdate)) = 1 And DateAndTime.Day(CDate(Wdate)) = 1 Then
                 Return 0
             End If
         Catch ex As Exception
@@ -516,7 +516,7 @@ Public Class standard
         End Try
 
         Try
-            If Year(CDate(Wdate)) = 99 And Month(CDate(Wdate)) = 1 And Day(CDate(Wdate)) = 1 Then
+            If Year(CDate(Wdate)) = 99 And Month(CDate(Wdate)) = 1 And DateAndTime.Day(CDate(Wdate)) = 1 Then
                 Return 99990101
             End If
         Catch ex As Exception
