@@ -50,6 +50,7 @@ Namespace Aspose.Words
         Private Function Replace(pattern As Regex, replacement As String, options As Replacing.FindReplaceOptions, substitute As Boolean) As Integer
             If options Is Nothing Then options = New Replacing.FindReplaceOptions()
             Dim rx = If(options.MatchCase, pattern, New Regex(pattern.ToString(), pattern.Options Or RegexOptions.IgnoreCase))
+            If options.FindWholeWordsOnly Then rx = New Regex("(?<!\w)(?:" & rx.ToString() & ")(?!\w)", rx.Options)
             Dim segments As New List(Of List(Of Run))
             If TypeOf mNode Is Run Then
                 segments.Add(New List(Of Run) From {DirectCast(mNode, Run)})
