@@ -246,7 +246,7 @@ Partial Public Class AddinModule
 
             senderDisplay = CleanHtml(senderDisplay)
 
-            Dim myBrowser As New Browser
+            Dim myBrowser As New BrowserDMS
 
             If isStoreMe Then
                 myBrowser.LoadUrl(st.GetRegSetting("CICEROWebUrl", "") & "/contents/tools/fileCLImail.aspx?type=store&u=" & HttpUtility.UrlEncode(st.GetRegSetting("Username", "")) & "&p=" & HttpUtility.UrlEncode(st.GetRegSetting("Password", "")) &

@@ -198,7 +198,7 @@ Partial Public Class AddinModule
                     End Try
                 Else
 
-                    Dim xForm As New Browser
+                    Dim xForm As New BrowserDMS
                     xForm.LoadUrl(st.GetRegSetting("CICEROWebUrl", "") & "/contents/tools/fileCLIexcel.aspx?u=" & System.Web.HttpUtility.UrlEncode(st.GetRegSetting("Username", "")) & "&p=" & System.Web.HttpUtility.UrlEncode(st.GetRegSetting("Password", "")) & "&l=" & intLanguage & "&timerSeconds=" & intTimer & "&fileID=" & fileID & "&xGUID=" & System.Web.HttpUtility.UrlEncode(xGUID.ToString))
                     xForm.StartPosition = FormStartPosition.CenterScreen
                     xForm.MaximizeBox = True

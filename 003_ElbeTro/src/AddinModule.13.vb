@@ -371,7 +371,7 @@ Partial Public Class AddinModule
                 iLanguage = 1
             End If
 
-            Dim f As New Browser()
+            Dim f As New BrowserDMS()
             f.LoadUrl(st.GetRegSetting("GARRETECWebUrl", "") & "/contents/tools/fileCLIAppointment.aspx?u=" & HttpUtility.UrlEncode(st.GetRegSetting("Username", "")) & "&p=" & HttpUtility.UrlEncode(st.GetRegSetting("Password", "")) & "&l=" & iLanguage & "&start=" & CStr(startDate.Ticks) & "&duration=" & CStr(duration))
             f.StartPosition = FormStartPosition.CenterScreen
             f.MaximizeBox = True

@@ -203,7 +203,7 @@ Partial Public Class AddinModule
 
 
                 Else
-                    Dim Browser As New Browser
+                    Dim Browser As New BrowserDMS
                     Browser.LoadUrl(st.GetRegSetting("GARRETECWebUrl", "") & "/contents/tools/fileElbeTro.aspx?u=" & HttpUtility.UrlEncode(st.GetRegSetting("Username", "")) & "&p=" & HttpUtility.UrlEncode(st.GetRegSetting("Password", "")) & "&l=" & int_Lang & "&timerSeconds=" & intTimer & "&fileID=" & newFileID & "&dGUID=" & HttpUtility.UrlEncode(locationGuid.ToString))
                     Browser.StartPosition = FormStartPosition.CenterScreen
                     Browser.MaximizeBox = True

@@ -78,7 +78,7 @@ Partial Public Class AddinModule
                 batchedCliMailIDs = batchedCliMailIDs.Substring(0, Len(batchedCliMailIDs) - 1)
             End If
             Dim mGUID As System.Guid = System.Guid.NewGuid()
-            Dim cliMailBrowser As Browser = New Browser
+            Dim cliMailBrowser As BrowserDMS = New BrowserDMS
             If isStoreMe = True Then
                 cliMailBrowser.LoadUrl(st.GetRegSetting("CICEROWebUrl") + "/contents/tools/fileCLImail.aspx?type=store&u=" & HttpUtility.UrlEncode(st.GetRegSetting("Username")) & "&p=" & HttpUtility.UrlEncode(st.GetRegSetting("Password")) & "&l=" & CStr(le) & "&fileID=" + batchedCliMailIDs + "&doUpdateSubmissionDT=" + CStr(doUpdateSubmissionDT) & "&mGUID=" & HttpUtility.UrlEncode(mGUID.ToString) & "&keepUnsent=false")
             Else
