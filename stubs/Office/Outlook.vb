@@ -80,7 +80,6 @@ Namespace Microsoft.Office.Interop.Outlook
     Public Delegate Sub ItemsEvents_ItemChangeEventHandler(Item As Object)
     Public Delegate Sub ItemEvents_10_BeforeDeleteEventHandler(Item As Object, ByRef Cancel As Boolean)
 
-    <System.Runtime.InteropServices.ProgId("Outlook.Application")>
     Public Class _Application
         Private ReadOnly ns As [NameSpace]
         Friend ReadOnly OpenInspectors As New List(Of Inspector)
