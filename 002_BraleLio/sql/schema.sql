@@ -15,3 +15,10 @@ CREATE TABLE web_user_settings (
     userId int NOT NULL,
     value nvarchar(4000) NULL
 );
+-- Seed settings: cultureLCID is global (wsUserSpecific 0, userId 1); useNormalDotMStyles is per user,
+-- with the default of userId 1 and an own value of user 7.
+INSERT INTO web_settings (wsId, wsName, wsConfigName, wsUserSpecific, wsOrder) VALUES (1, 'cultureLCID', 'cultureLCID', 0, 1);
+INSERT INTO web_settings (wsId, wsName, wsConfigName, wsUserSpecific, wsOrder) VALUES (2, 'useNormalDotMStyles', 'useNormalDotMStyles', 1, 2);
+INSERT INTO web_user_settings (wsId, userId, value) VALUES (1, 1, 'nl-BE|2067');
+INSERT INTO web_user_settings (wsId, userId, value) VALUES (2, 1, 'false');
+INSERT INTO web_user_settings (wsId, userId, value) VALUES (2, 7, 'true');
