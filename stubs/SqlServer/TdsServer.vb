@@ -12,6 +12,8 @@ Public Class TdsServer
     Private ReadOnly clients As New List(Of TcpClient)
     Private running As Boolean
     Private Const PacketSize As Integer = 4096
+    ' With SQLSERVER_LOG set to a file name, every request and error is appended to that file.
+    Private Shared ReadOnly LogFile As String = Environment.GetEnvironmentVariable("SQLSERVER_LOG")
 
     Public Sub New(port As Integer, schemaFile As String, Optional dbFile As String = "")
         Engine = New SqlEngine(dbFile, schemaFile)
@@ -158,7 +160,7 @@ Public Class TdsServer
     Private Sub Batch(w As TdsWriter, data As Byte(), session As SqlSession)
         Dim skip = BitConverter.ToInt32(data, 0)   ' ALL_HEADERS
         Dim sql = Encoding.Unicode.GetString(data, skip, data.Length - skip)
-        Answer(w, False, Function() Engine.Execute(sql, Nothing, session))
+        Answer(w, False, sql, Function() Engine.Execute(sql, Nothing, session))
     End Sub
 
     Private Sub Rpc(w As TdsWriter, data As Byte(), session As SqlSession)
@@ -178,19 +180,21 @@ Public Class TdsServer
             For Each a In args.Skip(2)
                 vars(a.Key) = a.Value
             Next
-            Answer(w, True, Function() Engine.Execute(CStr(args(0).Value), vars, session))
+            Answer(w, True, CStr(args(0).Value), Function() Engine.Execute(CStr(args(0).Value), vars, session))
         Else
-            Answer(w, True, Function() Engine.CallProc(name, args.ToDictionary(Function(a) a.Key, Function(a) a.Value, StringComparer.OrdinalIgnoreCase), session))
+            Answer(w, True, "RPC " & name, Function() Engine.CallProc(name, args.ToDictionary(Function(a) a.Key, Function(a) a.Value, StringComparer.OrdinalIgnoreCase), session))
         End If
     End Sub
 
     ' Writes the results (DONE after each, marked "more" but the last), or the error as ERROR + DONE with the error flag.
-    Private Shared Sub Answer(w As TdsWriter, isRpc As Boolean, run As Func(Of List(Of SqlResult)))
+    Private Shared Sub Answer(w As TdsWriter, isRpc As Boolean, request As String, run As Func(Of List(Of SqlResult)))
         Dim doneToken As Byte = If(isRpc, &HFF, &HFD)
         Dim results As List(Of SqlResult)
         Try
+            Log(request)
             results = run()
         Catch ex As Exception
+            Log("  ERROR " & ex.Message)
             Dim e = TryCast(ex, SqlError)
             w.ErrorToken(If(e Is Nothing, 50000, e.Number), ex.Message)
             w.Done(If(isRpc, &HFE, &HFD), 2, 0, 0)
@@ -208,6 +212,13 @@ Public Class TdsServer
         ElseIf results.Count = 0 Then
             w.Done(&HFD, 0, 0, 0)
         End If
+    End Sub
+
+    Private Shared Sub Log(text As String)
+        If String.IsNullOrEmpty(LogFile) Then Return
+        SyncLock LogFile
+            File.AppendAllText(LogFile, text & vbLf)
+        End SyncLock
     End Sub
 End Class
 
