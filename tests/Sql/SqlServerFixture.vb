@@ -50,14 +50,16 @@ Public Class SqlServerFixture
         End SyncLock
     End Function
 
-    ''' <summary>002_BraleLio/sql/schema.sql, found by walking up from the test assembly's folder.</summary>
+    ''' <summary>002_BraleLio/sql/schema.sql, found by walking up from the test assembly's folder (or the current one).</summary>
     Public Shared Function SchemaFile() As String
-        Dim dir = New DirectoryInfo(AppDomain.CurrentDomain.BaseDirectory)
-        While dir IsNot Nothing
-            Dim f = Path.Combine(dir.FullName, "002_BraleLio", "sql", "schema.sql")
-            If File.Exists(f) Then Return f
-            dir = dir.Parent
-        End While
+        For Each start In {AppDomain.CurrentDomain.BaseDirectory, Environment.CurrentDirectory}
+            Dim dir = New DirectoryInfo(start)
+            While dir IsNot Nothing
+                Dim f = Path.Combine(dir.FullName, "002_BraleLio", "sql", "schema.sql")
+                If File.Exists(f) Then Return f
+                dir = dir.Parent
+            End While
+        Next
         Throw New FileNotFoundException("002_BraleLio/sql/schema.sql not found above " & AppDomain.CurrentDomain.BaseDirectory)
     End Function
 
