@@ -52,8 +52,8 @@ Public Class SqlServerFixture
 
     ''' <summary>002_BraleLio/sql/schema.sql, found by walking up from the test assembly's folder (or the current one).</summary>
     Public Shared Function SchemaFile() As String
-        For Each start In {AppDomain.CurrentDomain.BaseDirectory, Environment.CurrentDirectory}
-            Dim dir = New DirectoryInfo(start)
+        For Each folder In {AppDomain.CurrentDomain.BaseDirectory, Environment.CurrentDirectory}
+            Dim dir = New DirectoryInfo(folder)
             While dir IsNot Nothing
                 Dim f = Path.Combine(dir.FullName, "002_BraleLio", "sql", "schema.sql")
                 If File.Exists(f) Then Return f
