@@ -96,7 +96,7 @@ Public Module BankValidation
         Dim wcontrolegetal As Integer = CInt(BBAN.Substring(10, 2))
         Dim wrestgetal As Integer = BankRemainder(BBAN.Substring(0, 10), 97)
         If wrestgetal = 0 And Not wcontrolegetal = 97 Then Return False
-        If Not wrestgetal = wcontrolegetal Then Return False
+        If Not wrestgetal = wcontrolegetal Mod 97 Then Return False
         Return True
     End Function
 

@@ -19,7 +19,7 @@ Public Class Regsettings
 
     Public Sub Init()
         Try
-            If DbConn.DbServername = "" Then Exit Sub
+            If DbConn.DbServername = "" Then Exit Try
 
             If useCustomCultureForAmountInput = "" Then
                 useCustomCultureForAmountInput = CStr(GetConfigSettings("useCustomCultureForAmountInput"))
