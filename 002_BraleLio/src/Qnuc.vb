@@ -975,7 +975,7 @@ End Function
 #Region "qQesPartyFeerate"
 Public Function qQesPartyFeerate(dossierId As Integer, partyPersonId As Integer, typeParty As Integer) As Decimal
     Dim sql As String = "Select par_feerate From tparty, tgroup Where gro_id= par_group And gro_code=" & typeParty.ToString() &
-        " AND par_dossier=" & dossierId.ToString() & "And par_person=" & partyPersonId.ToString()
+        " AND par_dossier=" & dossierId.ToString() & " And par_person=" & partyPersonId.ToString()
     Return db.DbDecimal(sql, Nothing)
 End Function
 #End Region

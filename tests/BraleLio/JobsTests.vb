@@ -1,0 +1,212 @@
+Imports System.IO
+Imports System.Web
+Imports System.Web.SessionState
+Imports BraleLio
+Imports BrileRio
+
+' Jobs 1-7 of 002_BraleLio and 004_BrileRio against the SQL replacement (see JobsData).
+<Collection("Jobs")>
+Public Class JobsTests
+    Private ReadOnly data As JobsData
+    Private ReadOnly db As Db
+
+    Public Sub New(data As JobsData)
+        Me.data = data
+        Me.db = data.Db
+        Threading.Thread.CurrentThread.CurrentCulture = New System.Globalization.CultureInfo("nl-NL")
+    End Sub
+
+    <Fact>
+    Public Sub Job1_StartupLoadsDictionaryAndQid()
+        Assert.Equal(0, data.InitResult)
+        Assert.Equal("age_id", DefinitionsDcm.TDget("tagenda").PrimaryKey)
+        Assert.Equal("tdossier", DefinitionsDcm.TDgetCaption("TDOSSIER"))
+        Assert.Equal(6, DefinitionsDcm.CDget("age_date").control)
+        Assert.Equal(7, DefinitionsDcm.CDget("age_time").control)
+        Assert.Equal(15, DefinitionsDcm.CDget("per_plural").control)
+        Assert.Equal("per_id", DefinitionsDcm.BDget("person").primaryKey)
+        Assert.Equal("FIRM", AllGlobal.DcmQid.qid_tag)
+        Assert.Equal(2, AllGlobal.jEUR)
+        Assert.Equal(2, AllGlobal.jEUROPA)
+        Assert.Equal(1, AllGlobal.NihilDossierId)
+        Assert.Equal("2", AllGlobal.LivingLexkid)
+    End Sub
+
+    <Fact>
+    Public Sub Job1_WebStartupNeedsStaffRow()
+        ' A signed-in web user needs a staff row (return 2); the known user gets 0.
+        Dim request As New HttpRequest("", "http://127.0.0.1/", "")
+        HttpContext.Current = New HttpContext(request, New HttpResponse(TextWriter.Null))
+        SessionStateUtility.AddHttpSessionStateToContext(HttpContext.Current, New HttpSessionStateContainer("s1",
+            New SessionStateItemCollection(), New HttpStaticObjectsCollection(), 20, True, HttpCookieMode.UseCookies, SessionStateMode.InProc, False))
+        Try
+            Dim all As New All
+            Assert.Equal(2, all.Initialization("127.0.0.1", "garretec", "sa", "", "nobody"))
+            Assert.Equal(0, all.Initialization("127.0.0.1", "garretec", "sa", "", "janp"))
+            Assert.Equal("nl-NL", all.CultureName)
+        Finally
+            HttpContext.Current = Nothing
+        End Try
+    End Sub
+
+    <Fact>
+    Public Sub Job2_RowReadChangeUpdateAndInsert()
+        Dim age As New Dcm_tagenda(Nothing)
+        age.age_date = New Date(2026, 12, 14)
+        age.age_time = New Date(1, 1, 1, 10, 30, 0)
+        age.age_isdeclared = True
+        age.age_description = "row test"
+        Dim id As Integer = age.dcm.DataDcmNew("TEST")
+        Assert.True(id > 1)
+        Assert.Equal(20261214, db.DbInt32("SELECT age_date FROM tagenda WHERE age_id=" & id))
+        Assert.Equal(103000, db.DbInt32("SELECT age_time FROM tagenda WHERE age_id=" & id))
+        Assert.Equal(1, db.DbInt32("SELECT age_isdeclared FROM tagenda WHERE age_id=" & id))
+
+        Dim back As New Dcm_tagenda(Nothing, id)
+        Assert.Equal(New Date(2026, 12, 14), CDate(back.age_date).Date)
+        Assert.Equal(New TimeSpan(10, 30, 0), CDate(back.age_time).TimeOfDay)
+        Assert.True(back.age_isdeclared)
+        back.age_quantity = 2.5D
+        back.age_isdeclared = False
+        back.Update(id)
+        Dim again As New Dcm_tagenda(Nothing, id)
+        Assert.Equal(2.5D, again.age_quantity)
+        Assert.False(again.age_isdeclared)
+        Assert.Equal("row test", again.age_description)
+        ' A missing row reads as nothing.
+        Assert.Null(New Dcm_tagenda(Nothing, 999999).dcm.Dr)
+    End Sub
+
+    <Fact>
+    Public Sub Job3_AgendaBooksPricesTipsAndSynopsis()
+        Dim agenda As New Agenda
+        Dim dos As Integer = data.Id("tdossier", "dos_tag", "D-1")
+        Dim jan As Integer = data.Id("tperson", "per_tag", "JANP")
+        Dim anna As Integer = data.Id("tperson", "per_tag", "ANNA")
+        Dim task As Integer = data.Id("ttask", "tas_tag", "CONS")
+        Dim janStaff As Integer = data.Id("tstaff", "sta_tag", "JANP")
+        Assert.Equal("ANNA", agenda.AgendaSetupDominusPerTagFromUser())
+        Assert.Equal(anna, agenda.AgendaSetupDominusFromUser())
+        Assert.Equal("JANP", agenda.AgendaSetupPerformerPerTagFromUser())
+        Assert.Equal(jan, agenda.AgendaSetupPerformerFromUser())
+
+        ' 1h30 at the party's fee rate of 150 an hour; the owner comes from the user's setup.
+        Dim memo As String = New String("x"c, 200)
+        Dim id As Integer = agenda.AgendaBookMe(dos, 2, task, jan, 1, New Date(2026, 12, 14), New Date(1, 1, 1, 10, 30, 0), 0D, 1.3D, 1.3D, "Advies" & vbCrLf & "deel 2", memo)
+        Dim age As New Dcm_tagenda(Nothing, id)
+        Assert.Equal(225D, age.age_price)
+        Assert.Equal(150D, age.age_unitprice)
+        Assert.Equal(21D, age.age_bupvatjob)
+        Assert.Equal(anna, age.age_owner)
+        Assert.Equal(janStaff, age.age_billonstaff)
+        Assert.Equal(dos, age.age_billondossier)
+        Assert.Equal("Advies` deel 2", age.age_description)
+        Assert.Equal(New Date(2026, 12, 14), CDate(age.age_date).Date)
+        Assert.Equal(2, db.DbInt32("SELECT count(*) FROM tageiline WHERE ageilin_agenda=" & id))
+        Assert.Equal(72, db.DbString("SELECT ageilin_memo FROM tageiline WHERE ageilin_order=2 AND ageilin_agenda=" & id).Length)
+
+        ' Adding to the open line sums the times as hours.minutes: 1.30 + 0.45 = 2.15.
+        Assert.Equal(id, agenda.AgendaBookMe(dos, 2, task, jan, 1, New Date(2026, 12, 14), New Date(1, 1, 1, 11, 0, 0), 0D, 0.45D, 0.45D, "Advies", "", addToExisting:=True))
+        age = New Dcm_tagenda(Nothing, id)
+        Assert.Equal(2.15D, age.age_quantity)
+        Assert.Equal(337.5D, age.age_price)
+        Assert.Equal(0, db.DbInt32("SELECT count(*) FROM tageiline WHERE ageilin_agenda=" & id))
+
+        agenda.AgendaBookSynopsis(id, "kort" & vbCrLf & "verslag", "brief.docx", False, "Onderwerp", "a@x.be", "b@y.be", 1)
+        agenda.AgendaBookSynopsis(id, "nieuw", "", True)
+        Dim doc As DataRow = db.DbDataRow("SELECT * FROM tagedoc WHERE agedoc_ridmam=" & id)
+        Assert.Equal("nieuw", doc("agedoc_pansyn"))
+        Assert.Equal("brief.docx", doc("agedoc_namfil"))
+        Assert.Equal("Onderwerp", doc("agedoc_subject"))
+
+        Assert.Equal(janStaff, agenda.SetBillOnStaff(jan, anna))
+        Assert.Equal(janStaff, agenda.SetBillOnStaff(anna, jan))
+        Assert.Equal(1, agenda.SetBillOnStaff(999999, jan))
+    End Sub
+
+    <Fact>
+    Public Sub Job4_CurrencyFromRates()
+        Dim cur As New Lcur
+        Assert.Equal(110D, cur.GetValuta(100D, 2, 3, 20260301))          ' EUR -> USD, last rate before
+        Assert.Equal(1.1D, cur.GetRate(2, 3, 20251201))                   ' none before: first after
+        Assert.Equal(1.2D, cur.GetRate(2, 3, 20260701))
+        Assert.Equal(91.67D, cur.GetValuta(110D, 3, 2, 20260301))         ' USD -> EUR, first rate after
+        Assert.Equal(133.33328D, cur.GetRate(3, 4, 20260301))             ' USD -> JPY over the euro
+        Assert.Equal(197D, cur.GetValuta(1.234D, 2, 4, 20260301))         ' JPY has no decimals
+        Assert.Equal(150D, cur.GetValuta(100D, 2, 3, 0, 1.5D))
+        Assert.Equal(66.67D, cur.GetValuta(100D, 2, 3, 0, 1.5D, True))
+        Assert.Equal(100D, cur.GetValuta(100D, 3, 3))
+        Assert.Equal(1D, cur.GetRate(1, 3))
+    End Sub
+
+    <Fact>
+    Public Sub Job5_BicFromIban()
+        Assert.Equal("BPOTBEB1", BankBic("BE68539007547034"))
+        Assert.Equal("ABNANL2A", BankBic("NL91ABNA0417164300"))
+        Assert.Equal("", BankBic("BE71096123456769"))
+        Assert.Equal("", BankBic("LU280019400644750000"))
+    End Sub
+
+    <Fact>
+    Public Sub Job6_PaymentReferenceAndVat()
+        Assert.Equal("000000012326", GMVerkoop("123"))
+        Assert.Equal("+++000/0000/12326+++", GMVerkoop("123", True))
+        Assert.Equal("000000009797", GMVerkoop("97"))
+        Assert.Equal("002026004240", GMVerkoop("INV-2026/0042"))
+
+        Dim pgm As String = AllGlobal.PathPgm
+        AllGlobal.PathPgm = Path.Combine(Path.GetTempPath(), "no-such-folder") & Path.DirectorySeparatorChar
+        Assert.Equal(0, PartyIsVatdutyForSale(2, 3, 1))                  ' no data file
+        AllGlobal.PathPgm = pgm
+        Assert.Equal(2, PartyIsVatdutyForSale(2, 3, 1))
+        Assert.Equal(1, PartyIsVatdutyForSale(2, 3, 0))
+        Assert.Equal(3, PartyIsVatdutyForSale(1, 4, 0))
+        Assert.Equal(1, PartyIsVatdutyForSale(3, 2, 0))
+        Assert.Equal(0, PartyIsVatdutyForSale(4, 0, 0))
+
+        Assert.Equal(21D, Qnuc.GetVatPctFromCountry(3))                  ' the firm's country
+        Assert.Equal(9D, Qnuc.GetVatPctFromCountry(1, 4))
+        Assert.Equal(21D, Qnuc.GetVatPctFromCountry(3L, 4L))
+        Assert.Equal(0D, Qnuc.GetVatPctFromCountry(4))
+        Assert.Equal(0D, Qnuc.GetVatPctFromCountry(7))
+    End Sub
+
+    <Fact>
+    Public Sub Job7_InvoiceLookups()
+        Dim all As New All
+        Dim dos As Integer = data.Id("tdossier", "dos_tag", "D-1")
+        Dim jan As Integer = data.Id("tperson", "per_tag", "JANP")
+        Dim anna As Integer = data.Id("tperson", "per_tag", "ANNA")
+        Dim annaParty As Integer = db.DbInt32("SELECT par_id FROM tparty WHERE par_order=2 AND par_dossier=" & dos)
+
+        Dim client As DataRow = Qnuc.qPartyClient(dos)
+        Assert.Equal("C1", client("cl_tag"))
+        Assert.Equal("FR", client("perlanaddtag"))
+        Assert.Equal("NL", client("doslantag"))
+        Assert.Equal("?", Qnuc.qPartyClient(999999)("cl_tag"))
+        Assert.Equal("FR", Qnuc.qFacLanguage(dos)("lan_tag"))
+        Assert.Equal("NL", Qnuc.qFacLanguage(1)("lan_tag"))                ' no payer: the firm's language
+
+        Assert.Equal(1, Qnuc.qQesParty(dos, jan, 80).Rows.Count)
+        Assert.Equal(anna, CInt(Qnuc.qQesPar4Typ(dos, 67)("par_person")))
+        Assert.Equal("C", Qnuc.qQesPartyType(annaParty))
+        Assert.Equal("L", Qnuc.qQesPartyType(0))
+        Assert.Equal(150D, Qnuc.qQesPartyFeerate(dos, jan, 80))
+
+        ' A person without an address gets one built from the person row.
+        Dim address As DataRow = Qnuc.qQesPersonAddress(jan)
+        Assert.Equal("Dhr. Jan Peeters", address("add_address1"))
+        Dim nl As String = Environment.NewLine
+        Assert.Equal("Dhr. Jan Peeters" & nl & "Kerkstraat 5  " & nl & "1000 Brussel" & nl, all.AddressToText(CInt(address("add_id"))))
+        Dim bag As String = Qnuc.qBap4PerLoc(db.DbDataRow("SELECT * FROM tperson WHERE per_id=" & jan), 2)
+        Assert.Equal("Dhr. Jan Peeters", Qnuc.qBapPic(bag, "add_address1"))
+        Assert.Equal("0", Qnuc.qBapPic(bag, "add_mailinvoice"))
+
+        ' The invoice address: the person's until the party has one of its own.
+        Assert.Equal("Mevr. Anna Smet", Qnuc.qQesFacLoc(dos, anna)("add_address1"))
+        Assert.False(Qnuc.qQesFacLoc(dos, anna).Table.Columns.Contains("par_id"))
+        Assert.Equal(1, Qnuc.qQesPartyAddress(0, annaParty).Rows.Count)
+        Assert.Equal(annaParty, CInt(Qnuc.qQesFacLoc(dos, anna)("par_id")))
+        Assert.Equal(1, Qnuc.qQesPartyAddress(anna, annaParty).Rows.Count)
+    End Sub
+End Class
