@@ -560,7 +560,7 @@ Public Class SqlEngine
                 Dim eq = NextSig(toks, a)
                 If a >= it(1) OrElse eq >= it(1) OrElse Not toks(eq).IsO("=") OrElse Not "wqs".Contains(toks(a).Kind) Then Continue For
                 Dim aliasTok = toks(a)
-                Dim asTok As New List(Of Tok) From {New Tok("c"c, " "), New Tok("w"c, "AS"), New Tok("c"c, " "), aliasTok}
+                Dim asTok As New List(Of Tok) From {New Tok("c"c, " "), New Tok("w"c, "AS"), New Tok("c"c, " "), aliasTok, New Tok("c"c, " ")}
                 toks.InsertRange(it(1), asTok)
                 toks.RemoveRange(a, eq - a + 1)
             Next

@@ -5,13 +5,13 @@ Imports BraleLio
 Imports BrileRio
 
 ' Jobs 1-7 of 002_BraleLio and 004_BrileRio against the SQL replacement (see JobsData).
-<Collection("Jobs")>
+<Collection("sql")>
 Public Class JobsTests
     Private ReadOnly data As JobsData
     Private ReadOnly db As Db
 
-    Public Sub New(data As JobsData)
-        Me.data = data
+    Public Sub New(fx As SqlServerFixture)
+        Me.data = JobsData.Made()
         Me.db = data.Db
         Threading.Thread.CurrentThread.CurrentCulture = New System.Globalization.CultureInfo("nl-NL")
     End Sub
@@ -35,14 +35,10 @@ Public Class JobsTests
     <Fact>
     Public Sub Job1_WebStartupNeedsStaffRow()
         ' A signed-in web user needs a staff row (return 2); the known user gets 0.
-        Dim request As New HttpRequest("", "http://127.0.0.1/", "")
-        HttpContext.Current = New HttpContext(request, New HttpResponse(TextWriter.Null))
-        SessionStateUtility.AddHttpSessionStateToContext(HttpContext.Current, New HttpSessionStateContainer("s1",
-            New SessionStateItemCollection(), New HttpStaticObjectsCollection(), 20, True, HttpCookieMode.UseCookies, SessionStateMode.InProc, False))
         Try
             Dim all As New All
-            Assert.Equal(2, all.Initialization("127.0.0.1", "garretec", "sa", "", "nobody"))
-            Assert.Equal(0, all.Initialization("127.0.0.1", "garretec", "sa", "", "janp"))
+            Assert.Equal(2, SqlServerFixture.InSession(Function() all.Initialization("127.0.0.1", "garretec", "sa", "", "nobody")))
+            Assert.Equal(0, SqlServerFixture.InSession(Function() all.Initialization("127.0.0.1", "garretec", "sa", "", "jobs_jan")))
             Assert.Equal("nl-NL", all.CultureName)
         Finally
             HttpContext.Current = Nothing
@@ -80,14 +76,14 @@ Public Class JobsTests
     <Fact>
     Public Sub Job3_AgendaBooksPricesTipsAndSynopsis()
         Dim agenda As New Agenda
-        Dim dos As Integer = data.Id("tdossier", "dos_tag", "D-1")
-        Dim jan As Integer = data.Id("tperson", "per_tag", "JANP")
-        Dim anna As Integer = data.Id("tperson", "per_tag", "ANNA")
+        Dim dos As Integer = data.Id("tdossier", "dos_tag", "JOBS_D1")
+        Dim jan As Integer = data.Id("tperson", "per_tag", "JOBS_JAN")
+        Dim anna As Integer = data.Id("tperson", "per_tag", "JOBS_ANNA")
         Dim task As Integer = data.Id("ttask", "tas_tag", "CONS")
-        Dim janStaff As Integer = data.Id("tstaff", "sta_tag", "JANP")
-        Assert.Equal("ANNA", agenda.AgendaSetupDominusPerTagFromUser())
+        Dim janStaff As Integer = data.Id("tstaff", "sta_tag", "JOBS_JAN")
+        Assert.Equal("JOBS_ANNA", agenda.AgendaSetupDominusPerTagFromUser())
         Assert.Equal(anna, agenda.AgendaSetupDominusFromUser())
-        Assert.Equal("JANP", agenda.AgendaSetupPerformerPerTagFromUser())
+        Assert.Equal("JOBS_JAN", agenda.AgendaSetupPerformerPerTagFromUser())
         Assert.Equal(jan, agenda.AgendaSetupPerformerFromUser())
 
         ' 1h30 at the party's fee rate of 150 an hour; the owner comes from the user's setup.
@@ -143,7 +139,7 @@ Public Class JobsTests
     Public Sub Job5_BicFromIban()
         Assert.Equal("BPOTBEB1", BankBic("BE68539007547034"))
         Assert.Equal("ABNANL2A", BankBic("NL91ABNA0417164300"))
-        Assert.Equal("", BankBic("BE71096123456769"))
+        Assert.True(BankBic("BE71096123456769") = "")                   ' unknown bank
         Assert.Equal("", BankBic("LU280019400644750000"))
     End Sub
 
@@ -174,9 +170,9 @@ Public Class JobsTests
     <Fact>
     Public Sub Job7_InvoiceLookups()
         Dim all As New All
-        Dim dos As Integer = data.Id("tdossier", "dos_tag", "D-1")
-        Dim jan As Integer = data.Id("tperson", "per_tag", "JANP")
-        Dim anna As Integer = data.Id("tperson", "per_tag", "ANNA")
+        Dim dos As Integer = data.Id("tdossier", "dos_tag", "JOBS_D1")
+        Dim jan As Integer = data.Id("tperson", "per_tag", "JOBS_JAN")
+        Dim anna As Integer = data.Id("tperson", "per_tag", "JOBS_ANNA")
         Dim annaParty As Integer = db.DbInt32("SELECT par_id FROM tparty WHERE par_order=2 AND par_dossier=" & dos)
 
         Dim client As DataRow = Qnuc.qPartyClient(dos)
