@@ -203,6 +203,7 @@ Public Class JobsTests
         Assert.False(Qnuc.qQesFacLoc(dos, anna).Table.Columns.Contains("par_id"))
         Assert.Equal(1, Qnuc.qQesPartyAddress(0, annaParty).Rows.Count)
         Assert.Equal(annaParty, CInt(Qnuc.qQesFacLoc(dos, anna)("par_id")))
+        Assert.Equal("FR", Qnuc.qPartyClient(dos)("parlantag"))           ' now from the party's own address
         Assert.Equal(1, Qnuc.qQesPartyAddress(anna, annaParty).Rows.Count)
     End Sub
 End Class
