@@ -197,9 +197,9 @@ Public Function qFacLanguage(wDosId As Integer, Optional wClId As Integer = 1) A
     'look for the main payer of the dossier
     Dim wClIdFac As Integer = wClId
     If wClIdFac < 2 Then
-        ' The first party with a client is taken, with billing end 0 or not after all.DtNow. A
+        ' The first party with a client is taken, with billing end 0 or not before all.DtNow. A
         ' wClId of 2 or more skips this search.
-        sql = "Select top 1 par_client From tparty Where par_client>1 And (par_billenddate=0 or par_billenddate<=" & all.DtNow.ToString & ")" &
+        sql = "Select top 1 par_client From tparty Where par_client>1 And (par_billenddate=0 or par_billenddate>=" & all.DtNow.ToString & ")" &
     " And par_dossier=" & wDosIdFac
         dr = db.DbDataRow(sql, Nothing)
         If Not dr Is Nothing Then

@@ -182,6 +182,12 @@ Public Class JobsTests
         Assert.Equal("?", Qnuc.qPartyClient(999999)("cl_tag"))
         Assert.Equal("FR", Qnuc.qFacLanguage(dos)("lan_tag"))
         Assert.Equal("NL", Qnuc.qFacLanguage(1)("lan_tag"))                ' no payer: the firm's language
+        ' A payer whose billing ends later is still the payer; one whose billing ended is not.
+        db.DbExecute("UPDATE tparty SET par_billenddate = 20991231 WHERE par_id=" & annaParty)
+        Assert.Equal("FR", Qnuc.qFacLanguage(dos)("lan_tag"))
+        db.DbExecute("UPDATE tparty SET par_billenddate = 20200101 WHERE par_id=" & annaParty)
+        Assert.Equal("NL", Qnuc.qFacLanguage(dos)("lan_tag"))
+        db.DbExecute("UPDATE tparty SET par_billenddate = 0 WHERE par_id=" & annaParty)
 
         Assert.Equal(1, Qnuc.qQesParty(dos, jan, 80).Rows.Count)
         Assert.Equal(anna, CInt(Qnuc.qQesPar4Typ(dos, 67)("par_person")))
