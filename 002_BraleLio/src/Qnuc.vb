@@ -197,9 +197,9 @@ Public Function qFacLanguage(wDosId As Integer, Optional wClId As Integer = 1) A
     'look for the main payer of the dossier
     Dim wClIdFac As Integer = wClId
     If wClIdFac < 2 Then
-        ' The first party with a client is taken, with billing end 0 or not after all.DtNow. A
+        ' The first party with a client is taken, with billing end 0 or not before all.DtNow. A
         ' wClId of 2 or more skips this search.
-        sql = "Select top 1 par_client From tparty Where par_client>1 And (par_billenddate=0 or par_billenddate<=" & all.DtNow.ToString & ")" &
+        sql = "Select top 1 par_client From tparty Where par_client>1 And (par_billenddate=0 or par_billenddate>=" & all.DtNow.ToString & ")" &
     " And par_dossier=" & wDosIdFac
         dr = db.DbDataRow(sql, Nothing)
         If Not dr Is Nothing Then
@@ -975,7 +975,7 @@ End Function
 #Region "qQesPartyFeerate"
 Public Function qQesPartyFeerate(dossierId As Integer, partyPersonId As Integer, typeParty As Integer) As Decimal
     Dim sql As String = "Select par_feerate From tparty, tgroup Where gro_id= par_group And gro_code=" & typeParty.ToString() &
-        " AND par_dossier=" & dossierId.ToString() & "And par_person=" & partyPersonId.ToString()
+        " AND par_dossier=" & dossierId.ToString() & " And par_person=" & partyPersonId.ToString()
     Return db.DbDecimal(sql, Nothing)
 End Function
 #End Region
