@@ -294,7 +294,6 @@ Partial Public Class docMerger
 
 
             If totalListCounter > 0 Then
-                ReplaceRuns(docParagraph, "{ßfi,x}", "", True)
                 Dim preTextPos As Integer = 0
                 preTextPos = InStr(docParagraph.ToString(SaveFormat.Text), "{ß")
                 If preTextPos > 1 Then
@@ -302,6 +301,7 @@ Partial Public Class docMerger
                     ' record and removed from later copies.
                     strStartPreFix = docParagraph.ToString(SaveFormat.Text).Substring(0, preTextPos - 1)
                 End If
+                ReplaceRuns(docParagraph, "{ßfi,x}", "", True)
 
             End If
 

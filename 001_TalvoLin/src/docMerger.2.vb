@@ -434,18 +434,19 @@ SynopsisDistributed:
         If InStr(strCicData, "IncDos") > 0 Then
             p1 = InStr(strCicData, "IncDos")
             ' Offsets 7, 6 and 10 are the tag length plus one, so the second search starts past
-            ' the first tag. Tags are tried in the order IncDos, FacDos, ClRap, IncClient, and
-            ' only the first one found is used.
-            If InStr(strCicData.Substring(p1 + 7), "IncDos") > 0 Then p2 = InStr(strCicData.Substring(p1 + 7), "IncDos")
+            ' the first tag; adding the offset back makes p2 the length from the first tag to the
+            ' next one. Tags are tried in the order IncDos, FacDos, ClRap, IncClient, and only the
+            ' first one found is used.
+            If InStr(strCicData.Substring(p1 + 7), "IncDos") > 0 Then p2 = InStr(strCicData.Substring(p1 + 7), "IncDos") + 7
         ElseIf InStr(strCicData, "FacDos") > 0 Then
             p1 = InStr(strCicData, "FacDos")
-            If InStr(strCicData.Substring(p1 + 7), "FacDos") > 0 Then p2 = InStr(strCicData.Substring(p1 + 7), "FacDos")
+            If InStr(strCicData.Substring(p1 + 7), "FacDos") > 0 Then p2 = InStr(strCicData.Substring(p1 + 7), "FacDos") + 7
         ElseIf InStr(strCicData, "ClRap") > 0 Then
             p1 = InStr(strCicData, "ClRap")
-            If InStr(strCicData.Substring(p1 + 6), "ClRap") > 0 Then p2 = InStr(strCicData.Substring(p1 + 6), "ClRap")
+            If InStr(strCicData.Substring(p1 + 6), "ClRap") > 0 Then p2 = InStr(strCicData.Substring(p1 + 6), "ClRap") + 6
         ElseIf InStr(strCicData, "IncClient") > 0 Then
             p1 = InStr(strCicData, "IncClient")
-            If InStr(strCicData.Substring(p1 + 10), "IncClient") > 0 Then p2 = InStr(strCicData.Substring(p1 + 10), "IncClient")
+            If InStr(strCicData.Substring(p1 + 10), "IncClient") > 0 Then p2 = InStr(strCicData.Substring(p1 + 10), "IncClient") + 10
         End If
 
         ' When the tag occurs only once, the data is returned whole.

@@ -254,7 +254,7 @@ Partial Public Class docMerger
             dBuilder.Font.Underline = cloneHlParagraph.Runs.Item(runCount).Font.Underline
             dBuilder.Font.Name = cloneHlParagraph.Runs.Item(runCount).Font.Name
             ' The third argument False makes the address a URL rather than a bookmark name.
-            dBuilder.InsertHyperlink(CStr(ClearValue(cloneHlParagraph.ToString(SaveFormat.Text), True, False)), CStr(ClearValue(linkUrl, True, False)), False)
+            dBuilder.InsertHyperlink(CStr(ClearValue(cloneHlParagraph.ToString(SaveFormat.Text), False, False)), CStr(ClearValue(linkUrl, True, False)), False)
             dBuilder.Font.ClearFormatting()
         Catch ex As Exception
         End Try

@@ -22,3 +22,12 @@ INSERT INTO web_settings (wsId, wsName, wsConfigName, wsUserSpecific, wsOrder) V
 INSERT INTO web_user_settings (wsId, userId, value) VALUES (1, 1, 'nl-BE|2067');
 INSERT INTO web_user_settings (wsId, userId, value) VALUES (2, 1, 'false');
 INSERT INTO web_user_settings (wsId, userId, value) VALUES (2, 7, 'true');
+-- The custom number format docMerger's constructor puts on the thread culture (global settings).
+INSERT INTO web_settings (wsId, wsName, wsConfigName, wsUserSpecific, wsOrder) VALUES (3, 'useCustomCultureForAmountInput', 'useCustomCultureForAmountInput', 0, 3);
+INSERT INTO web_settings (wsId, wsName, wsConfigName, wsUserSpecific, wsOrder) VALUES (4, 'customCultureDecimalSeparator', 'customCultureDecimalSeparator', 0, 4);
+INSERT INTO web_settings (wsId, wsName, wsConfigName, wsUserSpecific, wsOrder) VALUES (5, 'customCultureGroupSeparator', 'customCultureGroupSeparator', 0, 5);
+INSERT INTO web_settings (wsId, wsName, wsConfigName, wsUserSpecific, wsOrder) VALUES (6, 'customCultureCurrencySymbol', 'customCultureCurrencySymbol', 0, 6);
+INSERT INTO web_user_settings (wsId, userId, value) VALUES (3, 1, 'true');
+INSERT INTO web_user_settings (wsId, userId, value) VALUES (4, 1, ',');
+INSERT INTO web_user_settings (wsId, userId, value) VALUES (5, 1, '.');
+INSERT INTO web_user_settings (wsId, userId, value) VALUES (6, 1, 'EUR');

@@ -89,6 +89,19 @@ Public Class DocMergerMergeTests
     End Sub
 
     <Fact>
+    Public Sub OneParagraphLoopsAndLinkTextKeepEveryRecordAndBlank()
+        Dim tpl = TempFile("template.docx"), dataPath = TempFile("data.txt"), outPath = TempFile("letter.docx")
+        File.WriteAllText(dataPath, Data & Data)
+        MakeDocx(tpl, Nothing, P("Dear {#Z.1.23},"), P("{ßfi,x}Rec {#1}{ß}"), P("Intro {ßfi,x}Rec {#1}{ß}"), P("{ßfi,x}"), P("Row {#1}"), P("{ß}"),
+                 FieldP("Visit ", " HYPERLINK ""http://example.org/"" ", "our site", " now"))
+
+        MergeAsTheProgramDoes(New docMerger, tpl, dataPath, outPath)
+
+        ' The data holds two letters: the second one's data stays out, the first one's record end stays in.
+        Assert.Equal({"Dear Jan Peeters,", "Rec R-one", "Rec R-two", "Intro Rec R-one", "Rec R-two", "Row R-one", "Row R-two", "Visit our site now"}, BodyLines(outPath))
+    End Sub
+
+    <Fact>
     Public Sub MergeEntryPointsRunUpToTheLicenceCheckAndReportItsRefusal()
         Dim tpl = TempFile("template.docx"), dataPath = TempFile("data.txt"), outPath = TempFile("letter.docx")
         File.WriteAllText(dataPath, Data)

@@ -27,6 +27,14 @@ Public Class DocMergerRulesTests
     End Sub
 
     <Fact>
+    Public Sub GetCurrentCicDataCutsTheFirstRecordWithItsEndLine()
+        Dim first = "// IncDos" & vbCrLf & "FLD.1   : ""One"";" & vbCrLf & "FLD.    : ""RecTag"";" & vbCrLf
+        Dim current = New docMerger().GetCurrentCicData(first & first.Replace("One", "Two"))
+        Assert.StartsWith(first.Substring(3), current)
+        Assert.DoesNotContain("Two", current)
+    End Sub
+
+    <Fact>
     Public Sub CleanUpVisitorsRemoveMarkedRowsAndParagraphs()
         Dim path = TempFile("marked.docx")
         MakeDocx(path, Nothing, Tbl({"[|RLC|]", " "}, {"Keep[|RLC|]", "x"}, {"a", "[|RL|]"}), P("text[|RL|]"), P("stay"))
