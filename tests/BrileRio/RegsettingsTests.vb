@@ -3,11 +3,22 @@ Imports System.Threading
 Imports BrileRio
 
 Public Class RegsettingsTests
+    Implements IDisposable
     Private ReadOnly qq As New Regsettings
+    Private ReadOnly savedServer As String = DbConn.DbServername
+
+    Public Sub Dispose() Implements IDisposable.Dispose
+        DbConn.DbServername = savedServer
+    End Sub
 
     Public Sub New()
         ' Formatting depends on the culture, so every test runs in nl-NL (decimal ",", group ".").
         Thread.CurrentThread.CurrentCulture = New CultureInfo("nl-NL")
+        ' No server: the settings that other tests read from the database (kept in shared fields) are cleared.
+        DbConn.DbServername = ""
+        For Each f In GetType(Regsettings).GetFields(Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Static)
+            If f.FieldType Is GetType(String) Then f.SetValue(Nothing, "")
+        Next
         qq.Init()
     End Sub
 
