@@ -839,8 +839,8 @@ End Function ' Function StaffBelongsToOffice
 
         ' Entry layout: the key is padded with spaces to LexFileFirstColumnFormat (80) columns and
         ' the text follows on the same line. A line whose first character is a space continues the
-        ' entry, and its text also starts at column 80. Keys longer than 80 characters are cut to
-        ' 80 before the search.
+        ' entry, and its text also starts at column 80; the entry on the file's last line ends there.
+        ' Keys longer than 80 characters are cut to 80 before the search.
         startPos = lexText.IndexOf(Left(wfieldname & Space(LexFileFirstColumnFormat), LexFileFirstColumnFormat))
         ' Two results are kept apart: an unknown key returns "", while a known key with empty text
         ' returns "<?key>".
@@ -849,7 +849,7 @@ End Function ' Function StaffBelongsToOffice
         startPos = startPos + LexFileFirstColumnFormat
         endPos = lexText.IndexOf(vbCrLf, startPos)
         item = lexText.Substring(startPos, endPos - startPos)
-        Do While lexText.Substring(endPos + 2, 1) = " "
+        Do While endPos + 2 < lexText.Length AndAlso lexText.Substring(endPos + 2, 1) = " "
             startPos = endPos + 2 + LexFileFirstColumnFormat
             endPos = lexText.IndexOf(vbCrLf, startPos)
             item = item & vbCrLf & lexText.Substring(startPos, endPos - startPos)
@@ -900,7 +900,7 @@ End Function ' Function StaffBelongsToOffice
         startPos = startPos + LexFileFirstColumnFormat
         endPos = msgText.IndexOf(vbCrLf, startPos)
         item = msgText.Substring(startPos, endPos - startPos)
-        Do While msgText.Substring(endPos + 2, 1) = " "
+        Do While endPos + 2 < msgText.Length AndAlso msgText.Substring(endPos + 2, 1) = " "
             startPos = endPos + 2 + LexFileFirstColumnFormat
             endPos = msgText.IndexOf(vbCrLf, startPos)
             item = item & vbCrLf & msgText.Substring(startPos, endPos - startPos)

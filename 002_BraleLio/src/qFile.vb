@@ -1026,16 +1026,14 @@ End Sub
                             ByVal Wlength As Integer, 
                             Optional Wfilpos As Integer = 0) As String
 
-    Dim wdatbuf As Object = Space(Wlength)
+    Dim wdatbuf As String = Space(Wlength)
 
-    ' The buffer's length sets how many characters are read from the current position.
+    ' The buffer's length sets how many characters are read, from Wfilpos when it is given, else
+    ' from the current position.
+    If Wfilpos <> 0 Then Seek(wFileNumber, Wfilpos)
     FileSystem.FileGet(wFileNumber, wdatbuf)
 
-    If Wfilpos <> 0 Then
-      qFileRead = Mid$(wdatbuf, Wfilpos)
-    Else
-      qFileRead = wdatbuf
-    End If
+    qFileRead = wdatbuf
 
   End Function
 

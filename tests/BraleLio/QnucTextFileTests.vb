@@ -1,0 +1,39 @@
+Imports BraleLio
+
+<Collection("Jobs8to14")>
+Public Class QnucTextFileTests
+
+    <Fact>
+    Public Sub LexAndMsgFilesGiveTheTextOfAKey()
+        AllGlobal.PathLex = LexDir()
+        Dim all As New All
+        Assert.Equal("Dossier", all.LexFileItemGet("dos_tag", "nl-BE"))
+        Assert.Equal("Opmerkingen" & vbCrLf & "bij het dossier", all.LexFileItemGet("dos_comments", "nl-BE"))
+        Assert.Equal("<?dos_spare>", all.LexFileItemGet("dos_spare", "nl-BE"))
+        Assert.Equal("", all.LexFileItemGet("dos_unknown", "nl-BE"))
+        Assert.Equal("Matter", all.LexFileItemGet("dos_tag", "en"))
+        Assert.Equal("Dossier", all.LexFileItemGet("dos_tag", "de"))
+        Assert.Equal("Geen rechten voor dit programma." & vbCrLf & "Vraag het aan de beheerder.", all.LexFileMsgGet(2, "nl-BE"))
+    End Sub
+
+    <Fact>
+    Public Sub LastEntryOfAFileIsRead()
+        AllGlobal.PathLex = LexDir()
+        Dim all As New All
+        Assert.Equal("Sleutel", all.LexFileItemGet("pit_key", "nl-BE"))
+        Assert.Equal("Klaar.", all.MsgFileItemGet("msg000003", "nl-BE"))
+    End Sub
+
+    <Fact>
+    Public Sub LexPagesAndTags()
+        LexSet()
+        Assert.Equal("no lex key", Qnuc.qLex("no lex key"))
+        Assert.Equal("maandag", Qnuc.qDay2WeekdayName(20261214))
+        Assert.Equal("Advocaat", Qnuc.qLexTyp("££TypRelation", 3))
+        Assert.Equal("Agenda", Qnuc.qLex("££bagmastit\XAGENDA", False))
+        Assert.Null(Qnuc.qLex("££bagmastit\XNOTHERE", False))
+        Assert.Null(Qnuc.qLex("££NoSuchPage"))
+        Assert.Equal("", Qnuc.qLex("£$anything"))
+    End Sub
+
+End Class
