@@ -1020,3 +1020,43 @@ AS
 SELECT * FROM tperson WHERE per_id = @perId;
 GO
 -- End of Jobs 1-7
+
+-- ============================================================================================
+-- Jobs 8-14 (dossier folders, settings/rights/staff, texts, per-user store, job messages, paths,
+-- files). tpit, tjargon, tsynonym, toffice, tstaff, tperson and the procedures QGETdossier and
+-- QPICjargon are above. Rights (All.ProgramRights) and staff per office (All.StaffBelongsToOffice)
+-- are read with plain SQL, so these two tables need no dictionary rows.
+-- ============================================================================================
+-- tdog: one row per rights profile (tstaff.sta_riddog); one column per program or table, holding the
+-- level of All.Dog* (1 no rights ... 9 wipe, 99 all).
+CREATE TABLE tdog (
+    dog_id int IDENTITY(1,1) NOT NULL PRIMARY KEY,
+    dog_tag nvarchar(255) NOT NULL DEFAULT '',
+    dog_tagenda int NOT NULL DEFAULT 1, dog_tbilcat int NOT NULL DEFAULT 1, dog_tbildam int NOT NULL DEFAULT 1, dog_tbildos int NOT NULL DEFAULT 1,
+    dog_tbilren int NOT NULL DEFAULT 1, dog_tbilway int NOT NULL DEFAULT 1, dog_tcategory int NOT NULL DEFAULT 1, dog_tcity int NOT NULL DEFAULT 1,
+    dog_tcountry int NOT NULL DEFAULT 1, dog_tcurrency int NOT NULL DEFAULT 1, dog_tdgroup int NOT NULL DEFAULT 1, dog_tdog int NOT NULL DEFAULT 1,
+    dog_tdossier int NOT NULL DEFAULT 1, dog_tform int NOT NULL DEFAULT 1, dog_tgroup int NOT NULL DEFAULT 1, dog_tlanguage int NOT NULL DEFAULT 1,
+    dog_tperson int NOT NULL DEFAULT 1, dog_tprofession int NOT NULL DEFAULT 1, dog_trelation int NOT NULL DEFAULT 1, dog_tresidence int NOT NULL DEFAULT 1,
+    dog_tstaff int NOT NULL DEFAULT 1, dog_ttask int NOT NULL DEFAULT 1, dog_ttitle int NOT NULL DEFAULT 1, dog_tvaria int NOT NULL DEFAULT 1,
+    dog_twk int NOT NULL DEFAULT 1, dog_xbok int NOT NULL DEFAULT 1, dog_xcompta int NOT NULL DEFAULT 1, dog_xconfig int NOT NULL DEFAULT 1,
+    dog_xfactuur int NOT NULL DEFAULT 1, dog_xfix int NOT NULL DEFAULT 1, dog_xrol int NOT NULL DEFAULT 1, dog_xwll int NOT NULL DEFAULT 1,
+    dog_xwop int NOT NULL DEFAULT 1, dog_tfamat int NOT NULL DEFAULT 1, dog_tquid int NOT NULL DEFAULT 1, dog_tjargon int NOT NULL DEFAULT 1,
+    dog_tmal int NOT NULL DEFAULT 1, dog_tpartner int NOT NULL DEFAULT 1, dog_tray int NOT NULL DEFAULT 1, dog_tvast int NOT NULL DEFAULT 1,
+    dog_xfinan int NOT NULL DEFAULT 1, dog_xfixrex int NOT NULL DEFAULT 1, dog_xprestl int NOT NULL DEFAULT 1, dog_xbanking int NOT NULL DEFAULT 1,
+    dog_thotlib int NOT NULL DEFAULT 1, dog_xfixvox int NOT NULL DEFAULT 1, dog_mcompta1 int NOT NULL DEFAULT 1, dog_mcompta2 int NOT NULL DEFAULT 1,
+    dog_mcompta3 int NOT NULL DEFAULT 1, dog_mcompta4 int NOT NULL DEFAULT 1, dog_mcomptas int NOT NULL DEFAULT 1, dog_mcomptab int NOT NULL DEFAULT 1,
+    dog_mcomptaf int NOT NULL DEFAULT 1, dog_mcomptad int NOT NULL DEFAULT 1, dog_mdosmodfam int NOT NULL DEFAULT 1, dog_ttype1 int NOT NULL DEFAULT 1,
+    dog_ttype2 int NOT NULL DEFAULT 1, dog_ttype3 int NOT NULL DEFAULT 1, dog_ttype4 int NOT NULL DEFAULT 1, dog_ttype5 int NOT NULL DEFAULT 1,
+    dog_xoutlook1 int NOT NULL DEFAULT 1, dog_xfacf6 int NOT NULL DEFAULT 1, dog_xfacf9 int NOT NULL DEFAULT 1
+);
+-- tstaoff: the offices a staff member works for.
+CREATE TABLE tstaoff (
+    staoff_id int IDENTITY(1,1) NOT NULL PRIMARY KEY,
+    staoff_staff int NOT NULL DEFAULT 0,
+    staoff_office int NOT NULL DEFAULT 0,
+    staoff_ledger int NOT NULL DEFAULT 0,
+    staoff_access int NOT NULL DEFAULT 0
+);
+INSERT INTO tdog (dog_tag) VALUES ('?');
+INSERT INTO tstaoff DEFAULT VALUES;
+-- End of Jobs 8-14
