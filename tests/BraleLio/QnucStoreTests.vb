@@ -1,0 +1,42 @@
+Imports BraleLio
+
+<Collection("Jobs8to14")>
+Public Class QnucStoreTests
+
+    <Fact>
+    Public Sub PitPutGetLikeConcatenateDelete()
+        JobsDb.Ready()
+        Dim key As String = JobsDb.UniqueTag("XAGENDA.KID.")
+        Assert.False(Qnuc.qPitExists(key))
+        Qnuc.qPitPut(key, vbCrLf & "hotrid=12")
+        Assert.True(Qnuc.qPitExists(key))
+        Assert.Equal(vbCrLf & "hotrid=12", Qnuc.qPitGet(key))
+        Qnuc.qPitPut(key, vbCrLf & "hotrid=13")
+        Qnuc.qPitConcatenate(key, vbCrLf & "view= week ")
+        Assert.Equal("13", Qnuc.qPitGet(key, "hotrid="))
+        Assert.Equal("week", Qnuc.qPitGet(key, "view="))
+        Assert.Equal("", Qnuc.qPitGet(key, "zoom="))
+        Assert.Equal("13", Qnuc.qPitBagGetValue(Qnuc.qPitGet(key), "hotrid"))
+        Assert.True(Qnuc.qPitLike(key.Substring(0, 15)))
+        Qnuc.qPitDel(key)
+        Assert.False(Qnuc.qPitExists(key))
+        Assert.Equal("", Qnuc.qPitGet(key))
+        Assert.False(Qnuc.qPitLike(key))
+    End Sub
+
+    <Fact>
+    Public Sub PitNewModAndConcatenateOnAMissingKey()
+        JobsDb.Ready()
+        Dim key As String = JobsDb.UniqueTag("JOBS.PIT.")
+        Qnuc.qPitConcatenate(key, "a")
+        Assert.Equal("a", Qnuc.qPitGet(key))
+        Qnuc.qPitMod(key, "b'c")
+        Assert.Equal("b'c", Qnuc.qPitGet(key))
+        Dim other As String = key & ".2"
+        Qnuc.qPitNew(other, "")
+        Assert.True(Qnuc.qPitExists(other))
+        Qnuc.qPitDel(key)
+        Qnuc.qPitDel(other)
+    End Sub
+
+End Class
