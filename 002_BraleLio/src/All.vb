@@ -826,8 +826,8 @@ End Function ' Function StaffBelongsToOffice
         End If
 
         ' When the culture changes the cached text is dropped. A missing culture file falls back
-        ' to Clilex.nl-BE.
-        If Not lexFileName.Contains(cultureToUse) Then
+        ' to Clilex.nl-BE, on the first call too.
+        If Not lexFileName.Contains(cultureToUse) OrElse Not IO.File.Exists(lexFileName) Then
             lexFileName = PathLex & Clilex & "." & cultureToUse
             If Not IO.File.Exists(lexFileName) Then
                 lexFileName = PathLex & Clilex & ".nl-BE"
@@ -878,7 +878,7 @@ End Function ' Function StaffBelongsToOffice
         Dim startPos, endPos As Integer
 
         item = ""
-        If Not msgFileName.Contains(cultureToUse) Then
+        If Not msgFileName.Contains(cultureToUse) OrElse Not IO.File.Exists(msgFileName) Then
             msgFileName = PathLex & Climsg & "." & cultureToUse
             If Not IO.File.Exists(msgFileName) Then
                 msgFileName = PathLex & Climsg & ".nl-BE"

@@ -25,6 +25,20 @@ Public Class QnucTextFileTests
     End Sub
 
     <Fact>
+    Public Sub MissingCultureFileFallsBackOnTheFirstCall()
+        AllGlobal.PathLex = LexDir()
+        Assert.Equal("Klaar.", New All().LexFileMsgGet(3, "de"))
+        WebRequest()
+        Try
+            Dim all As New All
+            all.CultureName = "de"
+            Assert.Equal("Dossier", all.LexFileItemGet("dos_tag"))
+        Finally
+            System.Web.HttpContext.Current = Nothing
+        End Try
+    End Sub
+
+    <Fact>
     Public Sub LexPagesAndTags()
         LexSet()
         Assert.Equal("no lex key", Qnuc.qLex("no lex key"))
