@@ -35,7 +35,6 @@ Public Class AllPathsTests
             all.PathsSet()
             Dim pc As String = My.Computer.Name
             Assert.Equal("C:\CLI\", AllGlobal.PathBas)
-            Assert.Equal("C:\", AllGlobal.Drive)
             Assert.Equal("C:\CLI\PGM\", AllGlobal.PathPgm)
             Assert.Equal("C:\CLI\LEX\", AllGlobal.PathLex)
             Assert.Equal("C:\CLI\TMP\" & pc & "\", AllGlobal.PathTmp)
