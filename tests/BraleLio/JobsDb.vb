@@ -2,8 +2,9 @@ Imports System.Data.SqlClient
 Imports BraleLio
 
 ''' <summary>
-''' Database side of the tests of jobs 8 to 14: starts the SQL replacement once, runs the program's
-''' start-up (All.Initialization) and writes test rows with parameterised SQL.
+''' Database side of the tests of jobs 8 to 14 (collection "sql", whose SqlServerFixture runs the SQL
+''' replacement): runs the program's start-up (All.Initialization) once and writes test rows with
+''' parameterised SQL.
 ''' </summary>
 Public Module JobsDb
 
@@ -12,16 +13,11 @@ Public Module JobsDb
     Public Sub Ready()
         SyncLock GetType(JobsDb)
             If Not started Then
-                SqlServerStart()
                 Dim all As New All
                 all.Initialization("127.0.0.1", "garretec", "tests", "tests", "", False)
                 started = True
             End If
         End SyncLock
-    End Sub
-
-    ''' <summary>Placeholder until the shared SQL replacement fixture is merged.</summary>
-    Private Sub SqlServerStart()
     End Sub
 
     ''' <summary>Runs one statement with its values as parameters @p0, @p1, ...</summary>

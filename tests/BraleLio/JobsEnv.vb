@@ -22,7 +22,11 @@ Public Module JobsEnv
 
     ''' <summary>Sets HttpContext.Current to a request for wQuery with an empty in-process session.</summary>
     Public Function WebRequest(Optional wQuery As String = "") As HttpContext
+        ' As in SqlServerFixture.InSession: Mono's System.Web swaps the .config reader when a request is made.
+        Dim configSystem = GetType(System.Configuration.ConfigurationManager).GetField("configSystem", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Static)
+        Dim saved = configSystem?.GetValue(Nothing)
         Dim context As New HttpContext(New HttpRequest("", "http://127.0.0.1/default.aspx?" & wQuery, wQuery), New HttpResponse(New StringWriter()))
+        configSystem?.SetValue(Nothing, saved)
         SessionStateUtility.AddHttpSessionStateToContext(context, New HttpSessionStateContainer(Guid.NewGuid().ToString("N"), New SessionStateItemCollection(), New HttpStaticObjectsCollection(), 20, True, HttpCookieMode.UseCookies, SessionStateMode.InProc, False))
         HttpContext.Current = context
         Return context
@@ -35,8 +39,3 @@ Public Module JobsEnv
     End Sub
 
 End Module
-
-''' <summary>The jobs share the process-wide paths of AllGlobal, so their tests run one at a time.</summary>
-<CollectionDefinition("Jobs8to14")>
-Public Class Jobs8to14Collection
-End Class

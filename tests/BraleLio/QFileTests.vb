@@ -1,7 +1,7 @@
 Imports System.IO
 Imports BraleLio
 
-<Collection("Jobs8to14")>
+<Collection("sql")>
 Public Class QFileTests
 
     <Fact>

@@ -1,7 +1,7 @@
 Imports System.IO
 Imports BraleLio
 
-<Collection("Jobs8to14")>
+<Collection("sql")>
 Public Class QnucDossierTests
 
     <Fact>
@@ -17,7 +17,7 @@ Public Class QnucDossierTests
         Dim dosId As Integer = JobsDb.IdOf("tdossier", "dos_id", "dos_tag", dosTag)
         Dim qid As Dcm_tqid = AllGlobal.DcmQid
         Dim keep() As Integer = {qid.qid_boktypsavdoc, qid.qid_filenamecase, qid.qid_usepathunderscores}
-        AllGlobal.PathDoc = NewTempDir()
+        AllGlobal.PathDoc = NewTempDir().TrimEnd("/"c) & "\"
         Try
             qid.qid_boktypsavdoc = 0 : qid.qid_filenamecase = 0 : qid.qid_usepathunderscores = 1
             Dim byDominus As String = Qnuc.FilePathNameDossier(dosId)

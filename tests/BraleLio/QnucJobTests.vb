@@ -1,7 +1,7 @@
 Imports System.Web
 Imports BraleLio
 
-<Collection("Jobs8to14")>
+<Collection("sql")>
 Public Class QnucJobTests
 
     ''' <summary>

@@ -1,6 +1,6 @@
 Imports BraleLio
 
-<Collection("Jobs8to14")>
+<Collection("sql")>
 Public Class QnucStoreTests
 
     <Fact>
@@ -20,7 +20,7 @@ Public Class QnucStoreTests
         Assert.True(Qnuc.qPitLike(key.Substring(0, 15)))
         Qnuc.qPitDel(key)
         Assert.False(Qnuc.qPitExists(key))
-        Assert.Equal("", Qnuc.qPitGet(key))
+        Assert.True(Qnuc.qPitGet(key) = "")
         Assert.False(Qnuc.qPitLike(key))
     End Sub
 

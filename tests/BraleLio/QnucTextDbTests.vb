@@ -1,6 +1,6 @@
 Imports BraleLio
 
-<Collection("Jobs8to14")>
+<Collection("sql")>
 Public Class QnucTextDbTests
 
     <Fact>
