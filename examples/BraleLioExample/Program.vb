@@ -31,7 +31,8 @@ Module Program
         Exec("INSERT INTO tperson (per_tag) VALUES (@p0)", "DOMINUS")
         Exec("INSERT INTO tdossier (dos_tag, dos_name, dos_dominus) VALUES (@p0, @p1, (SELECT MAX(per_id) FROM tperson WHERE per_tag = @p2))", tag, "Example", "DOMINUS")
         Dim dosId As Integer = CInt(Exec("SELECT MAX(dos_id) FROM tdossier WHERE dos_tag = @p0", tag))
-        AllGlobal.PathDoc = IO.Path.Combine(IO.Path.GetTempPath(), "BraleLioExample") & "/"
+        ' The program's paths are Windows paths ending in "\" (run with MONO_IOMAP=all under Mono).
+        AllGlobal.PathDoc = IO.Path.Combine(IO.Path.GetTempPath(), "BraleLioExample") & "\"
         Console.WriteLine("dossier folder          : " & Qnuc.FilePathNameDossier(dosId))
         Console.WriteLine("its invoices folder     : " & Qnuc.FilePathNameDossierInvoices(Qnuc.FilePathNameDossier(dosId)))
 
@@ -39,7 +40,7 @@ Module Program
         AllGlobal.PathTmp = AllGlobal.PathDoc
         Dim tmp As String = qFile.qFileCreateTemp()
         qFile.qFilePut(tmp, "written by the example")
-        Console.WriteLine("temp file " & qFile.qFileName(tmp) & "         : " & qFile.qFileGet(tmp))
+        Console.WriteLine("temp file " & qFile.qFileName(tmp).PadRight(14) & ": " & qFile.qFileGet(tmp))
         qFile.qFileDelete(tmp)
     End Sub
 
