@@ -107,9 +107,10 @@ Sub New()
         currencySymbol = GetConfigSettings("customCultureCurrencySymbol", 1, False)
         customCultureDecimalSeparatorCICData = GetConfigSettings("customCultureDecimalSeparatorCICData", 1, False)
         customCultureGroupSeparatorCICData = GetConfigSettings("customCultureGroupSeparatorCICData", 1, False)
+        If useCustomCultureForAmountInput = "" Then useCustomCultureForAmountInput = "false"
     End If
     ' CBool needs text it can convert, such as "true", "false" or a number. GetConfigSettings
-    ' gives "false" when the lookup fails.
+    ' gives "false" when the lookup fails, and "" (taken as "false") for a name missing in a session.
     If CBool(useCustomCultureForAmountInput) Then
         Dim currentCulture As System.Globalization.CultureInfo = System.Threading.Thread.CurrentThread.CurrentCulture
         ' A new CultureInfo built from the name is writable, so its separators can be changed.
