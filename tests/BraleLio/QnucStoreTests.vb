@@ -1,3 +1,4 @@
+Imports System.IO
 Imports BraleLio
 
 <Collection("sql")>
@@ -37,6 +38,31 @@ Public Class QnucStoreTests
         Assert.True(Qnuc.qPitExists(other))
         Qnuc.qPitDel(key)
         Qnuc.qPitDel(other)
+    End Sub
+
+    ''' <summary>
+    ''' Qnuc reads its culture settings when it is first used; a web application first uses it inside a
+    ''' request with a session. A fresh application domain makes that first use happen here.
+    ''' </summary>
+    <Fact>
+    Public Sub StoreWorksWhenQnucStartsInAWebSession()
+        Dim port As Integer = SqlServerFixture.Start().Port
+        Dim config As String = NewTempDir() & "Tests.dll.config"
+        File.WriteAllText(config, File.ReadAllText(AppDomain.CurrentDomain.SetupInformation.ConfigurationFile).Replace("127.0.0.1,14331", "127.0.0.1," & port))
+        Dim domain As AppDomain = AppDomain.CreateDomain("web", Nothing, New AppDomainSetup With {.ApplicationBase = AppDomain.CurrentDomain.BaseDirectory, .ConfigurationFile = config})
+        Try
+            domain.DoCallBack(AddressOf PitInAWebSession)
+        Finally
+            AppDomain.Unload(domain)
+        End Try
+    End Sub
+
+    Private Shared Sub PitInAWebSession()
+        BrileRio.DbConn.DbServername = "127.0.0.1"
+        WebRequest()
+        Qnuc.qPitPut("JOBS.WEB.SESSION", "x")
+        If Qnuc.qPitGet("JOBS.WEB.SESSION") <> "x" Then Throw New Exception("tpit row not read back")
+        Qnuc.qPitDel("JOBS.WEB.SESSION")
     End Sub
 
 End Class
