@@ -1066,4 +1066,12 @@ CREATE TABLE tstaoff (
 );
 INSERT INTO tdog (dog_tag) VALUES ('?');
 INSERT INTO tstaoff DEFAULT VALUES;
+-- Dictionary rows, as for the tables of jobs 1-7, so that Dcm_tdog and Dcm_tstaoff can read them too.
+INSERT INTO ttable (tab_tag, tab_prefix) VALUES ('tdog', 'dog'), ('tstaoff', 'staoff');
+INSERT INTO tcolumn (col_tablename, col_tag, col_datatype, col_ctrl, col_isprimary) VALUES
+    ('tdog', 'dog_id', 'int', -1, 1), ('tstaoff', 'staoff_id', 'int', -1, 1);
+INSERT INTO ttabletip (tabtip_table, tabtip_culture, tabtip_caption)
+    SELECT tab_id, 'nl-NL', tab_tag FROM ttable WHERE tab_tag IN ('tdog', 'tstaoff');
+INSERT INTO tcolumntip (coltip_column, coltip_culture, coltip_caption)
+    SELECT col_id, 'nl-NL', col_tag FROM tcolumn WHERE col_tablename IN ('tdog', 'tstaoff');
 -- End of Jobs 8-14
