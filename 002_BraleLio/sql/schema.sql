@@ -976,9 +976,10 @@ INSERT INTO tcolumntip (coltip_column, coltip_culture, coltip_caption)
 INSERT INTO tbrowser (browser_tag, browser_allrows, browser_tablename, browser_primary, browser_value, browser_display, browser_idquery, browser_likequery) VALUES
     ('person', 0, 'tperson', 'per_id', 'per_id', 'per_tag', 'select * from tperson where per_id=', 'select * from tperson where per_tag like ');
 
--- Reference rows. Languages follow All.LanguageIdGetCultureName (2 nl-BE ... 11 nl-NL).
-INSERT INTO tlanguage (lan_tag, lan_code) VALUES ('?', 1), ('NL', 2), ('FR', 3), ('EN', 4), ('DE', 5), ('ES', 6),
-    ('IT', 7), ('PT', 8), ('DA', 9), ('RU', 10), ('NL-NL', 11);
+-- Reference rows. Language ids follow All.LanguageIdGetCultureName (2 nl-BE ... 11 nl-NL), codes
+-- All.LanguageCodeGetCultureName (the id minus 2).
+INSERT INTO tlanguage (lan_tag, lan_code) VALUES ('?', 0), ('NL', 0), ('FR', 1), ('EN', 2), ('DE', 3), ('ES', 4),
+    ('IT', 5), ('PT', 6), ('DA', 7), ('RU', 8), ('NL-NL', 9);
 INSERT INTO tcurrency (cur_tag, cur_dec, cur_iseur) VALUES ('?', 2, 0), ('EUR', 2, 1), ('USD', 2, 0), ('JPY', 0, 0);
 -- Country 2 (tag EUROPA) holds the euro rates in twk; cou_vatpct0..3 are the rates of VAT codes 0..3.
 INSERT INTO tcountry (cou_tag, cou_currency, cou_iseurope, cou_isiban, cou_vatpct0, cou_vatpct1, cou_vatpct2, cou_vatpct3) VALUES

@@ -35,7 +35,7 @@ Public Module JobsEnv
     ''' <summary>Lex settings the Qnuc lex readers cache once per process: every test that reads lex pages sets the same.</summary>
     Public Sub LexSet()
         AllGlobal.PathLex = LexDir()
-        AllGlobal.LivingLewkid = "2"
+        AllGlobal.LivingLewkid = "0"
     End Sub
 
 End Module

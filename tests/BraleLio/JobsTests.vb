@@ -29,7 +29,7 @@ Public Class JobsTests
         Assert.Equal(2, AllGlobal.jEUR)
         Assert.Equal(2, AllGlobal.jEUROPA)
         Assert.Equal(1, AllGlobal.NihilDossierId)
-        Assert.Equal("2", AllGlobal.LivingLexkid)
+        Assert.Equal("0", AllGlobal.LivingLexkid)
     End Sub
 
     <Fact>
