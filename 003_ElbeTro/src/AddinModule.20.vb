@@ -221,6 +221,50 @@ Partial Public Class AddinModule
 
         End Try
     End Sub
+    ''' <summary>
+    ''' Outlook only: joins the task and calendar folders' Items events to their handlers, and watches
+    ''' each task and appointment (held in taskItem/appointmentItem) for BeforeDelete.
+    ''' </summary>
+    Private Sub adxOutlookEvents_Startup(ByVal sender As Object, ByVal e As System.EventArgs) Handles adxOutlookEvents.Startup
+        Try
+            If OutlookApp Is Nothing Then Exit Sub
+            taskItems = OutlookApp.Session.GetDefaultFolder(OlDefaultFolders.olFolderTasks).Items
+            AddHandler taskItems.ItemAdd, AddressOf TaskItems_ItemAdd
+            AddHandler taskItems.ItemChange, AddressOf TaskItems_ItemChange
+            AddHandler taskItems.ItemAdd, AddressOf WatchItemDelete
+            AddHandler taskItems.ItemChange, AddressOf WatchItemDelete
+            appointmentItems = OutlookApp.Session.GetDefaultFolder(OlDefaultFolders.olFolderCalendar).Items
+            AddHandler appointmentItems.ItemAdd, AddressOf AppointmentItems_ItemAdd
+            AddHandler appointmentItems.ItemChange, AddressOf AppointmentItems_ItemChange
+            AddHandler appointmentItems.ItemAdd, AddressOf WatchItemDelete
+            AddHandler appointmentItems.ItemChange, AddressOf WatchItemDelete
+            For Each item As Object In taskItems
+                WatchItemDelete(item)
+            Next
+            For Each item As Object In appointmentItems
+                WatchItemDelete(item)
+            Next
+        Catch ex As System.Exception
+
+        End Try
+    End Sub
+
+    Private Sub WatchItemDelete(ByVal item As Object)
+        Try
+            If TypeOf item Is Outlook.TaskItem Then
+                taskItem = item
+                RemoveHandler taskItem.BeforeDelete, AddressOf TaskItem_BeforeDelete
+                AddHandler taskItem.BeforeDelete, AddressOf TaskItem_BeforeDelete
+            ElseIf TypeOf item Is Outlook.AppointmentItem Then
+                appointmentItem = item
+                RemoveHandler appointmentItem.BeforeDelete, AddressOf ApppointmentItem_BeforeDelete
+                AddHandler appointmentItem.BeforeDelete, AddressOf ApppointmentItem_BeforeDelete
+            End If
+        Catch ex As System.Exception
+
+        End Try
+    End Sub
+
     Private Sub TaskItem_BeforeDelete(ByVal item As Object, ByRef cancel As Boolean)
         Try
 

@@ -1,0 +1,219 @@
+Imports System.IO
+Imports System.Net
+Imports System.Net.Sockets
+Imports System.Reflection
+
+''' <summary>
+''' Test harness: does Office's part for the add-in, against the web-service replacement in-process.
+''' Use (in a class in the collection "ElbeTro settings file", which runs apart from other tests):
+'''     Using h As New AddinHarness()                ' or New AddinHarness({"AutoBookMe|True", ...})
+'''         h.Start("Outlook")                       ' "Word", "Excel": New stand-in app, New AddinModule, ConnectHost(app)
+'''         h.WaitFor(Function() h.Addin.PathTmpGet <> "")
+'''         h.OnForm = AddinHarness.TypeAddress("&matter=7")   ' a booking page: the person picks matter 7
+'''         h.Click("AdxRibbonButton24")             ' a ribbon button by its field name: OnClick
+'''         Assert.Contains("...", h.Dialogs(0))     ' "caption|text" of each message box answered
+'''     End Using                                    ' DisconnectHost when still connected, service stopped, folder removed
+''' It starts WebService.WebServiceHost on a free 127.0.0.1 port with a state folder in a temp folder
+''' (h.Ws, h.Folder), points XDG_CONFIG_HOME (Mono's ApplicationData) at that folder and writes the
+''' add-in's settings file with the add-in's own SetRegSetting/EncryptValue (user testuser, password
+''' testpass, key test-key, isEnabled, Language 1, TMPFolder under the folder); extra "key|value" lines
+''' override. A watcher answers every message box the add-in opens with h.Answer (OK by default, or
+''' the box's first button when it has no such button), recording "caption|text" in h.Dialogs; every
+''' other new form goes to h.OnForm (on the form's thread), or when OnForm is Nothing a modal one is
+''' closed. h.Get/h.SetField read and set the add-in's private fields and properties by name.
+''' </summary>
+Public Class AddinHarness
+    Implements IDisposable
+
+    Public ReadOnly Folder As String = Path.Combine(Path.GetTempPath(), "elbetro-host-" & Guid.NewGuid.ToString("N"))
+    Public ReadOnly Ws As WebService.WebServiceHost
+    Public ReadOnly St As New ElbeTro.standard
+    Public Addin As ElbeTro.AddinModule
+    Public App As Object
+    Public ReadOnly Dialogs As New List(Of String)
+    Public ReadOnly Forms As New List(Of Form)
+    Public Property Answer As DialogResult = DialogResult.OK
+    Public Property OnForm As Action(Of Form)
+
+    Private ReadOnly oldConfig As String = Environment.GetEnvironmentVariable("XDG_CONFIG_HOME")
+    Private ReadOnly watcher As Threading.Timer
+    Private ReadOnly seen As New HashSet(Of Form)
+    Private connected As Boolean = False
+
+    Public Sub New(Optional ByVal settings As String() = Nothing)
+        Directory.CreateDirectory(Path.Combine(Folder, "config"))
+        Environment.SetEnvironmentVariable("XDG_CONFIG_HOME", Path.Combine(Folder, "config"))
+        Dim state As String = Path.Combine(Folder, "ws")
+        Directory.CreateDirectory(state)
+        File.WriteAllLines(Path.Combine(state, "settings.txt"), {"WebServiceKey|test-key", "UserName|" & St.EncryptValue("testuser", False), "Password|testpass", "UserTag|TU", "Version|1.0.0.0", "ExchangeAddress|testuser@example.test"})
+        Ws = New WebService.WebServiceHost(FreePort(), state)
+        Ws.Start()
+        Dim lines As New List(Of String) From {"CICEROWebUrl|" & Ws.BaseUrl, "GARRETECWebUrl|" & Ws.BaseUrl, "Username|" & St.EncryptValue("testuser", False), "Password|testpass",
+            "WebServiceKey|" & St.EncryptValue("test-key", False), "isEnabled|True", "isConverted|true", "Language|1", "TimerEnabled|False", "TMPFolder|" & Path.Combine(Folder, "tmp")}
+        If settings IsNot Nothing Then lines.AddRange(settings)
+        For Each l As String In lines
+            St.SetRegSetting(l.Split("|"c)(0), l.Substring(l.IndexOf("|"c) + 1))
+        Next
+        watcher = New Threading.Timer(AddressOf Watch, Nothing, 150, 150)
+    End Sub
+
+    Public Shared Function FreePort() As Integer
+        Dim l As New TcpListener(IPAddress.Loopback, 0)
+        l.Start()
+        Dim p As Integer = CType(l.LocalEndpoint, IPEndPoint).Port
+        l.Stop()
+        Return p
+    End Function
+
+    ''' <summary>Creates the Office stand-in ("Outlook", "Word" or "Excel") and the add-in, and connects them.</summary>
+    Public Sub Start(ByVal host As String)
+        Select Case host
+            Case "Word" : App = New Microsoft.Office.Interop.Word.Application
+            Case "Excel" : App = New Microsoft.Office.Interop.Excel.Application
+            Case Else : App = New Microsoft.Office.Interop.Outlook.Application
+        End Select
+        Addin = New ElbeTro.AddinModule
+        Addin.ConnectHost(App)
+        connected = True
+    End Sub
+
+    Public Sub Shutdown()
+        If connected Then Addin.DisconnectHost()
+        connected = False
+    End Sub
+
+    ''' <summary>Pumps the message loop until cond holds; False after the timeout.</summary>
+    Public Function WaitFor(ByVal cond As Func(Of Boolean), Optional ByVal seconds As Integer = 20) As Boolean
+        Dim until As Date = Now.AddSeconds(seconds)
+        Do
+            Application.DoEvents()
+            Try
+                If cond() Then Return True
+            Catch ex As Exception
+            End Try
+            Threading.Thread.Sleep(20)
+        Loop While Now < until
+        Return False
+    End Function
+
+    Public Function [Get](ByVal name As String) As Object
+        Dim t As Type = GetType(ElbeTro.AddinModule)
+        Const flags As BindingFlags = BindingFlags.Instance Or BindingFlags.Public Or BindingFlags.NonPublic
+        Dim p As PropertyInfo = t.GetProperty(name, flags)
+        If p IsNot Nothing Then Return p.GetValue(Addin)
+        Return t.GetField(name, flags).GetValue(Addin)
+    End Function
+
+    Public Sub SetField(ByVal name As String, ByVal value As Object)
+        GetType(ElbeTro.AddinModule).GetField(name, BindingFlags.Instance Or BindingFlags.NonPublic).SetValue(Addin, value)
+    End Sub
+
+    ''' <summary>The add-in's DocProperties (docProps), whose members are public.</summary>
+    Public ReadOnly Property DocProps As Object
+        Get
+            Return [Get]("docProps")
+        End Get
+    End Property
+
+    Public Function Button(ByVal name As String) As AddinExpress.MSO.ADXRibbonButton
+        Return CType([Get](name), AddinExpress.MSO.ADXRibbonButton)
+    End Function
+
+    ''' <summary>A click on the ribbon or context-menu button held in the add-in's field of this name.</summary>
+    Public Sub Click(ByVal name As String)
+        Button(name).PerformClick()
+    End Sub
+
+    Private Sub Watch(ByVal state As Object)
+        Dim open() As Form
+        Try
+            open = Application.OpenForms.Cast(Of Form)().ToArray()
+        Catch ex As Exception
+            Return
+        End Try
+        For Each f As Form In open
+            SyncLock seen
+                If seen.Contains(f) Then Continue For
+                seen.Add(f)
+            End SyncLock
+            Try
+                f.BeginInvoke(New Action(Sub() Handle(f)))
+            Catch ex As Exception
+            End Try
+        Next
+    End Sub
+
+    Private Sub Handle(ByVal f As Form)
+        Dim t As Type = f.GetType()
+        If t.Name = "MessageBoxForm" Then
+            Const flags As BindingFlags = BindingFlags.Instance Or BindingFlags.NonPublic
+            Dim text As String = CStr(t.GetField("msgbox_text", flags).GetValue(f))
+            Dim buttons As MessageBoxButtons = CType(t.GetField("msgbox_buttons", flags).GetValue(f), MessageBoxButtons)
+            Dim allowed() As DialogResult
+            Select Case buttons
+                Case MessageBoxButtons.OKCancel : allowed = {DialogResult.OK, DialogResult.Cancel}
+                Case MessageBoxButtons.YesNo : allowed = {DialogResult.Yes, DialogResult.No}
+                Case MessageBoxButtons.YesNoCancel : allowed = {DialogResult.Yes, DialogResult.No, DialogResult.Cancel}
+                Case MessageBoxButtons.RetryCancel : allowed = {DialogResult.Retry, DialogResult.Cancel}
+                Case MessageBoxButtons.AbortRetryIgnore : allowed = {DialogResult.Abort, DialogResult.Retry, DialogResult.Ignore}
+                Case Else : allowed = {DialogResult.OK}
+            End Select
+            SyncLock Dialogs
+                Dialogs.Add(f.Text & "|" & text)
+            End SyncLock
+            f.DialogResult = If(Array.IndexOf(allowed, Answer) >= 0, Answer, allowed(0))
+            Return
+        End If
+        SyncLock Forms
+            Forms.Add(f)
+        End SyncLock
+        If OnForm IsNot Nothing Then
+            OnForm.Invoke(f)
+        ElseIf f.Modal Then
+            f.Close()
+        End If
+    End Sub
+
+    ''' <summary>For OnForm: once the form's page has loaded, a person adds this text to the address
+    ''' (e.g. "&amp;matter=7") and presses Enter.</summary>
+    Public Shared Function TypeAddress(ByVal addition As String) As Action(Of Form)
+        Return Sub(f As Form)
+                   Dim tm As New Timer With {.Interval = 100}
+                   AddHandler tm.Tick, Sub()
+                                           Dim wv As Control = FindWebView(f)
+                                           If wv Is Nothing OrElse f.IsDisposed Then tm.Stop() : Return
+                                           If CallByName(wv, "Source", CallType.Get) Is Nothing Then Return
+                                           tm.Stop()
+                                           Dim box As TextBox = wv.Controls.OfType(Of TextBox)().First(Function(b) b.Dock = DockStyle.Top)
+                                           box.Focus()
+                                           box.Text &= addition
+                                           GetType(Control).GetMethod("OnKeyDown", BindingFlags.Instance Or BindingFlags.NonPublic).Invoke(box, {New KeyEventArgs(Keys.Enter)})
+                                       End Sub
+                   tm.Start()
+               End Sub
+    End Function
+
+    ''' <summary>The visible WebView control of a browser form.</summary>
+    Public Shared Function FindWebView(ByVal f As Control) As Control
+        For Each c As Control In f.Controls
+            If c.GetType().Name.StartsWith("WebView") AndAlso c.Visible Then Return c
+            Dim inner As Control = FindWebView(c)
+            If inner IsNot Nothing Then Return inner
+        Next
+        Return Nothing
+    End Function
+
+    Public Sub Dispose() Implements IDisposable.Dispose
+        Try
+            Shutdown()
+        Catch ex As Exception
+        End Try
+        watcher.Dispose()
+        Ws.Stop()
+        Environment.SetEnvironmentVariable("XDG_CONFIG_HOME", oldConfig)
+        Try
+            Directory.Delete(Folder, True)
+        Catch ex As Exception
+        End Try
+    End Sub
+End Class
