@@ -10,6 +10,7 @@ Imports System.Reflection
 '''         h.Start("Outlook")                       ' "Word", "Excel": New stand-in app, New AddinModule, ConnectHost(app)
 '''         h.WaitFor(Function() h.Addin.PathTmpGet <> "")
 '''         h.OnForm = AddinHarness.TypeAddress("&matter=7")   ' a booking page: the person picks matter 7
+'''         Dim m = h.ReceiveMail("Offer")               ' Outlook: a mail in the Inbox, selected
 '''         h.Click("AdxRibbonButton24")             ' a ribbon button by its field name: OnClick
 '''         Assert.Contains("...", h.Dialogs(0))     ' "caption|text" of each message box answered
 '''     End Using                                    ' DisconnectHost when still connected, service stopped, folder removed
@@ -70,12 +71,31 @@ Public Class AddinHarness
         Select Case host
             Case "Word" : App = New Microsoft.Office.Interop.Word.Application
             Case "Excel" : App = New Microsoft.Office.Interop.Excel.Application
-            Case Else : App = New Microsoft.Office.Interop.Outlook.Application
+            Case Else
+                Dim ol As New Microsoft.Office.Interop.Outlook.Application
+                ol.Session.Accounts.Add(New Microsoft.Office.Interop.Outlook.Account With {.SmtpAddress = "testuser@example.test", .DisplayName = "Test User", .UserName = "testuser"})
+                ol.Session.Directory.Add(New Microsoft.Office.Interop.Outlook.ExchangeUser With {.PrimarySmtpAddress = "testuser@example.test", .Name = "Test User", .Address = "testuser@example.test"})
+                App = ol
         End Select
         Addin = New ElbeTro.AddinModule
         Addin.ConnectHost(App)
         connected = True
     End Sub
+
+    ''' <summary>Outlook: a mail from a client arrives in the Inbox and is selected in the explorer.</summary>
+    Public Function ReceiveMail(ByVal subject As String) As Microsoft.Office.Interop.Outlook.MailItem
+        Dim ol As Microsoft.Office.Interop.Outlook._Application = CType(App, Microsoft.Office.Interop.Outlook._Application)
+        Dim m As Microsoft.Office.Interop.Outlook.MailItem = CType(ol.CreateItem(Microsoft.Office.Interop.Outlook.OlItemType.olMailItem), Microsoft.Office.Interop.Outlook.MailItem)
+        m.Subject = subject
+        m.Body = "Text of " & subject
+        m.SenderEmailAddress = "client@example.test"
+        m.SenderName = "Client"
+        m.Recipients.Add("testuser@example.test")
+        m.Move(ol.Session.GetDefaultFolder(Microsoft.Office.Interop.Outlook.OlDefaultFolders.olFolderInbox))
+        ol.ActiveExplorer().Selection.Clear()
+        ol.ActiveExplorer().Selection.Add(m)
+        Return m
+    End Function
 
     Public Sub Shutdown()
         If connected Then Addin.DisconnectHost()
