@@ -18,8 +18,8 @@ Imports System.Reflection
 ''' (h.Ws, h.Folder), points XDG_CONFIG_HOME (Mono's ApplicationData) at that folder and writes the
 ''' add-in's settings file with the add-in's own SetRegSetting/EncryptValue (user testuser, password
 ''' testpass, key test-key, isEnabled, Language 1, TMPFolder under the folder); extra "key|value" lines
-''' override. A watcher answers every message box the add-in opens with h.Answer (OK by default, or
-''' the box's first button when it has no such button), recording "caption|text" in h.Dialogs; every
+''' override. A watcher answers every message box the add-in opens with the next of h.Answers, else
+''' h.Answer (OK by default; the box's first button when it has no such button), recording "caption|text" in h.Dialogs; every
 ''' other new form goes to h.OnForm (on the form's thread), or when OnForm is Nothing a modal one is
 ''' closed. h.Get/h.SetField read and set the add-in's private fields and properties by name.
 ''' </summary>
@@ -34,6 +34,8 @@ Public Class AddinHarness
     Public ReadOnly Dialogs As New List(Of String)
     Public ReadOnly Forms As New List(Of Form)
     Public Property Answer As DialogResult = DialogResult.OK
+    ''' <summary>Answers for the next message boxes, in turn; Answer once it is empty.</summary>
+    Public ReadOnly Answers As New Queue(Of DialogResult)
     Public Property OnForm As Action(Of Form)
 
     Private ReadOnly oldConfig As String = Environment.GetEnvironmentVariable("XDG_CONFIG_HOME")
@@ -181,7 +183,11 @@ Public Class AddinHarness
             SyncLock Dialogs
                 Dialogs.Add(f.Text & "|" & text)
             End SyncLock
-            f.DialogResult = If(Array.IndexOf(allowed, Answer) >= 0, Answer, allowed(0))
+            Dim wanted As DialogResult = Answer
+            SyncLock Answers
+                If Answers.Count > 0 Then wanted = Answers.Dequeue()
+            End SyncLock
+            f.DialogResult = If(Array.IndexOf(allowed, wanted) >= 0, wanted, allowed(0))
             Return
         End If
         SyncLock Forms

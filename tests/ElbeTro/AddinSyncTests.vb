@@ -1,0 +1,128 @@
+Imports System.IO
+Imports Excel = Microsoft.Office.Interop.Excel
+Imports Word = Microsoft.Office.Interop.Word
+
+''' <summary>
+''' Job 5 of the add-in and the shutdown of job 1, driven as Office drives it (AddinHarness): a
+''' stored document kept in sync with the web service.
+''' </summary>
+<Collection("ElbeTro settings file")>
+Public Class AddinSyncTests
+
+    ''' <summary>Books the active workbook or document on matter 7; the stored path.</summary>
+    Private Shared Function Book(h As AddinHarness) As String
+        h.OnForm = AddinHarness.TypeAddress("&matter=7")
+        h.Click("AdxRibbonButton2")
+        h.OnForm = Nothing
+        Dim saved As String = CStr(h.DocProps.savePathValue)
+        Assert.StartsWith("BOOKED|", saved)
+        Return saved.Substring(7)
+    End Function
+
+    ''' <summary>The stored workbook as the web site hands it out: its title marked, its path in Comments.</summary>
+    Private Shared Function HandedOut(h As AddinHarness, stored As String) As String
+        Dim file_ As String = Path.Combine(h.Folder, "Budget.xlsx")
+        Dim wb As Excel.Workbook = New Excel.Application().Workbooks.Add()
+        wb.BuiltinDocumentProperties("Title") = "Budget_ElbeTro"
+        wb.BuiltinDocumentProperties("Comments") = stored
+        wb.SaveAs(file_)
+        Return file_
+    End Function
+
+    ''' <summary>The locks the web service holds on this path.</summary>
+    Private Shared Function Locks(h As AddinHarness, stored As String) As String()
+        Dim d As String = Path.Combine(h.Ws.StateFolder, "locks")
+        Return If(Directory.Exists(d), Directory.GetFiles(d).Select(Function(f) File.ReadAllText(f)).Where(Function(t) t.Contains("<Path>" & stored & "</Path>")).ToArray(), New String() {})
+    End Function
+
+    <Fact>
+    Public Sub WordSaveAndCloseUploadTheBookedDocument()
+        Using h As New AddinHarness()
+            h.Start("Word")
+            Dim word As Word.Application = CType(h.App, Word.Application)
+            word.Documents.Add().Content.Text = "First text"
+            Dim stored As String = Book(h)
+            word.ActiveDocument.Content.Text = "Second text"
+            word.ActiveDocument.Save()
+            Assert.Equal("Second text", New Word.Application().Documents.Open(stored).Content.Text)
+            word.ActiveDocument.Content.Text = "Third text"
+            h.Answer = DialogResult.Yes
+            word.ActiveDocument.Close()
+            Assert.Contains(h.Dialogs, Function(d) d.Contains("Save changes to GARRETEC?"))
+            Assert.Equal("Third text", New Word.Application().Documents.Open(stored).Content.Text)
+            Assert.Equal(0, word.Documents.Count)
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub ExcelOpenLocksSaveAndCloseUploadAndUnlock()
+        Using h As New AddinHarness()
+            h.Start("Excel")
+            Dim xl As Excel.Application = CType(h.App, Excel.Application)
+            xl.Workbooks.Add()
+            Dim stored As String = Book(h)
+            h.Answer = DialogResult.No
+            xl.ActiveWorkbook.Close()
+            Dim before As Date = File.GetLastWriteTime(stored)
+            xl.Workbooks.Open(HandedOut(h, stored))
+            Assert.Single(Locks(h, stored))
+            Assert.Equal("-1", CStr(h.DocProps.strDosIdValue))
+            Threading.Thread.Sleep(20)
+            xl.ActiveWorkbook.Save()
+            Assert.True(File.GetLastWriteTime(stored) > before)
+            h.Answer = DialogResult.Yes
+            xl.ActiveWorkbook.Close()
+            Assert.Contains(h.Dialogs, Function(d) d.Contains("Save changes to GARRETEC?"))
+            Assert.Empty(Locks(h, stored))
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub OpeningALockedWorkbookAsksAndShutdownCleansUp()
+        Using h As New AddinHarness()
+            h.Start("Excel")
+            Dim xl As Excel.Application = CType(h.App, Excel.Application)
+            xl.Workbooks.Add()
+            Dim stored As String = Book(h)
+            h.Answer = DialogResult.No
+            xl.ActiveWorkbook.Close()
+            h.Addin.SetLock(stored)
+            h.Dialogs.Clear()
+            h.Answer = DialogResult.No
+            xl.Workbooks.Open(HandedOut(h, stored))
+            Assert.Contains("Document already in use by: TU! Do you want to open a copy?", h.Dialogs(0))
+            Assert.Contains("Do you want to remove the exclusive lock", h.Dialogs(1))
+            Assert.Equal(0, xl.Workbooks.Count)
+            ' Opened again, the lock taken over: shutdown removes the lock and the temp files.
+            h.Answers.Enqueue(DialogResult.No)
+            h.Answers.Enqueue(DialogResult.Yes)
+            h.Dialogs.Clear()
+            xl.Workbooks.Open(HandedOut(h, stored))
+            Assert.Equal(2, h.Dialogs.Count)
+            Assert.Single(Locks(h, stored))
+            h.Shutdown()
+            Assert.Empty(Locks(h, stored))
+            Assert.False(Directory.Exists(Path.Combine(h.Folder, "tmp", "testuser")))
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub CloseDocumentButtonRemovesTheLockWithoutUpload()
+        Using h As New AddinHarness()
+            h.Start("Excel")
+            Dim xl As Excel.Application = CType(h.App, Excel.Application)
+            xl.Workbooks.Add()
+            Dim stored As String = Book(h)
+            h.Answer = DialogResult.No
+            xl.ActiveWorkbook.Close()
+            xl.Workbooks.Open(HandedOut(h, stored))
+            Assert.Single(Locks(h, stored))
+            h.Dialogs.Clear()
+            h.Answer = DialogResult.Yes
+            h.Click("AdxRibbonButton4")
+            Assert.Equal("Close document?|Weet u het zeker?", h.Dialogs(0))
+            Assert.Equal(0, xl.Workbooks.Count)
+            Assert.Empty(Locks(h, stored))
+        End Using
+    End Sub
+End Class
