@@ -341,7 +341,7 @@ Partial Public Class AddinModule
         Try
             If CBool(st.GetRegSetting("isEnabled", "")) Then
                 Try
-                    If GetUserPrimaryAddressByObject(item, 1) <> GetUserPrimaryAddressByClient() Then
+                    If GetUserPrimaryAddressByObject(item, 2) <> GetUserPrimaryAddressByClient() Then
                         boolIsNewItemOther = True
                     Else
                         boolIsNewItem = True

@@ -38,6 +38,7 @@ Public Class HostForm
                 Dim ol As New Outlook.Application
                 ol.Session.Accounts.Add(New Outlook.Account With {.SmtpAddress = address, .DisplayName = address, .UserName = address})
                 ol.Session.Directory.Add(New Outlook.ExchangeUser With {.PrimarySmtpAddress = address, .Name = address, .Address = address})
+                ol.Session.Folders(0).Name = address
                 ol.ActiveExplorer().CurrentFolder = ol.Session.GetDefaultFolder(Outlook.OlDefaultFolders.olFolderInbox)
                 app = ol
         End Select

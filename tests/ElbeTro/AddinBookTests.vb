@@ -1,22 +1,111 @@
 Imports System.IO
+Imports Excel = Microsoft.Office.Interop.Excel
 Imports Outlook = Microsoft.Office.Interop.Outlook
+Imports Word = Microsoft.Office.Interop.Word
 
 ''' <summary>
-''' Jobs 3 and 4 of the add-in, driven as Office drives it (AddinHarness): BookMe and StoreMe.
+''' Jobs 3, 4 and 6 of the add-in, driven as Office drives it (AddinHarness): BookMe, StoreMe and
+''' the mail shortcuts.
 ''' </summary>
 <Collection("ElbeTro settings file")>
 Public Class AddinBookTests
+
+    Private Shared Function Kept(h As AddinHarness, folder As String) As String()
+        Dim d As String = Path.Combine(h.Ws.StateFolder, folder)
+        Return If(Directory.Exists(d), Directory.GetFiles(d), New String() {})
+    End Function
+
+    Private Shared Function Record(h As AddinHarness, kind As String) As String
+        Return File.ReadAllText(Kept(h, kind).Single(Function(f) f.EndsWith(".xml")))
+    End Function
 
     <Fact>
     Public Sub BookMeMailTagsSubjectAndCategory()
         Using h As New AddinHarness()
             h.Start("Outlook")
             Dim m As Outlook.MailItem = h.ReceiveMail("Offer")
+            m.Categories = "Red"
             h.OnForm = AddinHarness.TypeAddress("&matter=7")
-            h.Click("AdxRibbonButton24")
+            h.Click("AdxRibbonButton2")
             Assert.Matches("^Offer #\d+#$", m.Subject)
-            Assert.Contains("CICERO BOOKED", m.Categories)
-            Assert.Single(Directory.GetFiles(Path.Combine(h.Ws.StateFolder, "matters", "7")))
+            Assert.Equal("CICERO BOOKED, Red", m.Categories)
+            Assert.Contains("<Matter>7</Matter>", Record(h, "CLIMail"))
+            Assert.Contains("Subject: Offer", File.ReadAllText(Kept(h, Path.Combine("matters", "7")).Single()))
+        End Using
+    End Sub
+
+    <Theory>
+    <InlineData("Outlook", "CLIMail")>
+    <InlineData("Word", "ElbeTro")>
+    <InlineData("Excel", "CLIExcel")>
+    Public Sub BookMeUploadIsUndoneWhenNothingWasBooked(host As String, kind As String)
+        Using h As New AddinHarness()
+            h.Start(host)
+            If host = "Outlook" Then h.ReceiveMail("Offer")
+            If host = "Word" Then CType(h.App, Word.Application).Documents.Add().Content.Text = "Letter"
+            If host = "Excel" Then CType(h.App, Excel.Application).Workbooks.Add()
+            h.Click("AdxRibbonButton2")
+            Assert.NotEmpty(h.Forms)
+            Assert.Contains(File.ReadAllLines(Path.Combine(h.Ws.StateFolder, "tasklog.txt")), Function(l) l.EndsWith(vbTab & "remove"))
+            Assert.Empty(Kept(h, kind))
+            Assert.Empty(Kept(h, "bookings"))
+        End Using
+    End Sub
+
+    <Theory>
+    <InlineData("Word", "ElbeTro", ".docx")>
+    <InlineData("Excel", "CLIExcel", ".xlsx")>
+    Public Sub BookMeDocumentUploadsAndKeepsTheBookedPath(host As String, kind As String, ext As String)
+        Using h As New AddinHarness()
+            h.Start(host)
+            If host = "Word" Then CType(h.App, Word.Application).Documents.Add().Content.Text = "Letter" Else CType(h.App, Excel.Application).Workbooks.Add()
+            h.OnForm = AddinHarness.TypeAddress("&matter=7")
+            h.Click("AdxRibbonButton2")
+            Dim stored As String = Kept(h, Path.Combine("matters", "7")).Single()
+            Assert.EndsWith(ext, stored)
+            Assert.Equal("BOOKED|" & stored, CStr(h.DocProps.savePathValue))
+            Assert.Contains("<Type>book</Type>", File.ReadAllText(Kept(h, "bookings").Single()))
+            If host = "Word" Then Assert.Equal("Letter", New Word.Application().Documents.Open(stored).Content.Text)
+        End Using
+    End Sub
+
+    <Theory>
+    <InlineData("Outlook", "AdxRibbonButton18")>
+    <InlineData("Word", "AdxRibbonButton18")>
+    <InlineData("Excel", "AdxRibbonButton18")>
+    Public Sub StoreMeStoresOnTheStorePage(host As String, button As String)
+        Using h As New AddinHarness()
+            h.Start(host)
+            If host = "Outlook" Then h.ReceiveMail("Offer")
+            If host = "Word" Then CType(h.App, Word.Application).Documents.Add().Content.Text = "Letter"
+            If host = "Excel" Then CType(h.App, Excel.Application).Workbooks.Add()
+            h.OnForm = AddinHarness.TypeAddress("&matter=8")
+            h.Click(button)
+            Assert.Contains("<Type>store</Type>", File.ReadAllText(Kept(h, "bookings").Single()))
+            Assert.Single(Kept(h, Path.Combine("matters", "8")))
+            If host <> "Outlook" Then Assert.NotEmpty(Kept(h, "locks"))
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub MailShortcutsCarryTheMatterTag()
+        Using h As New AddinHarness()
+            h.Start("Outlook")
+            Dim ol As Outlook.Application = CType(h.App, Outlook.Application)
+            Dim m As Outlook.MailItem = h.ReceiveMail("Offer")
+            h.OnForm = AddinHarness.TypeAddress("&matter=7")
+            h.Click("AdxRibbonButton3")
+            Dim tag As String = m.Subject.Substring(m.Subject.IndexOf("#"c))
+            Assert.Matches("^#\d+#$", tag)
+            h.OnForm = Nothing
+            For Each pair As String In {"AdxRibbonButton3|" & tag, "AdxRibbonButton6|RE: Offer " & tag, "AdxRibbonButton7|RE: Offer " & tag, "AdxRibbonButton8|FW: Offer " & tag}
+                Dim kv() As String = pair.Split("|"c)
+                If ol.ActiveInspector() IsNot Nothing Then ol.ActiveInspector().Close(Outlook.OlInspectorClose.olDiscard)
+                h.Click(kv(0))
+                Dim reply As Outlook.MailItem = CType(ol.ActiveInspector().CurrentItem, Outlook.MailItem)
+                Assert.Equal(kv(1), reply.Subject)
+                If kv(0) <> "AdxRibbonButton3" AndAlso kv(0) <> "AdxRibbonButton8" Then Assert.Equal("client@example.test", reply.To)
+            Next
         End Using
     End Sub
 End Class

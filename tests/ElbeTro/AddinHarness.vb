@@ -77,6 +77,7 @@ Public Class AddinHarness
                 Dim ol As New Microsoft.Office.Interop.Outlook.Application
                 ol.Session.Accounts.Add(New Microsoft.Office.Interop.Outlook.Account With {.SmtpAddress = "testuser@example.test", .DisplayName = "Test User", .UserName = "testuser"})
                 ol.Session.Directory.Add(New Microsoft.Office.Interop.Outlook.ExchangeUser With {.PrimarySmtpAddress = "testuser@example.test", .Name = "Test User", .Address = "testuser@example.test"})
+                ol.Session.Folders(0).Name = "testuser@example.test"
                 App = ol
         End Select
         Addin = New ElbeTro.AddinModule

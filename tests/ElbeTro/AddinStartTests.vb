@@ -60,3 +60,25 @@ Public Class AddinStartTests
         End Using
     End Sub
 End Class
+
+''' <summary>The Outlook start-up joins the task and calendar folders' events to the add-in's handlers.</summary>
+<Collection("ElbeTro settings file")>
+Public Class AddinOutlookStartupTests
+
+    <Theory>
+    <InlineData(Microsoft.Office.Interop.Outlook.OlItemType.olTaskItem)>
+    <InlineData(Microsoft.Office.Interop.Outlook.OlItemType.olAppointmentItem)>
+    Public Sub NewOwnItemIsNotedAndItsDeleteAsks(kind As Microsoft.Office.Interop.Outlook.OlItemType)
+        Using h As New AddinHarness()
+            h.Start("Outlook")
+            Dim item As Microsoft.Office.Interop.Outlook.OutlookItem = CType(CType(h.App, Microsoft.Office.Interop.Outlook.Application).CreateItem(kind), Microsoft.Office.Interop.Outlook.OutlookItem)
+            item.Subject = "Call the client"
+            item.Save()
+            Assert.True(CBool(h.Get("boolIsNewItem")))
+            Assert.False(CBool(h.Get("boolIsNewItemOther")))
+            h.Answer = DialogResult.Yes
+            item.Delete()
+            Assert.Equal({"Delete from CICERO?|Delete from CICERO", "ElbeTro|OK"}, h.Dialogs.ToArray())
+        End Using
+    End Sub
+End Class
