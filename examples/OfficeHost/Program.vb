@@ -162,6 +162,8 @@ Public Class HostForm
         m.SenderEmailAddress = "client" & counter & "@example.test"
         m.SenderName = "Client " & counter
         m.ReceivedTime = Now
+        m.Sent = True
+        m.SentOn = Now
         m.Recipients.Add(ol.Session.Accounts(0).SmtpAddress)
         m.Move(ol.Session.GetDefaultFolder(Outlook.OlDefaultFolders.olFolderInbox))
     End Sub

@@ -26,7 +26,7 @@ Public Class AddinBookTests
             Dim m As Outlook.MailItem = h.ReceiveMail("Offer")
             m.Categories = "Red"
             h.OnForm = AddinHarness.TypeAddress("&matter=7")
-            h.Click("AdxRibbonButton2")
+            h.Click("AdxRibbonButton24")
             Assert.Matches("^Offer #\d+#$", m.Subject)
             Assert.Equal("CICERO BOOKED, Red", m.Categories)
             Assert.Contains("<Matter>7</Matter>", Record(h, "CLIMail"))
@@ -35,16 +35,39 @@ Public Class AddinBookTests
     End Sub
 
     <Theory>
-    <InlineData("Outlook", "CLIMail")>
-    <InlineData("Word", "ElbeTro")>
-    <InlineData("Excel", "CLIExcel")>
-    Public Sub BookMeUploadIsUndoneWhenNothingWasBooked(host As String, kind As String)
+    <InlineData(True)>
+    <InlineData(False)>
+    Public Sub BookMeInAnOpenMailTagsItAndDropsItWhenUnsent(received As Boolean)
+        Using h As New AddinHarness()
+            h.Start("Outlook")
+            Dim m As Outlook.MailItem
+            If received Then
+                m = h.ReceiveMail("Offer")
+            Else
+                m = CType(CType(h.App, Outlook.Application).CreateItem(Outlook.OlItemType.olMailItem), Outlook.MailItem)
+                m.Subject = "Offer"
+                m.To = "client@example.test"
+            End If
+            m.Display()
+            h.OnForm = AddinHarness.TypeAddress("&matter=7")
+            h.Click("AdxRibbonButton2")
+            Assert.Matches("^Offer #\d+#$", m.Subject)
+            Assert.Equal(received, m.Parent IsNot Nothing)
+            Assert.Single(Kept(h, Path.Combine("matters", "7")))
+        End Using
+    End Sub
+
+    <Theory>
+    <InlineData("Outlook", "CLIMail", "AdxRibbonButton24")>
+    <InlineData("Word", "ElbeTro", "AdxRibbonButton2")>
+    <InlineData("Excel", "CLIExcel", "AdxRibbonButton2")>
+    Public Sub BookMeUploadIsUndoneWhenNothingWasBooked(host As String, kind As String, button As String)
         Using h As New AddinHarness()
             h.Start(host)
             If host = "Outlook" Then h.ReceiveMail("Offer")
             If host = "Word" Then CType(h.App, Word.Application).Documents.Add().Content.Text = "Letter"
             If host = "Excel" Then CType(h.App, Excel.Application).Workbooks.Add()
-            h.Click("AdxRibbonButton2")
+            h.Click(button)
             Assert.NotEmpty(h.Forms)
             Assert.Contains(File.ReadAllLines(Path.Combine(h.Ws.StateFolder, "tasklog.txt")), Function(l) l.EndsWith(vbTab & "remove"))
             Assert.Empty(Kept(h, kind))
@@ -70,7 +93,7 @@ Public Class AddinBookTests
     End Sub
 
     <Theory>
-    <InlineData("Outlook", "AdxRibbonButton18")>
+    <InlineData("Outlook", "AdxRibbonButton25")>
     <InlineData("Word", "AdxRibbonButton18")>
     <InlineData("Excel", "AdxRibbonButton18")>
     Public Sub StoreMeStoresOnTheStorePage(host As String, button As String)
@@ -94,17 +117,17 @@ Public Class AddinBookTests
             Dim ol As Outlook.Application = CType(h.App, Outlook.Application)
             Dim m As Outlook.MailItem = h.ReceiveMail("Offer")
             h.OnForm = AddinHarness.TypeAddress("&matter=7")
-            h.Click("AdxRibbonButton3")
+            h.Click("AdxRibbonButton19")
             Dim tag As String = m.Subject.Substring(m.Subject.IndexOf("#"c))
             Assert.Matches("^#\d+#$", tag)
             h.OnForm = Nothing
-            For Each pair As String In {"AdxRibbonButton3|" & tag, "AdxRibbonButton6|RE: Offer " & tag, "AdxRibbonButton7|RE: Offer " & tag, "AdxRibbonButton8|FW: Offer " & tag}
+            For Each pair As String In {"AdxRibbonButton19|" & tag, "AdxRibbonButton20|RE: Offer " & tag, "AdxRibbonButton21|RE: Offer " & tag, "AdxRibbonButton22|FW: Offer " & tag}
                 Dim kv() As String = pair.Split("|"c)
                 If ol.ActiveInspector() IsNot Nothing Then ol.ActiveInspector().Close(Outlook.OlInspectorClose.olDiscard)
                 h.Click(kv(0))
                 Dim reply As Outlook.MailItem = CType(ol.ActiveInspector().CurrentItem, Outlook.MailItem)
                 Assert.Equal(kv(1), reply.Subject)
-                If kv(0) <> "AdxRibbonButton3" AndAlso kv(0) <> "AdxRibbonButton8" Then Assert.Equal("client@example.test", reply.To)
+                If kv(0) = "AdxRibbonButton20" OrElse kv(0) = "AdxRibbonButton21" Then Assert.Equal("client@example.test", reply.To)
             Next
         End Using
     End Sub

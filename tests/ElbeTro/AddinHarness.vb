@@ -93,6 +93,9 @@ Public Class AddinHarness
         m.Body = "Text of " & subject
         m.SenderEmailAddress = "client@example.test"
         m.SenderName = "Client"
+        m.Sent = True
+        m.SentOn = Now
+        m.ReceivedTime = Now
         m.Recipients.Add("testuser@example.test")
         m.Move(ol.Session.GetDefaultFolder(Microsoft.Office.Interop.Outlook.OlDefaultFolders.olFolderInbox))
         ol.ActiveExplorer().Selection.Clear()
