@@ -31,6 +31,19 @@ Public Class AddinBookTests
             Assert.Equal("CICERO BOOKED, Red", m.Categories)
             Assert.Contains("<Matter>7</Matter>", Record(h, "CLIMail"))
             Assert.Contains("Subject: Offer", File.ReadAllText(Kept(h, Path.Combine("matters", "7")).Single()))
+            Assert.NotEmpty(Directory.GetFiles(Path.Combine(h.Folder, "tmp", "testuser"), "TMP*.MSG"))
+            h.Shutdown()
+            Assert.False(Directory.Exists(Path.Combine(h.Folder, "tmp", "testuser")))
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub BookMeWithoutASelectedMailSaysSo()
+        Using h As New AddinHarness()
+            h.Start("Outlook")
+            h.Click("AdxRibbonButton24")
+            Assert.Equal({"ElbeTro|No message found"}, h.Dialogs.ToArray())
+            Assert.Empty(h.Forms.OfType(Of ElbeTro.BrowserDMS)())
         End Using
     End Sub
 

@@ -125,4 +125,17 @@ Public Class AddinSyncTests
             Assert.Empty(Locks(h, stored))
         End Using
     End Sub
+
+    <Fact>
+    Public Sub SavingAWorkbookTheServiceDoesNotKnowShowsTheRefusal()
+        Using h As New AddinHarness()
+            h.Start("Excel")
+            Dim xl As Excel.Application = CType(h.App, Excel.Application)
+            Dim stored As String = "\\srv\docs\7\gone.xlsx"
+            xl.Workbooks.Open(HandedOut(h, stored))
+            Assert.Single(Locks(h, stored))
+            xl.ActiveWorkbook.Save()
+            Assert.Equal({"ElbeTro|NOK|Unknown document: " & stored}, h.Dialogs.ToArray())
+        End Using
+    End Sub
 End Class
