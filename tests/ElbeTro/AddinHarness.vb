@@ -7,21 +7,23 @@ Imports System.Reflection
 ''' Test harness: does Office's part for the add-in, against the web-service replacement in-process.
 ''' Use (in a class in the collection "ElbeTro settings file", which runs apart from other tests):
 '''     Using h As New AddinHarness()                ' or New AddinHarness({"AutoBookMe|True", ...})
-'''         h.Start("Outlook")                       ' "Word", "Excel": New stand-in app, New AddinModule, ConnectHost(app)
-'''         h.WaitFor(Function() h.Addin.PathTmpGet <> "")
+'''         h.Start("Outlook")                       ' or "Word", "Excel": stand-in app, New AddinModule, ConnectHost(app)
+'''         Dim m = h.ReceiveMail("Offer")           ' Outlook: a mail in the Inbox, selected in the explorer
 '''         h.OnForm = AddinHarness.TypeAddress("&matter=7")   ' a booking page: the person picks matter 7
-'''         Dim m = h.ReceiveMail("Offer")               ' Outlook: a mail in the Inbox, selected
-'''         h.Click("AdxRibbonButton24")             ' a ribbon button by its field name: OnClick
+'''         h.Click("AdxRibbonButton24")             ' the ribbon button in the add-in's field of that name: OnClick
 '''         Assert.Contains("...", h.Dialogs(0))     ' "caption|text" of each message box answered
-'''     End Using                                    ' DisconnectHost when still connected, service stopped, folder removed
-''' It starts WebService.WebServiceHost on a free 127.0.0.1 port with a state folder in a temp folder
+'''         h.Shutdown()                             ' DisconnectHost (AddinBeginShutdown)
+'''     End Using                                    ' shutdown when still connected, service stopped, folder removed
+''' It starts WebService.WebServiceHost on a free 127.0.0.1 port with a state folder under a temp folder
 ''' (h.Ws, h.Folder), points XDG_CONFIG_HOME (Mono's ApplicationData) at that folder and writes the
 ''' add-in's settings file with the add-in's own SetRegSetting/EncryptValue (user testuser, password
 ''' testpass, key test-key, isEnabled, Language 1, TMPFolder under the folder); extra "key|value" lines
-''' override. A watcher answers every message box the add-in opens with the next of h.Answers, else
-''' h.Answer (OK by default; the box's first button when it has no such button), recording "caption|text" in h.Dialogs; every
-''' other new form goes to h.OnForm (on the form's thread), or when OnForm is Nothing a modal one is
-''' closed. h.Get/h.SetField read and set the add-in's private fields and properties by name.
+''' override. Outlook gets an Exchange account testuser@example.test, whose store carries its address.
+''' A watcher answers every message box the add-in opens with the next of h.Answers, else h.Answer (OK
+''' by default; the box's first button when it has no such button), and records "caption|text" in
+''' h.Dialogs; every other new form is added to h.Forms and handed to h.OnForm (on the form's thread),
+''' or when OnForm is Nothing closed if modal. h.Get/h.SetField reach the add-in's private members by
+''' name, h.DocProps its document state, h.WaitFor pumps messages until a condition holds.
 ''' </summary>
 Public Class AddinHarness
     Implements IDisposable
@@ -39,7 +41,8 @@ Public Class AddinHarness
     Public Property OnForm As Action(Of Form)
 
     Private ReadOnly oldConfig As String = Environment.GetEnvironmentVariable("XDG_CONFIG_HOME")
-    Private ReadOnly watcher As Threading.Timer
+    Private ReadOnly watcher As Threading.Thread
+    Private disposed As Boolean = False
     Private ReadOnly seen As New HashSet(Of Form)
     Private connected As Boolean = False
 
@@ -57,7 +60,14 @@ Public Class AddinHarness
         For Each l As String In lines
             St.SetRegSetting(l.Split("|"c)(0), l.Substring(l.IndexOf("|"c) + 1))
         Next
-        watcher = New Threading.Timer(AddressOf Watch, Nothing, 150, 150)
+        ' A thread of its own (not the thread pool, which page loads can keep busy); it stops on Dispose.
+        watcher = New Threading.Thread(Sub()
+                                           Do Until disposed
+                                               Watch()
+                                               Threading.Thread.Sleep(100)
+                                           Loop
+                                       End Sub) With {.IsBackground = True}
+        watcher.Start()
     End Sub
 
     Public Shared Function FreePort() As Integer
@@ -150,7 +160,7 @@ Public Class AddinHarness
         Button(name).PerformClick()
     End Sub
 
-    Private Sub Watch(ByVal state As Object)
+    Private Sub Watch()
         Dim open() As Form
         Try
             open = Application.OpenForms.Cast(Of Form)().ToArray()
@@ -158,6 +168,7 @@ Public Class AddinHarness
             Return
         End Try
         For Each f As Form In open
+            If Not f.IsHandleCreated Then Continue For
             SyncLock seen
                 If seen.Contains(f) Then Continue For
                 seen.Add(f)
@@ -165,11 +176,15 @@ Public Class AddinHarness
             Try
                 f.BeginInvoke(New Action(Sub() Handle(f)))
             Catch ex As Exception
+                SyncLock seen
+                    seen.Remove(f)
+                End SyncLock
             End Try
         Next
     End Sub
 
     Private Sub Handle(ByVal f As Form)
+        If disposed Then Return
         Dim t As Type = f.GetType()
         If t.Name = "MessageBoxForm" Then
             Const flags As BindingFlags = BindingFlags.Instance Or BindingFlags.NonPublic
@@ -238,7 +253,8 @@ Public Class AddinHarness
             Shutdown()
         Catch ex As Exception
         End Try
-        watcher.Dispose()
+        disposed = True
+        watcher.Join(2000)
         Ws.Stop()
         Environment.SetEnvironmentVariable("XDG_CONFIG_HOME", oldConfig)
         Try
