@@ -270,6 +270,7 @@ Public Class standard
                 If key = "AutoBookMe" Or key = "AutoBookMeWord" Then Return True
                 If key = "AutoStoreMe" Or key = "AutoStoreMeWord" Then Return False
                 If key = "TimerEnabled" Or key = "ChangeNormalDotM" Then Return False
+                If key = "Language" Then Return 0
 
                 Return defaultValue
             End If

@@ -42,6 +42,21 @@ Public Class AddinStartTests
     End Sub
 
     <Fact>
+    Public Sub FirstStartWithoutOldSettingsTakesTheFirstLanguage()
+        Using h As New AddinHarness()
+            File.Delete(Path.Combine(h.Folder, "config", "ElbeTro_Settings.cic"))
+            ' What Init does first on a first start (no settings file, no old registry settings);
+            ' the temp folder is then pointed into the test's folder.
+            Call New ElbeTro.AddinModule().CreateCICSettingsFromReg()
+            Assert.Equal("0", h.St.GetRegSetting("Language"))
+            h.St.SetRegSetting("TMPFolder", Path.Combine(h.Folder, "tmp"))
+            h.Start("Word")
+            Assert.False(h.Button("AdxRibbonButton3").Visible)
+            Assert.Equal("Afzender toevoegen", h.Button("AdxRibbonButton27").Caption)
+        End Using
+    End Sub
+
+    <Fact>
     Public Sub SettingsDialogEnablesTheAddin()
         Using h As New AddinHarness({"isEnabled|False"})
             h.Start("Word")
