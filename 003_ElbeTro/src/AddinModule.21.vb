@@ -341,6 +341,7 @@ Partial Public Class AddinModule
         Try
             If CBool(st.GetRegSetting("isEnabled", "")) Then
                 Try
+                    ' Type 2: the item is a task (type 1 would cast it to an appointment and fail).
                     If GetUserPrimaryAddressByObject(item, 2) <> GetUserPrimaryAddressByClient() Then
                         boolIsNewItemOther = True
                     Else
