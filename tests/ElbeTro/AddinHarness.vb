@@ -22,8 +22,9 @@ Imports System.Reflection
 ''' A watcher answers every message box the add-in opens with the next of h.Answers, else h.Answer (OK
 ''' by default; the box's first button when it has no such button), and records "caption|text" in
 ''' h.Dialogs; every other new form is added to h.Forms and handed to h.OnForm (on the form's thread),
-''' or when OnForm is Nothing closed if modal. h.Get/h.SetField reach the add-in's private members by
-''' name, h.DocProps its document state, h.WaitFor pumps messages until a condition holds.
+''' or when OnForm is Nothing closed if modal; those still open are closed at the end. h.Get/h.SetField
+''' reach the add-in's private members by name, h.DocProps its document state, h.WaitFor pumps
+''' messages until a condition holds.
 ''' </summary>
 Public Class AddinHarness
     Implements IDisposable
@@ -59,6 +60,10 @@ Public Class AddinHarness
         If settings IsNot Nothing Then lines.AddRange(settings)
         For Each l As String In lines
             St.SetRegSetting(l.Split("|"c)(0), l.Substring(l.IndexOf("|"c) + 1))
+        Next
+        ' Forms left open by earlier tests are not this harness's.
+        For Each f As Form In Application.OpenForms
+            seen.Add(f)
         Next
         ' A thread of its own (not the thread pool, which page loads can keep busy); it stops on Dispose.
         watcher = New Threading.Thread(Sub()
@@ -255,6 +260,12 @@ Public Class AddinHarness
         End Try
         disposed = True
         watcher.Join(2000)
+        For Each f As Form In Forms.ToArray()
+            Try
+                If Not f.IsDisposed Then f.Close()
+            Catch ex As Exception
+            End Try
+        Next
         Ws.Stop()
         Environment.SetEnvironmentVariable("XDG_CONFIG_HOME", oldConfig)
         Try
