@@ -341,7 +341,8 @@ Partial Public Class AddinModule
         Try
             If CBool(st.GetRegSetting("isEnabled", "")) Then
                 Try
-                    If GetUserPrimaryAddressByObject(item, 1) <> GetUserPrimaryAddressByClient() Then
+                    ' Type 2: the item is a task (type 1 would cast it to an appointment and fail).
+                    If GetUserPrimaryAddressByObject(item, 2) <> GetUserPrimaryAddressByClient() Then
                         boolIsNewItemOther = True
                     Else
                         boolIsNewItem = True

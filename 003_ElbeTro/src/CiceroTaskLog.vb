@@ -43,7 +43,7 @@ Public Class CiceroTaskLog
 
             dbData = selriRia.getElbeTroTaskLog(st.DecryptValue(st.GetRegSetting("WebServiceKey", ""), False), st.GetRegSetting("Username", ""), st.GetRegSetting("Password", ""), taalnummer, 1)
 
-            DataGridView1.DataSource = dbData
+            DataGridView1.DataSource = dbData.Tables(0)
             DataGridView1.AutoResizeColumns(DataGridViewAutoSizeColumnsMode.AllCells)
 
         End If

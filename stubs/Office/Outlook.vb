@@ -506,8 +506,12 @@ Namespace Microsoft.Office.Interop.Outlook
 
         Protected MustOverride ReadOnly Property DefaultFolder As OlDefaultFolders
 
-        ''' <summary>Stores the item in its folder (the default folder of its kind the first time).</summary>
+        ''' <summary>Stores the item in its folder (the default folder of its kind the first time); as in
+        ''' Outlook, saving an item unchanged since its last save stores nothing and raises no event.</summary>
         Public Sub Save()
+            Dim now_ As String = State()
+            If EntryID <> "" AndAlso Parent IsNot Nothing AndAlso now_ = lastSaved Then Saved = True : Exit Sub
+            lastSaved = now_
             If EntryID = "" Then
                 lastId += 1
                 EntryID = "0000" & lastId.ToString("X8")
@@ -519,10 +523,28 @@ Namespace Microsoft.Office.Interop.Outlook
             Saved = True
         End Sub
 
+        Private lastSaved As String
+
+        ' The item's own values (strings, numbers, dates, enums) and its user properties and attachments.
+        Private Function State() As String
+            Dim sb As New StringBuilder
+            For Each p As System.Reflection.PropertyInfo In [GetType]().GetProperties()
+                If p.CanRead AndAlso p.GetIndexParameters().Length = 0 AndAlso p.Name <> "Saved" AndAlso p.Name <> "LastModificationTime" AndAlso
+                   (p.PropertyType.IsPrimitive OrElse p.PropertyType.IsEnum OrElse p.PropertyType Is GetType(String) OrElse p.PropertyType Is GetType(Date)) Then
+                    sb.Append(p.Name).Append("=").Append(Convert.ToString(p.GetValue(Me, Nothing))).Append(vbLf)
+                End If
+            Next
+            For Each u As UserProperty In UserProperties.List
+                sb.Append(u.Name).Append("=").Append(Convert.ToString(u.Value)).Append(vbLf)
+            Next
+            Return sb.Append(Attachments.Count).ToString()
+        End Function
+
         Public Function Move(DestFldr As MAPIFolder) As Object
             Dim f As MAPIFolder = TryCast(Parent, MAPIFolder)
             If f IsNot Nothing Then f.Take(Me)
             Parent = DestFldr
+            lastSaved = Nothing
             Save()
             Return Me
         End Function

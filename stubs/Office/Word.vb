@@ -570,10 +570,10 @@ Namespace Microsoft.Office.Interop.Word
         End Function
 
         ''' <summary>Find on a selection: the next match from the selection becomes the selection;
-        ''' "?" in the text matches any one character, as in Word.</summary>
+        ''' "^?" in the text matches any one character and "?" itself, as in Word without wildcards.</summary>
         Private Function SelectNext(what As String, cmp As StringComparison, forward As Boolean) As Boolean
             Dim t As String = sel.Range.Document.Content.Text
-            Dim pattern As String = "(?s)" & String.Join(".", what.Split("?"c).Select(Function(x) Global.System.Text.RegularExpressions.Regex.Escape(x)))
+            Dim pattern As String = "(?s)" & String.Join(".", what.Split({"^?"}, StringSplitOptions.None).Select(Function(x) Global.System.Text.RegularExpressions.Regex.Escape(x)))
             Dim opts As Global.System.Text.RegularExpressions.RegexOptions = If(cmp = StringComparison.Ordinal, Global.System.Text.RegularExpressions.RegexOptions.None, Global.System.Text.RegularExpressions.RegexOptions.IgnoreCase)
             Dim m As Global.System.Text.RegularExpressions.Match = Nothing
             If forward Then
