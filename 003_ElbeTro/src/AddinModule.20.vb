@@ -308,7 +308,7 @@ Partial Public Class AddinModule
                             Dim entriTimePoint As Decimal
                             objectId = CInt(res.Split("|")(1))
                             descriptionId = CInt(res.Split("|")(2))
-                            entriTimePoint = CDec(res.Split("|")(3))
+                            entriTimePoint = Decimal.Parse(res.Split("|")(3), System.Globalization.CultureInfo.InvariantCulture)
                             Dim dateCICERO As DateTime = DateTime.MinValue
                             Dim dateCICEROTo As DateTime = DateTime.MinValue
                             Dim dateEnd As DateTime = DateTime.MinValue

@@ -263,7 +263,8 @@ Partial Public Class AddinModule
                             Try
                                 Dim intDosId As Integer = sDosString.Split("|"c)(1)
                                 Dim intFasId As Integer = sDosString.Split("|"c)(2)
-                                Dim decRowNum As Decimal = Replace(sDosString.Split("|"c)(3), ",", ".")
+                                ' The hours come as "1.30" (a comma made a dot), so they are read with the invariant culture.
+                                Dim decRowNum As Decimal = Decimal.Parse(Replace(sDosString.Split("|"c)(3), ",", "."), System.Globalization.CultureInfo.InvariantCulture)
                                 Dim dtRowDate As Date = Nothing
                                 Dim dtFinalDate As Date = Nothing
                                 Dim dtRowStart As Date = Nothing
