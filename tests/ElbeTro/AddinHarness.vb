@@ -43,7 +43,6 @@ Public Class AddinHarness
 
     Public Sub New(Optional ByVal settings As String() = Nothing)
         Directory.CreateDirectory(Path.Combine(Folder, "config"))
-        Environment.SetEnvironmentVariable("XDG_CONFIG_HOME", Path.Combine(Folder, "config"))
         Dim state As String = Path.Combine(Folder, "ws")
         Directory.CreateDirectory(state)
         File.WriteAllLines(Path.Combine(state, "settings.txt"), {"WebServiceKey|test-key", "UserName|" & St.EncryptValue("testuser", False), "Password|testpass", "UserTag|TU", "Version|1.0.0.0", "ExchangeAddress|testuser@example.test"})
@@ -52,9 +51,15 @@ Public Class AddinHarness
         Dim lines As New List(Of String) From {"CICEROWebUrl|" & Ws.BaseUrl, "GARRETECWebUrl|" & Ws.BaseUrl, "Username|" & St.EncryptValue("testuser", False), "Password|testpass",
             "WebServiceKey|" & St.EncryptValue("test-key", False), "isEnabled|True", "isConverted|true", "Language|1", "TimerEnabled|False", "TMPFolder|" & Path.Combine(Folder, "tmp")}
         If settings IsNot Nothing Then lines.AddRange(settings)
+        ' Written whole (a later line of a key replaces the earlier one, as SetRegSetting does) before
+        ' XDG_CONFIG_HOME points at it: a thread left from an earlier test never meets a missing file
+        ' (which GetRegSetting would create empty) or a half-written one.
+        Dim byKey As New Dictionary(Of String, String)(StringComparer.OrdinalIgnoreCase)
         For Each l As String In lines
-            St.SetRegSetting(l.Split("|"c)(0), l.Substring(l.IndexOf("|"c) + 1))
+            byKey(l.Split("|"c)(0)) = l
         Next
+        File.WriteAllLines(Path.Combine(Folder, "config", "ElbeTro_Settings.cic"), byKey.Values)
+        Environment.SetEnvironmentVariable("XDG_CONFIG_HOME", Path.Combine(Folder, "config"))
         watcher = New Threading.Timer(AddressOf Watch, Nothing, 150, 150)
     End Sub
 

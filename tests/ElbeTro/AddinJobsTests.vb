@@ -236,7 +236,7 @@ Public Class AddinJobsTests
             ap.Save()
             ap.Location = "Room 1"
             ap.Save()
-            Threading.Thread.Sleep(1000)
+            Assert.True(h.WaitFor(Function() Not CBool(h.Get("boolIsNewItemOther"))))
             Assert.Empty(Records(h, "agenda"))
             ap.Location = "Room 2"
             ap.Body = "Join: https://teams.microsoft.com/l/meetup-join/abc"
@@ -251,7 +251,8 @@ Public Class AddinJobsTests
             task.Save()
             task.Status = Outlook.OlTaskStatus.olTaskInProgress
             task.Save()
-            Threading.Thread.Sleep(1000)
+            Assert.True(h.WaitFor(Function() Not CBool(h.Get("boolIsNewItemOther"))))
+            Assert.Single(Records(h, "agenda"))
             task.Importance = Outlook.OlImportance.olImportanceHigh
             task.Save()
             Assert.True(h.WaitFor(Function() Records(h, "agenda").Count = 2))
@@ -267,32 +268,30 @@ Public Class AddinJobsTests
         End Using
     End Sub
 
-    ' The agenda's answer gives hours as "1.30"; read in a Dutch culture it must stay 1 h 30.
+    ' The agenda's answer gives hours as "1.30"; the change handler (the item-change thread's work, run
+    ' here on a thread with a Dutch culture) must keep 1 h 30.
     <Fact>
     Public Sub AgendaAnswerKeepsTheDurationInADutchCulture()
-        Dim old As Globalization.CultureInfo = Globalization.CultureInfo.DefaultThreadCurrentCulture
-        Globalization.CultureInfo.DefaultThreadCurrentCulture = New Globalization.CultureInfo("nl-BE")
-        Try
-            Using h As New AddinHarness()
-                h.Start("Outlook")
-                Dim ol As Outlook.Application = CType(h.App, Outlook.Application)
-                Dim ap As Outlook.AppointmentItem = CType(ol.CreateItem(Outlook.OlItemType.olAppointmentItem), Outlook.AppointmentItem)
-                ap.Start = #1/5/2027 10:00:00 AM#
-                ap.End = #1/5/2027 11:30:00 AM#
-                ap.Save()
-                ap.Location = "Room 1"
-                ap.Save()
-                Threading.Thread.Sleep(500)
-                ap.Location = "Room 2"
-                ap.Save()
-                Assert.True(h.WaitFor(Function() Records(h, "agenda").Count = 1))
-                Threading.Thread.Sleep(1000)
-                Assert.Equal(#1/5/2027 11:30:00 AM#, ap.End)
-                Assert.Equal("2027-01-05T11:30:00", Records(h, "agenda").Single()("End"))
-            End Using
-        Finally
-            Globalization.CultureInfo.DefaultThreadCurrentCulture = old
-        End Try
+        Using h As New AddinHarness()
+            h.Start("Outlook")
+            Dim ol As Outlook.Application = CType(h.App, Outlook.Application)
+            Dim ap As Outlook.AppointmentItem = CType(ol.CreateItem(Outlook.OlItemType.olAppointmentItem), Outlook.AppointmentItem)
+            ap.Start = #1/5/2027 10:00:00 AM#
+            ap.End = #1/5/2027 11:30:00 AM#
+            ap.Save()
+            ap.Location = "Room 1"
+            ap.Save()
+            Assert.True(h.WaitFor(Function() Not CBool(h.Get("boolIsNewItemOther"))))
+            Dim old As Globalization.CultureInfo = Threading.Thread.CurrentThread.CurrentCulture
+            Threading.Thread.CurrentThread.CurrentCulture = New Globalization.CultureInfo("nl-BE")
+            Try
+                h.Addin.DoAppointmentItems_Itemchange(ap)
+            Finally
+                Threading.Thread.CurrentThread.CurrentCulture = old
+            End Try
+            Assert.Equal(#1/5/2027 11:30:00 AM#, ap.End)
+            Assert.Equal("2027-01-05T11:30:00", Records(h, "agenda").Single()("End"))
+        End Using
     End Sub
 
     ' Job 13: Appointment (Joblogger) from the calendar's context menu opens the appointment page
