@@ -38,6 +38,7 @@ Public Class HostForm
                 Dim ol As New Outlook.Application
                 ol.Session.Accounts.Add(New Outlook.Account With {.SmtpAddress = address, .DisplayName = address, .UserName = address})
                 ol.Session.Directory.Add(New Outlook.ExchangeUser With {.PrimarySmtpAddress = address, .Name = address, .Address = address})
+                ol.Session.Folders(0).Name = address
                 ol.ActiveExplorer().CurrentFolder = ol.Session.GetDefaultFolder(Outlook.OlDefaultFolders.olFolderInbox)
                 app = ol
         End Select
@@ -161,6 +162,8 @@ Public Class HostForm
         m.SenderEmailAddress = "client" & counter & "@example.test"
         m.SenderName = "Client " & counter
         m.ReceivedTime = Now
+        m.Sent = True
+        m.SentOn = Now
         m.Recipients.Add(ol.Session.Accounts(0).SmtpAddress)
         m.Move(ol.Session.GetDefaultFolder(Outlook.OlDefaultFolders.olFolderInbox))
     End Sub

@@ -32,6 +32,12 @@ Public Class AddinJobsTests
         Return list
     End Function
 
+    ''' <summary>The add-in holds no "new item" flag (set on adding a task or appointment, cleared by the
+    ''' change it suppresses).</summary>
+    Private Shared Function NoNewItemPending(h As AddinHarness) As Boolean
+        Return Not CBool(h.Get("boolIsNewItemOther")) AndAlso Not CBool(h.Get("boolIsNewItem"))
+    End Function
+
     ''' <summary>For OnForm: on a page the add-in opens (a modal form; the DMS pane is not one) the
     ''' person adds this to the address.</summary>
     Private Shared Function Chooses(addition As String) As Action(Of Form)
@@ -236,7 +242,7 @@ Public Class AddinJobsTests
             ap.Save()
             ap.Location = "Room 1"
             ap.Save()
-            Assert.True(h.WaitFor(Function() Not CBool(h.Get("boolIsNewItemOther"))))
+            Assert.True(h.WaitFor(Function() NoNewItemPending(h)))
             Assert.Empty(Records(h, "agenda"))
             ap.Location = "Room 2"
             ap.Body = "Join: https://teams.microsoft.com/l/meetup-join/abc"
@@ -251,7 +257,7 @@ Public Class AddinJobsTests
             task.Save()
             task.Status = Outlook.OlTaskStatus.olTaskInProgress
             task.Save()
-            Assert.True(h.WaitFor(Function() Not CBool(h.Get("boolIsNewItemOther"))))
+            Assert.True(h.WaitFor(Function() NoNewItemPending(h)))
             Assert.Single(Records(h, "agenda"))
             task.Importance = Outlook.OlImportance.olImportanceHigh
             task.Save()
@@ -281,7 +287,7 @@ Public Class AddinJobsTests
             ap.Save()
             ap.Location = "Room 1"
             ap.Save()
-            Assert.True(h.WaitFor(Function() Not CBool(h.Get("boolIsNewItemOther"))))
+            Assert.True(h.WaitFor(Function() NoNewItemPending(h)))
             Dim old As Globalization.CultureInfo = Threading.Thread.CurrentThread.CurrentCulture
             Threading.Thread.CurrentThread.CurrentCulture = New Globalization.CultureInfo("nl-BE")
             Try
