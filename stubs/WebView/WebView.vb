@@ -53,15 +53,17 @@ Namespace Microsoft.Toolkit.Forms.UI.Controls
             Navigate(New Uri(source))
         End Sub
 
-        ''' <summary>Starts loading; before the control has a window the load waits for it.</summary>
+        ''' <summary>Starts loading; before the control and its boxes have windows the load waits for them
+        ''' (Mono pumps messages while it maps each child window, so a load started at the control's own
+        ''' handle could fill a box that is being created).</summary>
         Public Sub Navigate(source As Uri)
             address.Text = source.AbsoluteUri
             pending = source
-            If IsHandleCreated Then StartPending()
+            If Created Then StartPending()
         End Sub
 
-        Protected Overrides Sub OnHandleCreated(e As EventArgs)
-            MyBase.OnHandleCreated(e)
+        Protected Overrides Sub OnCreateControl()
+            MyBase.OnCreateControl()
             If pending IsNot Nothing Then StartPending()
         End Sub
 
