@@ -27,10 +27,14 @@ INSERT INTO web_settings (wsId, wsName, wsConfigName, wsUserSpecific, wsOrder) V
 INSERT INTO web_settings (wsId, wsName, wsConfigName, wsUserSpecific, wsOrder) VALUES (4, 'customCultureDecimalSeparator', 'customCultureDecimalSeparator', 0, 4);
 INSERT INTO web_settings (wsId, wsName, wsConfigName, wsUserSpecific, wsOrder) VALUES (5, 'customCultureGroupSeparator', 'customCultureGroupSeparator', 0, 5);
 INSERT INTO web_settings (wsId, wsName, wsConfigName, wsUserSpecific, wsOrder) VALUES (6, 'customCultureCurrencySymbol', 'customCultureCurrencySymbol', 0, 6);
+INSERT INTO web_settings (wsId, wsName, wsConfigName, wsUserSpecific, wsOrder) VALUES (7, 'customCultureDecimalSeparatorCICData', 'customCultureDecimalSeparatorCICData', 0, 7);
+INSERT INTO web_settings (wsId, wsName, wsConfigName, wsUserSpecific, wsOrder) VALUES (8, 'customCultureGroupSeparatorCICData', 'customCultureGroupSeparatorCICData', 0, 8);
 INSERT INTO web_user_settings (wsId, userId, value) VALUES (3, 1, 'true');
 INSERT INTO web_user_settings (wsId, userId, value) VALUES (4, 1, ',');
 INSERT INTO web_user_settings (wsId, userId, value) VALUES (5, 1, '.');
 INSERT INTO web_user_settings (wsId, userId, value) VALUES (6, 1, 'EUR');
+INSERT INTO web_user_settings (wsId, userId, value) VALUES (7, 1, ',');
+INSERT INTO web_user_settings (wsId, userId, value) VALUES (8, 1, '.');
 
 -- ============================================================================================
 -- Jobs 1-7 (start-up, table rows, agenda, currency, bank, payment reference/VAT, invoice lookups)

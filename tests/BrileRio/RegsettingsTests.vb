@@ -75,6 +75,13 @@ Public Class RegsettingsTests
     End Sub
 
     <Fact>
+    Public Sub NbFormatPutsBackTheSeparatorsOfTheSettings()
+        ' With the database the custom-culture settings are read when first formatting.
+        SqlServerFixture.Start()
+        Assert.Equal("1.234,5", qq.NbFormat(1234.5D))
+    End Sub
+
+    <Fact>
     Public Sub SqlLiterals()
         Assert.Equal("N'O''Brien'", qq.SqlStr("O'Brien"))
         Assert.Equal("N'abc'", qq.SqlStr("N'abc'"))                   ' already a literal
