@@ -24,7 +24,7 @@ Public Class Agenda
     ''' The minutes become the two fraction digits: 135 gives 2.15, meaning 2 hours 15 minutes.
     ''' </summary>
     Public Function MinutesToHoursMinutes(wMinutes As Integer) As Decimal
-        Return (CStr((wMinutes - (wMinutes Mod 60)) / 60) & "." & Right("00" & CStr(wMinutes Mod 60), 2))
+        Return Decimal.Parse(CStr((wMinutes - (wMinutes Mod 60)) / 60) & "." & Right("00" & CStr(wMinutes Mod 60), 2), CultureInfo.InvariantCulture)
 
     End Function
     ''' <summary>
@@ -100,7 +100,7 @@ Public Class Agenda
             wyNumericI += (wyNumericD - wModulo) / 60
             wyNumericD = wModulo
         End If
-        Return (CStr(wyNumericI) & "." & Right("00" & CStr(wyNumericD), 2))
+        Return Decimal.Parse(CStr(wyNumericI) & "." & Right("00" & CStr(wyNumericD), 2), CultureInfo.InvariantCulture)
     End Function
 #End Region
 

@@ -121,6 +121,11 @@ Public Class JobsTests
     End Sub
 
     <Fact>
+    Public Sub Job3_MinutesToHoursMinutes()
+        Assert.Equal(2.15D, New Agenda().MinutesToHoursMinutes(135))
+    End Sub
+
+    <Fact>
     Public Sub Job4_CurrencyFromRates()
         Dim cur As New Lcur
         Assert.Equal(110D, cur.GetValuta(100D, 2, 3, 20260301))          ' EUR -> USD, last rate before
