@@ -641,7 +641,7 @@ Public Class Regsettings
         If wDtCnt = 8 = False Then Return False
 
         wDate = DateStringToDate(wDateString)
-        If TypeOf (wDate) Is Date = False Then Return False
+        If TypeOf (wDate) Is Date = False OrElse CDate(wDate) = DbDateMin Then Return False
 
         Dim wYear As Integer
         Dim wMonth As Integer

@@ -46,6 +46,12 @@ Public Class RegsettingsTests
     End Sub
 
     <Fact>
+    Public Sub DateStringIsValidRefusesNoDate()
+        Assert.True(qq.DateStringIsValid("14-12-2026"))
+        Assert.False(qq.DateStringIsValid("13/45/2026"))
+    End Sub
+
+    <Fact>
     Public Sub TimesTm()
         Assert.Equal(140509, qq.TimeToTm(New Date(2026, 1, 1, 14, 5, 9)))
         Assert.Equal(93000, qq.TimeToTm(9, 30))
