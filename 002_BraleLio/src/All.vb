@@ -684,7 +684,7 @@ End Function ' Function StaffBelongsToOffice
         End If
 
         Dim stream As System.IO.FileStream = File.Open(fileName, System.IO.FileMode.Open, FileAccess.Read, FileShare.ReadWrite)
-        Dim reader As System.IO.StreamReader = New StreamReader(stream, Encoding.Default)
+        Dim reader As System.IO.StreamReader = New StreamReader(stream, Encoding.GetEncoding(1252))
         Dim cont = reader.ReadToEnd()
         reader.Close()
         stream.Close()
@@ -704,7 +704,7 @@ End Function ' Function StaffBelongsToOffice
     End Function
     Sub FilePutContent(Wfylnam As String, Wtexbuf As String _
                        , Optional DoAppend As Boolean = False)
-        Dim sw As New StreamWriter(Wfylnam, DoAppend, Encoding.Default)
+        Dim sw As New StreamWriter(Wfylnam, DoAppend, Encoding.GetEncoding(1252))
         sw.Write(Wtexbuf)
         sw.Close()
     End Sub

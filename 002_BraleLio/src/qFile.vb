@@ -610,8 +610,8 @@ End Function
                                        FileAccess.Read, FileShare.ReadWrite)
 
       ' File.Open uses FileShare.ReadWrite, so the file can be read while another process has it
-      ' open for writing. Encoding.Default is the system ANSI code page, matching qFilePut.
-      Dim sr As StreamReader = New StreamReader(fs, System.Text.Encoding.Default)
+      ' open for writing. Code page 1252 is the Windows ANSI code page, matching qFilePut.
+      Dim sr As StreamReader = New StreamReader(fs, System.Text.Encoding.GetEncoding(1252))
       Dim Txt As String = sr.ReadToEnd
       sr.Close()
       fs.Close()
@@ -1007,7 +1007,7 @@ End Sub
   Public Sub qFilePut(ByVal Wfylnam As String, ByVal Wtexbuf As String)
 
     ' Append is False, so any existing content is replaced.
-    Dim sw As StreamWriter = New StreamWriter(Wfylnam, False, System.Text.Encoding.Default)
+    Dim sw As StreamWriter = New StreamWriter(Wfylnam, False, System.Text.Encoding.GetEncoding(1252))
     sw.Write(Wtexbuf)
     sw.Close()
   End Sub

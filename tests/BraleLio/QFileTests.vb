@@ -31,6 +31,18 @@ Public Class QFileTests
     End Sub
 
     <Fact>
+    Public Sub FilesAreWrittenInCodePage1252()
+        Dim name As String = NewTempDir() & "ansi.txt"
+        qFile.qFilePut(name, "Café Ongeacht")
+        Assert.Equal(13L, New FileInfo(name).Length)
+        Assert.Equal("Ongea", qFile.qFileGetPart(name, 6, 5))
+        Assert.Equal("Café Ongeacht", qFile.qFileGet(name))
+        Dim all As New All
+        all.FilePutContent(name, "")
+        Assert.Equal(0L, New FileInfo(name).Length)
+    End Sub
+
+    <Fact>
     Public Sub NameCompleteResolvesDriveAndDots()
         Assert.Equal("C:\A\C", qFile.qFileNameComplete("C:\A\B\..\C", "C:\X\"))
         Assert.Equal("C:\X\sub\f.txt", qFile.qFileNameComplete("sub\.\f.txt", "C:\X\"))
