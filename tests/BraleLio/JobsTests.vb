@@ -217,4 +217,11 @@ Public Class JobsTests
         Assert.Equal("FR", Qnuc.qPartyClient(dos)("parlantag"))           ' now from the party's own address
         Assert.Equal(1, Qnuc.qQesPartyAddress(anna, annaParty).Rows.Count)
     End Sub
+
+    <Fact>
+    Public Sub Job7_MissingPartyGivesThePlaceholderParty()
+        Dim dos As Integer = data.Id("tdossier", "dos_tag", "JOBS_D1")
+        Assert.Equal(0, CInt(Qnuc.qQesPar4Typ(dos, 90)("par_person")))
+        Assert.Equal(1, CInt(Qnuc.qQesPar4Add(dos, 999999)("par_id")))
+    End Sub
 End Class
