@@ -385,7 +385,7 @@ Partial Public Class docMerger
             If Not workingOnCapitals Then noFirstcapital = True
         End If
         Try
-            strCodeCick = Replace(strCodeCick, "{!lc=1}", "")
+            strCodeCick = Replace(Replace(strCodeCick, "{!lc=1}", ""), "{!lc=0}", "")
             Dim myCharacter = "^"
             ' Marked runs start with "^", so splitting on it gives one piece per run. Pieces
             ' without "[STARTREPLACE]" are skipped.

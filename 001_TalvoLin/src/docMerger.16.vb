@@ -80,10 +80,9 @@ Partial Public Class docMerger
                     If Len(curMonth) = 1 Then
                         curMonth = "0" & curMonth
                     End If
-                    ' The new text is built from the lowercased cell text, so text around the
-                    ' placeholder is written back in lower case. Example: 5 March 2024 gives
-                    ' "05/03/2024".
-                    Dim strDate As String = Replace(Replace(cell.ToString(SaveFormat.Text).ToLower, "{$date}", curDay & "/" & curMonth & "/" & DateAndTime.Year(Now())), vbCrLf, "")
+                    ' The placeholder is found in any case; text around it keeps its own.
+                    ' Example: 5 March 2024 gives "05/03/2024".
+                    Dim strDate As String = Replace(Replace(cell.ToString(SaveFormat.Text), "{$date}", curDay & "/" & curMonth & "/" & DateAndTime.Year(Now()), , , CompareMethod.Text), vbCrLf, "")
                     ' CR/LF is stripped from both the search text and the replacement so the two
                     ' line up.
                     stripCell(cell, doc1).Range.Replace(Replace(cell.ToString(SaveFormat.Text), vbCrLf, ""), strDate, getReplaceOptions)
@@ -452,7 +451,7 @@ Partial Public Class docMerger
 
                 ' When isForward is False, Direction keeps its default.
                 If isForward Then options.Direction = Aspose.Words.FindReplaceDirection.Forward
-                ' Replace all instances in this paragraph.
+                ' Replace the first instance in this paragraph.
                 ' This belongs here, NOT in the callback.
 
                 mParagraph.Range.Replace(New Regex(Regex.Escape(oldText)), newText, options)
@@ -467,6 +466,7 @@ Partial Public Class docMerger
             Implements Aspose.Words.Replacing.IReplacingCallback
             Private mText As String
             Private oText As String
+            Private mDone As Boolean
             Public Function getReplaceOptions() As FindReplaceOptions
                 Dim replaceOptions As New FindReplaceOptions
                 replaceOptions.MatchCase = False
@@ -478,9 +478,11 @@ Partial Public Class docMerger
                 mText = newText
                 oText = oldText
             End Sub
-            ' Each match, even one spread over several runs, gets the new text as it is (no "$"
-            ' substitutions).
+            ' The first match, even one spread over several runs, gets the new text as it is (no
+            ' "$" substitutions); the replace stops at the next, so each call replaces one.
             Public Function Replacing(ByVal args As ReplacingArgs) As ReplaceAction Implements IReplacingCallback.Replacing
+                If mDone Then Return ReplaceAction.Stop
+                mDone = True
                 args.Replacement = mText
                 Return ReplaceAction.Replace
             End Function

@@ -70,6 +70,7 @@ Partial Public Class docMerger
                     cicData = strCicDataOrgValue
                 End If
             Else
+                strPathCicData = pathCicData
                 If strCicDataOrgValue = "" Then
                     Dim fileStream As New FileStream(pathCicData, FileMode.Open, FileAccess.Read, FileShare.ReadWrite)
                     Using sreader = New StreamReader(fileStream)

@@ -30,10 +30,10 @@ Public Class DocMergerMergeTests
 
     ''' <summary>
     ''' The steps MergeDocuments takes after its licence check for one record and no merge
-    ''' target, in its order: prerequisites, fields, DoReplace, save and reload, clean-up visitors,
-    ''' marker removal, printer trays, hyperlinks, save.
+    ''' target, in its order: prerequisites, fields, DoReplace, save, per-record letters (given the
+    ''' template's copy), reload, clean-up visitors, marker removal, printer trays, hyperlinks, save.
     ''' </summary>
-    Friend Shared Sub MergeAsTheProgramDoes(m As docMerger, templatePath As String, dataPath As String, outPath As String)
+    Friend Shared Sub MergeAsTheProgramDoes(m As docMerger, templatePath As String, dataPath As String, outPath As String, Optional cloneMain As Document = Nothing)
         Dim current As String = m.GetCurrentCicData(File.ReadAllText(dataPath))
         SetCurrentCicData(m, current)
         Dim doc As Document = m.LoadAsposeDocument(templatePath, m.GetLoadOptions())
@@ -41,6 +41,14 @@ Public Class DocMergerMergeTests
         m.DoReplaceFields(doc, False)
         m.DoReplace(doc, current)
         doc.Save(outPath)
+        If cloneMain IsNot Nothing Then
+            ' Per-record letters: from "wll_rectop( '2' )" on, a filled copy of the template is appended.
+            PrivateField("docLoop").SetValue(m, m.LoadAsposeDocument(outPath, m.GetLoadOptions()))
+            PrivateField("globalRectopCounter").SetValue(m, 2)
+            PrivateField("workingOnTandem").SetValue(m, True)
+            m.AddMultipleSelectionToDocument(cloneMain, current, False, 0, outPath)
+            DirectCast(PrivateField("docLoop").GetValue(m), Document).Save(outPath)
+        End If
         doc = m.LoadAsposeDocument(outPath, m.GetLoadOptions())
         doc.Accept(New RemoveEmptyRow())
         doc.Accept(New RemoveEmptyRowConditional())
@@ -99,6 +107,55 @@ Public Class DocMergerMergeTests
 
         ' The data holds two letters: the second one's data stays out, the first one's record end stays in.
         Assert.Equal({"Dear Jan Peeters,", "Rec R-one", "Rec R-two", "Intro Rec R-one", "Rec R-two", "Row R-one", "Row R-two", "Visit our site now"}, BodyLines(outPath))
+    End Sub
+
+    <Fact>
+    Public Sub OneParagraphSeriesAndTwoBlocksInAParagraphFillEachMatchOnce()
+        Dim tpl = TempFile("template.docx"), dataPath = TempFile("data.txt"), outPath = TempFile("letter.docx")
+        Dim pos = String.Concat({"Pallet", "Box", "Crate"}.Select(Function(d, i) "POS." & (i + 1) & ".DESC : """ & d & """;" & vbCrLf & "POS." & (i + 1) & ".  : ""RecTag"";" & vbCrLf))
+        File.WriteAllText(dataPath, Data.Replace("FLD.2   : """"", "FLD.2   : ""0470 11""").Replace("wll_rectop( '1' );", pos & "wll_rectop( '1' );"))
+        MakeDocx(tpl, Nothing, P("Items: {ßfk,x,POS.*}{#DESC};{ß} end"), P("{Street <3>}{, Tel <2>}"), P("Bye {#Z.1.23}"))
+
+        MergeAsTheProgramDoes(New docMerger, tpl, dataPath, outPath)
+
+        Assert.Equal({"Items: Pallet; Box; Crate; end", "Street Kerkstraat 1, Tel 0470 11", "Bye Jan Peeters"}, BodyLines(outPath))
+    End Sub
+
+    <Fact>
+    Public Sub CapitalsMarkersAroundOneValueAreBothStripped()
+        Dim tpl = TempFile("template.docx"), dataPath = TempFile("data.txt"), outPath = TempFile("letter.docx")
+        File.WriteAllText(dataPath, Data.Replace("""PEETERS""", """VAN DAM"""))
+        MakeDocx(tpl, Nothing, P("{!lc=1}{#Z.1.24}{!lc=0}"))
+
+        MergeAsTheProgramDoes(New docMerger, tpl, dataPath, outPath)
+
+        Assert.Equal({"Van Dam"}, BodyLines(outPath))
+    End Sub
+
+    <Fact>
+    Public Sub PerRecordLettersOfADataFileFillTheirLoop()
+        Dim tpl = TempFile("template.docx"), dataPath = TempFile("data.txt"), outPath = TempFile("letter.docx")
+        File.WriteAllText(dataPath, Data)
+        MakeDocx(tpl, Nothing, P("Dear {#Z.1.23},"), P("{ßfi,x}"), P("Rec {#1}"), P("{ß}"))
+        Dim m As New docMerger
+        ' MergeDocuments given pathCicData keeps it for DoFor, behind its licence check.
+        PrivateField("strPathCicData").SetValue(m, dataPath)
+
+        MergeAsTheProgramDoes(m, tpl, dataPath, outPath, m.LoadAsposeDocument(tpl, m.GetLoadOptions()))
+
+        Dim letter = {"Dear Jan Peeters,", "Rec R-one", "Rec R-two"}
+        Assert.Equal(letter.Concat(letter), BodyLines(outPath))
+    End Sub
+
+    <Fact>
+    Public Sub DateInATableCellKeepsTheCasingOfTheCell()
+        Dim tpl = TempFile("template.docx"), dataPath = TempFile("data.txt"), outPath = TempFile("letter.docx")
+        File.WriteAllText(dataPath, Data)
+        MakeDocx(tpl, Nothing, Tbl({"Printed {$DATE} by ACME", "Name"}))
+
+        MergeAsTheProgramDoes(New docMerger, tpl, dataPath, outPath)
+
+        Assert.Equal({"Printed " & Now.ToString("dd\/MM\/yyyy") & " by ACME|Name"}, BodyLines(outPath))
     End Sub
 
     <Fact>

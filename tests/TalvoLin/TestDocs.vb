@@ -72,4 +72,9 @@ Friend Module TestDocs
         GetType(TalvoLin.docMerger).GetField("currentCicData", BindingFlags.NonPublic Or BindingFlags.Instance).SetValue(m, data)
     End Sub
 
+    ''' <summary>A private field of docMerger that MergeDocuments sets behind its licence check.</summary>
+    Function PrivateField(name As String) As FieldInfo
+        Return GetType(TalvoLin.docMerger).GetField(name, BindingFlags.NonPublic Or BindingFlags.Instance)
+    End Function
+
 End Module
