@@ -191,6 +191,16 @@ Partial Public Class AddinModule
         End Try
     End Sub
 
+    Private Sub AdxRibbonButton30_OnClick(ByVal sender As Object, ByVal control As AddinExpress.MSO.IRibbonControl, ByVal pressed As Boolean) Handles AdxRibbonButton30.OnClick
+        Try
+            Dim tl As New CiceroTaskLog()
+            tl.StartPosition = FormStartPosition.CenterScreen
+            tl.ShowDialog()
+            tl.Dispose()
+        Catch ex As Exception
+        End Try
+    End Sub
+
     Private Sub AdxRibbonButton2_OnClick(ByVal sender As Object, ByVal control As AddinExpress.MSO.IRibbonControl, ByVal pressed As Boolean) Handles AdxRibbonButton2.OnClick
         Try
             BookMe(False, False, True, False)

@@ -48,6 +48,7 @@ Partial Class AddinModule
         Me.AdxRibbonButton28 = New AddinExpress.MSO.ADXRibbonButton(Me.components)
         Me.AdxRibbonSeparator4 = New AddinExpress.MSO.ADXRibbonSeparator(Me.components)
         Me.AdxRibbonButton29 = New AddinExpress.MSO.ADXRibbonButton(Me.components)
+        Me.AdxRibbonButton30 = New AddinExpress.MSO.ADXRibbonButton(Me.components)
         '
         'adxOutlookEvents
         '
@@ -69,6 +70,7 @@ Partial Class AddinModule
         Me.AdxRibbonGroup1.Controls.Add(Me.AdxRibbonButton16)
         Me.AdxRibbonGroup1.Controls.Add(Me.AdxRibbonSeparator2)
         Me.AdxRibbonGroup1.Controls.Add(Me.AdxRibbonButton1)
+        Me.AdxRibbonGroup1.Controls.Add(Me.AdxRibbonButton30)
         Me.AdxRibbonGroup1.Controls.Add(Me.AdxRibbonButton4)
         Me.AdxRibbonGroup1.Id = "adxRibbonGroup_ec75e2c6006d4ae8a24798fc54ab4cf8"
         Me.AdxRibbonGroup1.ImageTransparentColor = System.Drawing.Color.Transparent
@@ -230,6 +232,16 @@ Partial Class AddinModule
         Me.AdxRibbonButton1.ImageTransparentColor = System.Drawing.Color.Transparent
         Me.AdxRibbonButton1.Ribbons = CType(1574403, AddinExpress.MSO.ADXRibbons)
         Me.AdxRibbonButton1.Size = AddinExpress.MSO.ADXRibbonXControlSize.ADXRibbonXControlSizeLarge
+        '
+        'AdxRibbonButton30
+        '
+        Me.AdxRibbonButton30.Caption = "Task log"
+        Me.AdxRibbonButton30.Id = "adxRibbonButton_5d0f3a9c2e7b4c1f8a6d4e2b9c7f1a03"
+        Me.AdxRibbonButton30.Image = 4
+        Me.AdxRibbonButton30.ImageList = Me.ImageList2
+        Me.AdxRibbonButton30.ImageTransparentColor = System.Drawing.Color.Transparent
+        Me.AdxRibbonButton30.Ribbons = CType(1574403, AddinExpress.MSO.ADXRibbons)
+        Me.AdxRibbonButton30.Size = AddinExpress.MSO.ADXRibbonXControlSize.ADXRibbonXControlSizeLarge
         '
         'AdxRibbonButton4
         '

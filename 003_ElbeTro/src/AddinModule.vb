@@ -60,6 +60,7 @@ Partial Public Class AddinModule
     Friend WithEvents AdxRibbonButton28 As AddinExpress.MSO.ADXRibbonButton
     Friend WithEvents AdxRibbonSeparator4 As AddinExpress.MSO.ADXRibbonSeparator
     Friend WithEvents AdxRibbonButton29 As AddinExpress.MSO.ADXRibbonButton
+    Friend WithEvents AdxRibbonButton30 As AddinExpress.MSO.ADXRibbonButton
 
 #Region "Outlook"
     ''' <summary>

@@ -354,4 +354,30 @@ Public Class AddinJobsTests
         End Using
     End Sub
 
+    ' Job 14: the Task log button beside Settings shows the task log form with what BookMe and
+    ' StoreMe did, newest first.
+    <Fact>
+    Public Sub TaskLogButtonShowsTheEntriesNewestFirst()
+        Using h As New AddinHarness()
+            h.Start("Word")
+            Dim wa As Word.Application = CType(h.App, Word.Application)
+            wa.Documents.Add().Content.Text = "Letter"
+            h.OnForm = AddinHarness.TypeAddress("&matter=7")
+            h.Click("AdxRibbonButton2")
+            wa.Documents.Add().Content.Text = "Memo"
+            h.OnForm = AddinHarness.TypeAddress("&matter=8")
+            h.Click("AdxRibbonButton18")
+            Dim rows As New List(Of String)
+            h.OnForm = Sub(f As Form)
+                           rows.AddRange(f.Controls.OfType(Of DataGridView).Single().Rows.Cast(Of DataGridViewRow).Where(Function(r) Not r.IsNewRow).Select(Function(r) String.Join("|", r.Cells.Cast(Of DataGridViewCell).Select(Function(c) Convert.ToString(c.Value)))))
+                           f.Close()
+                       End Sub
+            h.Click("AdxRibbonButton30")
+            Assert.IsType(Of ElbeTro.CiceroTaskLog)(h.Forms.Last())
+            Assert.Equal(2, rows.Count)
+            Assert.Matches("\|8\|[^|]+\.docx\|store$", rows(0))
+            Assert.Matches("\|7\|[^|]+\.docx\|book$", rows(1))
+        End Using
+    End Sub
+
 End Class
