@@ -645,4 +645,42 @@ Partial Public Class AddinModule
 
     End Sub
 
+    ''' <summary>
+    ''' Word twin of the two title branches of adxExcelEvents_WorkbookOpen: a document whose title
+    ''' holds "CICDocMerge|" without "_ElbeTro" starts a merge session for F9 (as DoFirstF9 does for
+    ''' a mail); a "_ElbeTro" document is enabled with the stored path from Comments, which it locks.
+    ''' </summary>
+    Private Sub adxWordEvents_DocumentOpen(ByVal sender As Object, ByVal hostObj As Object) Handles adxWordEvents.DocumentOpen
+        Try
+            If st.GetRegSetting("isEnabled", "") Then
+                Dim doc As MSWord.Document = CType(hostObj, MSWord.Document)
+                If VB.InStr(doc.BuiltInDocumentProperties("Title").Value, "CICDocMerge|") > 0 And VB.InStr(doc.BuiltInDocumentProperties("Title").Value, "_ElbeTro") = 0 Then
+                    docProps.hasMergeSessionValue = True
+                    docProps.startSelectIdValue = 0
+                    docProps.endSelectIdValue = 0
+                    docProps.selectedTextValue = Nothing
+                    docProps.isDocMergerDocValue = True
+                    docProps.canUseF9Value = True
+                ElseIf VB.InStr(doc.BuiltInDocumentProperties("Title").Value, "_ElbeTro") > 0 Then
+                    docProps.strDosIdValue = "-1"
+                    docProps.savePathValue = doc.BuiltInDocumentProperties("Comments").Value
+                    SetLock(docProps.savePathValue)
+                End If
+            End If
+        Catch ex As Exception
+
+        End Try
+
+    End Sub
+
+    Private Sub adxWordEvents_NewDocument(ByVal sender As Object, ByVal hostObj As Object) Handles adxWordEvents.NewDocument
+        Try
+            ' As adxExcelEvents_NewWorkbook: the time spent in a new document goes with its booking.
+            If CBool(st.GetRegSetting("isEnabled", "")) And CBool(st.GetRegSetting("TimerEnabled", "")) Then clTimerWord.Start()
+        Catch ex As Exception
+
+        End Try
+
+    End Sub
+
 End Class

@@ -133,11 +133,15 @@ Partial Public Class AddinModule
                                     End Try
                                 End If
 
+                                ' This Save raises this event again; the flag lets that nested call
+                                ' return, as around SaveAs above.
+                                skipCatchBeforeSave = True
                                 WordApp.ActiveDocument.Save()
+                                skipCatchBeforeSave = False
                                 ' Unless ChangeNormalDotM is set, the Normal template is marked
                                 ' saved so Word does not ask to save it. The document is also
                                 ' marked clean after the explicit Save.
-                                If Not st.GetRegSetting("ChangeNormalDotM") Then
+                                If Not CBool(st.GetRegSetting("ChangeNormalDotM")) Then
                                     WordApp.NormalTemplate.Saved = True
                                 End If
                                 WordApp.ActiveDocument.Saved = True

@@ -60,7 +60,11 @@ Partial Public Class AddinModule
 
       If Not IsNothing(theWindow) Then
         theText = theWindow.Document.Content.Text
-        Marshal.ReleaseComObject(theWindow)
+        Try
+          Marshal.ReleaseComObject(theWindow)
+        Catch ex3 As Exception
+
+        End Try
       End If
 
       Return theText
@@ -79,7 +83,11 @@ Partial Public Class AddinModule
 
       If Not IsNothing(theWindow) Then
         theText = theWindow.Document.Name
-        Marshal.ReleaseComObject(theWindow)
+        Try
+          Marshal.ReleaseComObject(theWindow)
+        Catch ex3 As Exception
+
+        End Try
       End If
 
       Return theText

@@ -32,6 +32,16 @@ Public Class AddinJobsTests
         Return list
     End Function
 
+    ''' <summary>A .docx with this text, title and comments, written by a Word of its own.</summary>
+    Private Shared Function WordFile(h As AddinHarness, name As String, text As String, title As String, Optional comments As String = "") As String
+        Dim d As Word.Document = New Word.Application().Documents.Add()
+        d.Content.Text = text
+        d.BuiltInDocumentProperties("Title").Value = title
+        d.BuiltInDocumentProperties("Comments").Value = comments
+        d.SaveAs(Path.Combine(h.Folder, name))
+        Return d.FullName
+    End Function
+
     ''' <summary>The add-in holds no "new item" flag (set on adding a task or appointment, cleared by the
     ''' change it suppresses).</summary>
     Private Shared Function NoNewItemPending(h As AddinHarness) As Boolean
@@ -147,19 +157,16 @@ Public Class AddinJobsTests
         End Using
     End Sub
 
-    ' Job 9 in Word: F9 selects the next field in a merge session; Shift+F9 distributes the synopsis
-    ' and stops at the document library's licence check, which refuses.
+    ' Job 9 in Word: a merged document (its title holds "CICDocMerge|") opened in Word starts a merge
+    ' session: F9 selects the next field, removes one left as it is and, with none left, drops the log
+    ' markers and ends the session; Shift+F9 distributes the synopsis and stops at the document
+    ' library's licence check, which refuses.
     <Fact>
     Public Sub WordF9SelectsFieldsAndShiftF9StopsAtTheLicence()
         Using h As New AddinHarness()
             h.Start("Word")
             Dim wa As Word.Application = CType(h.App, Word.Application)
-            Dim doc As Word.Document = wa.Documents.Add()
-            doc.Content.Text = "{$logstart}To {?name} in {?city}{$logstop}"
-            doc.SaveAs(Path.Combine(h.Folder, "letter.docx"))
-            ' The merge-session state that DoFirstF9 sets (no Word handler of the add-in sets it).
-            h.DocProps.canUseF9Value = True
-            h.DocProps.isDocMergerDocValue = True
+            Dim doc As Word.Document = wa.Documents.Open(WordFile(h, "letter.docx", "{$logstart}To {?name} in {?city}{$logstop}", "CICDocMerge|Letter"))
             h.Addin.RaiseKeyDown(120)
             Assert.Equal("{?name}", wa.Selection.Text)
             wa.Selection.TypeText("Jan")
@@ -170,6 +177,36 @@ Public Class AddinJobsTests
             Assert.Contains(h.Dialogs, Function(d) d.Contains("is refused"))
             Assert.False(h.DocProps.usedShiftF9Value)
             Assert.Empty(Directory.GetFiles(Path.Combine(h.Folder, "tmp"), "TMP*.DOCX", SearchOption.AllDirectories))
+
+            h.Addin.RaiseKeyDown(120)
+            Assert.Equal("To Jan in ", doc.Content.Text)
+            Assert.False(h.DocProps.hasMergeSessionValue)
+            Assert.False(h.DocProps.canUseF9Value)
+        End Using
+    End Sub
+
+    ' Word: a document handed out with "_ElbeTro" in its title and its stored path in Comments:
+    ' opening it locks that path, saving sends the update, closing removes the lock.
+    <Fact>
+    Public Sub WordElbeTroDocumentSendsItsUpdateAndHoldsTheLock()
+        Using h As New AddinHarness()
+            h.Start("Word")
+            Dim wa As Word.Application = CType(h.App, Word.Application)
+            wa.Documents.Add().Content.Text = "Letter"
+            h.OnForm = AddinHarness.TypeAddress("&matter=7")
+            h.Click("AdxRibbonButton2")
+            Dim stored As String = Records(h, "ElbeTro").Single()("StoredPath")
+            ' The booked document's close removes the lock BookMe took.
+            wa.ActiveDocument.Close()
+            Assert.DoesNotContain(Records(h, "locks"), Function(r) r("Path") = stored)
+            Dim doc As Word.Document = wa.Documents.Open(WordFile(h, "letter.docx", "Letter", "Letter_ElbeTro", stored))
+            Assert.Contains(Records(h, "locks"), Function(r) r("Path") = stored)
+            doc.Content.Text = "Letter, signed"
+            doc.Save()
+            Dim uploaded As String = Path.Combine(h.Folder, "ws", "ElbeTro", Records(h, "ElbeTro").Single()("Id") & ".bin")
+            Assert.Equal("Letter, signed", New Word.Application().Documents.Open(uploaded).Content.Text)
+            doc.Close()
+            Assert.DoesNotContain(Records(h, "locks"), Function(r) r("Path") = stored)
         End Using
     End Sub
 
@@ -225,6 +262,29 @@ Public Class AddinJobsTests
             h.OnForm = Chooses("&matter=7")
             h.Click("AdxRibbonButton2")
             Assert.Equal("1", Records(h, "bookings").Single()("Seconds"))
+        End Using
+    End Sub
+
+    ' Job 11 in Word: the time spent in a new document goes with its booking.
+    <Fact>
+    Public Sub TimeSpentInANewWordDocumentGoesWithTheBooking()
+        Using h As New AddinHarness({"TimerEnabled|True"})
+            h.Start("Word")
+            CType(h.App, Word.Application).Documents.Add().Content.Text = "Letter"
+            h.OnForm = Chooses("&matter=7")
+            h.Click("AdxRibbonButton2")
+            Assert.Equal("1", Records(h, "bookings").Single()("Seconds"))
+        End Using
+    End Sub
+
+    ' The Word functions for another program answer with the active document's text and name.
+    <Fact>
+    Public Sub WordFunctionsGiveTheActiveDocumentsTextAndName()
+        Using h As New AddinHarness()
+            h.Start("Word")
+            CType(h.App, Word.Application).Documents.Add().Content.Text = "Letter"
+            Assert.Equal("Letter", h.Addin.WordContentText())
+            Assert.Equal("Document1", h.Addin.WordDocumentName())
         End Using
     End Sub
 
