@@ -21,7 +21,7 @@ Partial Public Class WebServiceHost
             Case "removeElbeTro", "removeCLIExcel", "removeCLIMail"
                 Return RemoveItem(op.Substring(6), a.S("fileId"))
             Case "getElbeTroBookedOnMatter", "getElbeTroBookedOnMatterV2", "getCLIExcelBookedOnMatter", "getCLIExcelBookedOnMatterV2"
-                Return BookedOnMatter(op.Substring(3, op.IndexOf("BookedOnMatter") - 3), a.G("msgGUID"), op.EndsWith("V2"))
+                Return BookedOnMatter(op.Substring(3, op.IndexOf("BookedOnMatter") - 3), a.G("msgGUID"))
             Case "getCLIMailBookedOnMatter"
                 Dim b As Dictionary(Of String, String) = ReadRecord(Path.Combine(_state, "bookings", a.G("msgGUID") & ".xml"))
                 If b Is Nothing OrElse b("Kind") <> "CLIMail" Then Return "NOK|Not booked"
@@ -106,8 +106,8 @@ Partial Public Class WebServiceHost
         For Each r As Dictionary(Of String, String) In Records(kind)
             If key <> "" AndAlso (r("Id") = key OrElse String.Equals(r("StoredPath"), key, StringComparison.OrdinalIgnoreCase) OrElse mailTags.Contains(r("Id"))) Then
                 File.WriteAllBytes(Path.Combine(_state, kind, r("Id") & ".bin"), data)
-                If r("StoredPath") <> "" Then File.WriteAllBytes(r("StoredPath"), data)
-                Log(r("Matter"), Path.GetFileName(r("StoredPath")), "update")
+                If r("StoredPath") <> "" Then File.WriteAllBytes(LocalPath(r("StoredPath")), data)
+                Log(r("Matter"), Path.GetFileName(LocalPath(r("StoredPath"))), "update")
                 done += 1
             End If
         Next
@@ -124,12 +124,12 @@ Partial Public Class WebServiceHost
         Return "OK"
     End Function
 
-    ' V1: "OK|<stored path>"; V2: "OK|<matter>|<stored path>|<save path>".
-    Private Function BookedOnMatter(ByVal kind As String, ByVal guid As String, ByVal v2 As Boolean) As String
+    ' V1 and V2 alike: "OK_<stored path>", the form the add-in's comments give; V2 without the matter
+    ' and save path of a WebDAV server, so the add-in reads it as V1 (a local copy named as the stored file).
+    Private Function BookedOnMatter(ByVal kind As String, ByVal guid As String) As String
         Dim b As Dictionary(Of String, String) = ReadRecord(Path.Combine(_state, "bookings", guid & ".xml"))
         If b Is Nothing OrElse b("Kind") <> kind Then Return "NOK|Not booked"
-        Dim stored As String = b("Paths").Split("|"c)(0)
-        Return If(v2, "OK|" & b("Matter") & "|" & stored & "|" & stored, "OK|" & stored)
+        Return "OK_" & b("Paths").Split("|"c)(0)
     End Function
 
     ' One row (dos_id, save_path) for the stored item at docPath, matched on the path or its file name.
@@ -138,7 +138,7 @@ Partial Public Class WebServiceHost
         Dim name As String = If(docPath, "").Substring(If(docPath, "").LastIndexOfAny({"/"c, "\"c}) + 1)
         For Each kind As String In {"ElbeTro", "CLIExcel", "CLIMail"}
             For Each r As Dictionary(Of String, String) In Records(kind)
-                If r("StoredPath") <> "" AndAlso t.Rows.Count = 0 AndAlso (String.Equals(r("StoredPath"), docPath, StringComparison.OrdinalIgnoreCase) OrElse String.Equals(Path.GetFileName(r("StoredPath")), name, StringComparison.OrdinalIgnoreCase)) Then
+                If r("StoredPath") <> "" AndAlso t.Rows.Count = 0 AndAlso (String.Equals(r("StoredPath"), docPath, StringComparison.OrdinalIgnoreCase) OrElse String.Equals(Path.GetFileName(LocalPath(r("StoredPath"))), name, StringComparison.OrdinalIgnoreCase)) Then
                     t.Rows.Add(r("Matter"), r("StoredPath"))
                 End If
             Next
@@ -153,7 +153,7 @@ Partial Public Class WebServiceHost
     Private Function LockFiles(ByVal docPath As String) As String()
         Dim dir As String = Path.Combine(_state, "locks")
         If Not Directory.Exists(dir) Then Return New String() {}
-        Return Directory.GetFiles(dir, KeyName(If(docPath, "").ToLowerInvariant()) & "_*.xml")
+        Return Directory.GetFiles(dir, KeyName(If(LocalPath(docPath), "").ToLowerInvariant()) & "_*.xml")
     End Function
 
     ' A lock per path and user tag; a path locked by another tag stays theirs.
@@ -164,7 +164,7 @@ Partial Public Class WebServiceHost
             Dim l As Dictionary(Of String, String) = ReadRecord(f)
             If l("Tag") <> tag Then Return "NOK|Locked by " & l("Tag")
         Next
-        WriteRecord(StatePath("locks", KeyName(docPath.ToLowerInvariant()) & "_" & KeyName(tag) & ".xml"), New Dictionary(Of String, String) From {
+        WriteRecord(StatePath("locks", KeyName(LocalPath(docPath).ToLowerInvariant()) & "_" & KeyName(tag) & ".xml"), New Dictionary(Of String, String) From {
             {"Path", docPath}, {"Tag", tag}, {"Date", XmlConvert.ToString(Now, XmlDateTimeSerializationMode.Local)}})
         Return "OK"
     End Function

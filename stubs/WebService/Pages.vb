@@ -67,9 +67,9 @@ Partial Public Class WebServiceHost
             Dim stored As String = StatePath("matters", matter, id & Extension(kind))
             File.Copy(Path.Combine(_state, kind, id & ".bin"), stored, True)
             r("Matter") = matter
-            r("StoredPath") = stored
+            r("StoredPath") = ServerPath(matter, Path.GetFileName(stored))
             WriteRecord(recFile, r)
-            paths.Add(stored)
+            paths.Add(r("StoredPath"))
             Log(matter, Path.GetFileName(stored), action)
         Next
         Dim bookingFile As String = StatePath("bookings", g.ToString("D") & ".xml")

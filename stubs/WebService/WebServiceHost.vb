@@ -223,7 +223,10 @@ Public Class WebServiceHost
             "UserTag|TU",
             "# Answer of getElbeTroVersion and getCICExchangeAddress",
             "Version|1.0.0.0",
-            "ExchangeAddress|testuser@example.test"})
+            "ExchangeAddress|testuser@example.test",
+            "# The file server in the stored paths answered (\\<FileServer>\matters\<matter>\<file>); by",
+            "# default a name no ping reaches, so the add-in works on a local copy of a stored file",
+            "FileServer|fileserver.invalid"})
     End Sub
 
     Private Function Setting(ByVal key As String) As String
@@ -232,6 +235,18 @@ Public Class WebServiceHost
             If i > 0 AndAlso Not line.StartsWith("#") AndAlso line.Substring(0, i).Trim().ToLowerInvariant() = key.ToLowerInvariant() Then Return line.Substring(i + 1)
         Next
         Return ""
+    End Function
+
+    ' A stored file as the file server holds it: \\<FileServer>\matters\<matter>\<file> (fileserver.invalid
+    ' when settings.txt names none). LocalPath maps such a path, as the add-in sends it back, to matters/.
+    Private Function ServerPath(ByVal matter As String, ByVal fileName As String) As String
+        Return "\\" & If(Setting("FileServer") = "", "fileserver.invalid", Setting("FileServer")) & "\matters\" & matter & "\" & fileName
+    End Function
+
+    Private Function LocalPath(ByVal received As String) As String
+        Dim prefix As String = ServerPath("", "").TrimEnd("\"c) & "\"
+        If Not If(received, "").StartsWith(prefix, StringComparison.OrdinalIgnoreCase) Then Return received
+        Return Path.Combine(_state, "matters", received.Substring(prefix.Length).Replace("\"c, Path.DirectorySeparatorChar))
     End Function
 
     Private Function StatePath(ByVal ParamArray parts() As String) As String

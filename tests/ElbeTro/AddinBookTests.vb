@@ -99,7 +99,7 @@ Public Class AddinBookTests
             h.Click("AdxRibbonButton2")
             Dim stored As String = Kept(h, Path.Combine("matters", "7")).Single()
             Assert.EndsWith(ext, stored)
-            Assert.Equal("BOOKED|" & stored, CStr(h.DocProps.savePathValue))
+            Assert.Equal("BOOKED|\\fileserver.invalid\matters\7\" & Path.GetFileName(stored), CStr(h.DocProps.savePathValue))
             Assert.Contains("<Type>book</Type>", File.ReadAllText(Kept(h, "bookings").Single()))
             If host = "Word" Then Assert.Equal("Letter", New Word.Application().Documents.Open(stored).Content.Text)
         End Using

@@ -19,6 +19,11 @@ Public Class AddinSyncTests
         Return saved.Substring(7)
     End Function
 
+    ''' <summary>The file in the replacement's matters/ folder at a stored path (\\fileserver.invalid\matters\7\&lt;file&gt;).</summary>
+    Private Shared Function Kept(h As AddinHarness, stored As String) As String
+        Return Path.Combine(h.Ws.StateFolder, "matters", "7", stored.Substring(stored.LastIndexOf("\"c) + 1))
+    End Function
+
     ''' <summary>The stored workbook as the web site hands it out: its title marked, its path in Comments.</summary>
     Private Shared Function HandedOut(h As AddinHarness, stored As String) As String
         Dim file_ As String = Path.Combine(h.Folder, "Budget.xlsx")
@@ -44,12 +49,12 @@ Public Class AddinSyncTests
             Dim stored As String = Book(h)
             word.ActiveDocument.Content.Text = "Second text"
             word.ActiveDocument.Save()
-            Assert.Equal("Second text", New Word.Application().Documents.Open(stored).Content.Text)
+            Assert.Equal("Second text", New Word.Application().Documents.Open(Kept(h, stored)).Content.Text)
             word.ActiveDocument.Content.Text = "Third text"
             h.Answer = DialogResult.Yes
             word.ActiveDocument.Close()
             Assert.Contains(h.Dialogs, Function(d) d.Contains("Save changes to GARRETEC?"))
-            Assert.Equal("Third text", New Word.Application().Documents.Open(stored).Content.Text)
+            Assert.Equal("Third text", New Word.Application().Documents.Open(Kept(h, stored)).Content.Text)
             Assert.Equal(0, word.Documents.Count)
         End Using
     End Sub
@@ -63,13 +68,13 @@ Public Class AddinSyncTests
             Dim stored As String = Book(h)
             h.Answer = DialogResult.No
             xl.ActiveWorkbook.Close()
-            Dim before As Date = File.GetLastWriteTime(stored)
+            Dim before As Date = File.GetLastWriteTime(Kept(h, stored))
             xl.Workbooks.Open(HandedOut(h, stored))
             Assert.Single(Locks(h, stored))
             Assert.Equal("-1", CStr(h.DocProps.strDosIdValue))
             Threading.Thread.Sleep(20)
             xl.ActiveWorkbook.Save()
-            Assert.True(File.GetLastWriteTime(stored) > before)
+            Assert.True(File.GetLastWriteTime(Kept(h, stored)) > before)
             h.Answer = DialogResult.Yes
             xl.ActiveWorkbook.Close()
             Assert.Contains(h.Dialogs, Function(d) d.Contains("Save changes to GARRETEC?"))
@@ -122,6 +127,32 @@ Public Class AddinSyncTests
             h.Click("AdxRibbonButton4")
             Assert.Equal("Close document?|Weet u het zeker?", h.Dialogs(0))
             Assert.Equal(0, xl.Workbooks.Count)
+            Assert.Empty(Locks(h, stored))
+        End Using
+    End Sub
+
+    ' The replacement answers stored paths as the file server's UNC paths; its server name answers no
+    ' ping, so the add-in works on a local copy and locks and updates the stored path.
+    <Fact>
+    Public Sub WordStoreMeSaveAndCloseDocumentWorkOnTheServerPath()
+        Using h As New AddinHarness()
+            h.Start("Word")
+            Dim word As Word.Application = CType(h.App, Word.Application)
+            word.Documents.Add().Content.Text = "First text"
+            word.ActiveDocument.SaveAs(Path.Combine(h.Folder, "Letter.docx"))
+            h.OnForm = AddinHarness.TypeAddress("&matter=7")
+            h.Click("AdxRibbonButton18")
+            h.OnForm = Nothing
+            Dim stored As String = CStr(h.DocProps.savePathValue).Substring(7)
+            Assert.Matches("^\\\\fileserver\.invalid\\matters\\7\\\d+\.docx$", stored)
+            Assert.Equal(Path.Combine(h.Folder, "tmp", "testuser", Path.GetFileName(Kept(h, stored))), word.ActiveDocument.FullName)
+            Assert.Single(Locks(h, stored))
+            word.ActiveDocument.Content.Text = "Second text"
+            word.ActiveDocument.Save()
+            Assert.Equal("Second text", New Word.Application().Documents.Open(Kept(h, stored)).Content.Text)
+            h.Answer = DialogResult.Yes
+            h.Click("AdxRibbonButton4")
+            Assert.Equal(0, word.Documents.Count)
             Assert.Empty(Locks(h, stored))
         End Using
     End Sub
