@@ -1,6 +1,7 @@
 ' Stand-in for Excel's object model (Microsoft.Office.Interop.Excel), written for this project:
 ' an in-memory application with workbooks (name, built-in properties, ReadOnly, Saved) whose
-' SaveAs, SaveCopyAs and Save write a small real package file. Not Excel; no COM.
+' SaveAs, SaveCopyAs and Save write a small real package file (an opened one back with its sheets).
+' Not Excel; no COM.
 Imports System.IO
 Imports System.Xml.Linq
 Imports Microsoft.Office.Core
@@ -197,8 +198,8 @@ Namespace Microsoft.Office.Interop.Excel
             Return b
         End Function
 
-        ''' <summary>Opens a file written by SaveAs (its properties are read back); another file
-        ''' opens as an empty workbook under its name.</summary>
+        ''' <summary>Opens a package file (its properties are read back, its sheets kept for the saves);
+        ''' another file opens as an empty workbook under its name.</summary>
         Public Function Open(Filename As String, Optional UpdateLinks As Object = Nothing, Optional [ReadOnly] As Object = Nothing, Optional Format As Object = Nothing,
                              Optional Password As Object = Nothing, Optional WriteResPassword As Object = Nothing, Optional IgnoreReadOnlyRecommended As Object = Nothing,
                              Optional Origin As Object = Nothing, Optional Delimiter As Object = Nothing, Optional Editable As Object = Nothing, Optional Notify As Object = Nothing,
@@ -209,6 +210,7 @@ Namespace Microsoft.Office.Interop.Excel
             b.SetFullName(path)
             Try
                 PackageFile.Load(path, CType(b.BuiltinDocumentProperties, DocumentProperties))
+                b.Package = File.ReadAllBytes(path)
             Catch ex As InvalidDataException
             End Try
             b.ReadOnly = [ReadOnly] IsNot Nothing AndAlso CBool([ReadOnly])
@@ -291,7 +293,11 @@ Namespace Microsoft.Office.Interop.Excel
             Write(IO.Path.GetFullPath(CStr(Filename)))
         End Sub
 
+        ' The package an opened workbook was read from; saved back with new core properties.
+        Friend Package As Byte()
+
         Private Sub Write(path As String)
+            If Package IsNot Nothing Then PackageFile.SaveOver(path, Package, CType(BuiltinDocumentProperties, DocumentProperties)) : Exit Sub
             Dim ns As XNamespace = "http://schemas.openxmlformats.org/spreadsheetml/2006/main"
             Dim x As New XDocument(New XElement(ns + "workbook", New XElement(ns + "sheets")))
             PackageFile.Save(path, "xl/workbook.xml", "application/vnd.openxmlformats-officedocument.spreadsheetml.sheet.main+xml", x, CType(BuiltinDocumentProperties, DocumentProperties))

@@ -1,5 +1,6 @@
 ' Part of the Office stand-in (not Office): writes and reads the small Open XML packages that the
-' Word and Excel stand-ins save, holding the text and the built-in document properties.
+' Word and Excel stand-ins save, holding the text and the built-in document properties, and writes
+' an opened package back with new properties.
 Imports System.IO
 Imports System.IO.Compression
 Imports System.Xml.Linq
@@ -49,6 +50,15 @@ Namespace Microsoft.Office.Core
                 Put(z, "[Content_Types].xml", New XDocument(types))
                 Put(z, "_rels/.rels", New XDocument(rels))
                 Put(z, mainPart, mainXml)
+                Put(z, "docProps/core.xml", CoreXml(props))
+            End Using
+        End Sub
+
+        ''' <summary>Writes an opened package back as it was read, with only docProps/core.xml replaced.</summary>
+        Public Sub SaveOver(path As String, package As Byte(), props As DocumentProperties)
+            File.WriteAllBytes(path, package)
+            Using z As ZipArchive = ZipFile.Open(path, ZipArchiveMode.Update)
+                z.GetEntry("docProps/core.xml")?.Delete()
                 Put(z, "docProps/core.xml", CoreXml(props))
             End Using
         End Sub

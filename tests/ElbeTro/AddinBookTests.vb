@@ -1,4 +1,6 @@
 Imports System.IO
+Imports DocumentFormat.OpenXml.Packaging
+Imports S = DocumentFormat.OpenXml.Spreadsheet
 Imports Excel = Microsoft.Office.Interop.Excel
 Imports Outlook = Microsoft.Office.Interop.Outlook
 Imports Word = Microsoft.Office.Interop.Word
@@ -102,6 +104,34 @@ Public Class AddinBookTests
             Assert.Equal("BOOKED|\\fileserver.invalid\matters\7\" & Path.GetFileName(stored), CStr(h.DocProps.savePathValue))
             Assert.Contains("<Type>book</Type>", File.ReadAllText(Kept(h, "bookings").Single()))
             If host = "Word" Then Assert.Equal("Letter", New Word.Application().Documents.Open(stored).Content.Text)
+        End Using
+    End Sub
+
+    ' A workbook Excel opened is booked as it is: its sheets and cells arrive on the matter.
+    <Fact>
+    Public Sub BookMeWorkbookArrivesWithItsSheets()
+        Using h As New AddinHarness()
+            Dim file_ As String = Path.Combine(h.Folder, "Budget.xlsx")
+            Using d As SpreadsheetDocument = SpreadsheetDocument.Create(file_, DocumentFormat.OpenXml.SpreadsheetDocumentType.Workbook)
+                Using w As New StreamWriter(d.AddCoreFilePropertiesPart().GetStream())
+                    w.Write("<cp:coreProperties xmlns:cp=""http://schemas.openxmlformats.org/package/2006/metadata/core-properties"" xmlns:dc=""http://purl.org/dc/elements/1.1/""><dc:title>Budget</dc:title></cp:coreProperties>")
+                End Using
+                Dim wb As WorkbookPart = d.AddWorkbookPart()
+                wb.Workbook = New S.Workbook(New S.Sheets())
+                For Each sheet As String In {"Costs|Fee", "Hours|Call"}
+                    Dim ws As WorksheetPart = wb.AddNewPart(Of WorksheetPart)()
+                    ws.Worksheet = New S.Worksheet(New S.SheetData(New S.Row(New S.Cell With {.CellReference = "A1", .DataType = S.CellValues.InlineString, .InlineString = New S.InlineString(New S.Text(sheet.Split("|"c)(1)))})))
+                    wb.Workbook.Sheets.Append(New S.Sheet With {.Name = sheet.Split("|"c)(0), .SheetId = CUInt(wb.Workbook.Sheets.ChildElements.Count + 1), .Id = wb.GetIdOfPart(ws)})
+                Next
+            End Using
+            h.Start("Excel")
+            CType(h.App, Excel.Application).Workbooks.Open(file_)
+            h.OnForm = AddinHarness.TypeAddress("&matter=7")
+            h.Click("AdxRibbonButton2")
+            Using d As SpreadsheetDocument = SpreadsheetDocument.Open(Kept(h, Path.Combine("matters", "7")).Single(), False)
+                Dim sheets As List(Of S.Sheet) = d.WorkbookPart.Workbook.Sheets.Elements(Of S.Sheet)().ToList()
+                Assert.Equal({"Costs|Fee", "Hours|Call"}, sheets.Select(Function(x) x.Name.Value & "|" & CType(d.WorkbookPart.GetPartById(x.Id), WorksheetPart).Worksheet.InnerText))
+            End Using
         End Using
     End Sub
 
