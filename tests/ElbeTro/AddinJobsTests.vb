@@ -195,7 +195,7 @@ Public Class AddinJobsTests
             Else
                 Assert.Equal(filed, bookings.Single()("Type"))
                 Assert.Equal("Quote #" & bookings.Single()("AgeId") & "#", mail.Subject)
-                Assert.Contains("Subject: Quote", File.ReadAllText(bookings.Single()("Paths")))
+                Assert.Contains("Subject: Quote", File.ReadAllText(Path.Combine(h.Folder, "ws", "matters", "7", bookings.Single()("Paths").Split("\"c).Last())))
             End If
         End Using
     End Sub
