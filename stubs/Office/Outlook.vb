@@ -511,11 +511,12 @@ Namespace Microsoft.Office.Interop.Outlook
         Public Sub Save()
             Dim now_ As String = State()
             If EntryID <> "" AndAlso Parent IsNot Nothing AndAlso now_ = lastSaved Then Saved = True : Exit Sub
-            lastSaved = now_
             If EntryID = "" Then
                 lastId += 1
                 EntryID = "0000" & lastId.ToString("X8")
             End If
+            ' Taken with the new item's EntryID, so saving it again unchanged raises no ItemChange.
+            lastSaved = State()
             LastModificationTime = Now
             Dim f As MAPIFolder = TryCast(Parent, MAPIFolder)
             If f Is Nothing Then f = App.Session.GetDefaultFolder(DefaultFolder)
@@ -849,6 +850,8 @@ Namespace Microsoft.Office.Interop.Outlook
             Else
                 List.Add(o)
                 RaiseEvent ItemAdd(o)
+                ' Outlook raises ItemChange right after ItemAdd for a new item.
+                RaiseEvent ItemChange(o)
             End If
         End Sub
 

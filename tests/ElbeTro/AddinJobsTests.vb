@@ -228,8 +228,8 @@ Public Class AddinJobsTests
         End Using
     End Sub
 
-    ' Job 12: calendar and task changes reach the agenda (not the one right after adding an item,
-    ' which Outlook raises itself); a Teams link sends the body too; deleting asks the person.
+    ' Job 12: calendar and task changes reach the agenda (not the one Outlook raises itself right
+    ' after adding an item); a Teams link sends the body too; deleting asks the person.
     <Fact>
     Public Sub CalendarAndTaskChangesReachTheAgenda()
         Using h As New AddinHarness()
@@ -237,13 +237,14 @@ Public Class AddinJobsTests
             Dim ol As Outlook.Application = CType(h.App, Outlook.Application)
             Dim ap As Outlook.AppointmentItem = CType(ol.CreateItem(Outlook.OlItemType.olAppointmentItem), Outlook.AppointmentItem)
             ap.Subject = "Hearing"
-            ap.Start = #1/5/2027 10:00:00 AM#
-            ap.End = #1/5/2027 11:30:00 AM#
-            ap.Save()
+            ap.Start = #1/5/2027 9:00:00 AM#
+            ap.End = #1/5/2027 10:00:00 AM#
             ap.Location = "Room 1"
             ap.Save()
             Assert.True(h.WaitFor(Function() NoNewItemPending(h)))
             Assert.Empty(Records(h, "agenda"))
+            ap.Start = #1/5/2027 10:00:00 AM#
+            ap.End = #1/5/2027 11:30:00 AM#
             ap.Location = "Room 2"
             ap.Body = "Join: https://teams.microsoft.com/l/meetup-join/abc"
             ap.Save()
@@ -254,7 +255,6 @@ Public Class AddinJobsTests
             Dim task As Outlook.TaskItem = CType(ol.CreateItem(Outlook.OlItemType.olTaskItem), Outlook.TaskItem)
             task.Subject = "File brief"
             task.StartDate = #1/6/2027 2:30:00 PM#
-            task.Save()
             task.Status = Outlook.OlTaskStatus.olTaskInProgress
             task.Save()
             Assert.True(h.WaitFor(Function() NoNewItemPending(h)))

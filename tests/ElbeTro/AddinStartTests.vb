@@ -89,8 +89,9 @@ Public Class AddinOutlookStartupTests
             Dim item As Microsoft.Office.Interop.Outlook.OutlookItem = CType(CType(h.App, Microsoft.Office.Interop.Outlook.Application).CreateItem(kind), Microsoft.Office.Interop.Outlook.OutlookItem)
             item.Subject = "Call the client"
             item.Save()
-            Assert.True(CBool(h.Get("boolIsNewItem")))
-            Assert.False(CBool(h.Get("boolIsNewItemOther")))
+            ' The own item's flag holds back the change Outlook raises right after the add.
+            Assert.True(h.WaitFor(Function() Not CBool(h.Get("boolIsNewItem")) AndAlso Not CBool(h.Get("boolIsNewItemOther"))))
+            Assert.False(Directory.Exists(Path.Combine(h.Ws.StateFolder, "agenda")))
             h.Answer = DialogResult.Yes
             item.Delete()
             Assert.Equal({"Delete from CICERO?|Delete from CICERO", "ElbeTro|OK"}, h.Dialogs.ToArray())
