@@ -124,8 +124,9 @@ Partial Public Class WebServiceHost
         Return "OK"
     End Function
 
-    ' V1 and V2 alike: "OK_<stored path>", the form the add-in's comments give; V2 without the matter
-    ' and save path of a WebDAV server, so the add-in reads it as V1 (a local copy named as the stored file).
+    ' V1 and V2 alike: "OK_<stored path>", the form given in the add-in's comments. V2 has no
+    ' "|<matter>|<path>|<save path>" fields, so the add-in reads it as V1 and names its local working
+    ' copy after the stored file (from V2's fields it would put it in a folder it never creates).
     Private Function BookedOnMatter(ByVal kind As String, ByVal guid As String) As String
         Dim b As Dictionary(Of String, String) = ReadRecord(Path.Combine(_state, "bookings", guid & ".xml"))
         If b Is Nothing OrElse b("Kind") <> kind Then Return "NOK|Not booked"
