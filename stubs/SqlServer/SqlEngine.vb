@@ -283,7 +283,7 @@ Public Class SqlEngine
     Private Shared Function Continues(cur As List(Of Tok), t As Tok) As Boolean
         Dim s = Sig(cur)
         Dim prev = s(s.Count - 1)
-        If prev.IsW("ON") Then Return True
+        If prev.IsW("ON") Then Return Not s(0).IsW("SET")   ' SET NOCOUNT/IDENTITY_INSERT ... ON ends its statement
         If t.IsW("SELECT") Then
             If prev.IsW("UNION", "ALL", "EXCEPT", "INTERSECT") Then Return True
             Return s(0).IsW("INSERT") AndAlso Not s.Any(Function(x) x.IsW("VALUES", "SELECT"))

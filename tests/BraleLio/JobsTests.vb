@@ -74,6 +74,18 @@ Public Class JobsTests
     End Sub
 
     <Fact>
+    Public Sub Job2_ReadAddsMissingEmptyRow()
+        ' Row 1 missing: the read adds it with one batch of three statements and no semicolons
+        ' (SET IDENTITY_INSERT ... ON INSERT ... SET IDENTITY_INSERT ... OFF), then reads it.
+        db.DbExecute("DELETE FROM tstaoff WHERE staoff_id = 1")
+        Dim row As New Dcm_tstaoff(Nothing, 1)
+        Assert.NotNull(row.dcm.Dr)
+        Assert.Equal(1, row.staoff_id)
+        Assert.Equal(0, row.staoff_office)
+        Assert.Equal(1, db.DbInt32("SELECT count(*) FROM tstaoff WHERE staoff_id = 1"))
+    End Sub
+
+    <Fact>
     Public Sub Job3_AgendaBooksPricesTipsAndSynopsis()
         Dim agenda As New Agenda
         Dim dos As Integer = data.Id("tdossier", "dos_tag", "JOBS_D1")
