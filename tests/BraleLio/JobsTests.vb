@@ -46,6 +46,33 @@ Public Class JobsTests
     End Sub
 
     <Fact>
+    Public Sub Job1_WebUserInFrenchGetsTheDictionary()
+        ' The dictionary loads once per process, so the start-up runs in a fresh application domain.
+        Dim tag As String = JobsDb.UniqueTag("JOBS_FR")
+        JobsDb.Exec("INSERT INTO tperson (per_tag, per_language) VALUES (@p0, 3)", tag)
+        JobsDb.Exec("INSERT INTO tstaff (sta_tag, sta_person, sta_language) SELECT per_tag, per_id, 3 FROM tperson WHERE per_tag = @p0", tag)
+        Dim port As Integer = SqlServerFixture.Start().Port
+        Dim config As String = NewTempDir() & "Tests.dll.config"
+        File.WriteAllText(config, File.ReadAllText(AppDomain.CurrentDomain.SetupInformation.ConfigurationFile).Replace("127.0.0.1,14331", "127.0.0.1," & port))
+        Dim domain As AppDomain = AppDomain.CreateDomain("web", Nothing, New AppDomainSetup With {.ApplicationBase = AppDomain.CurrentDomain.BaseDirectory, .ConfigurationFile = config})
+        Try
+            domain.SetData("user", tag.ToLower)
+            domain.DoCallBack(AddressOf StartWebUser)
+            Assert.Equal("0 fr FIRM tbildos hol_date", domain.GetData("result"))
+        Finally
+            AppDomain.Unload(domain)
+        End Try
+    End Sub
+
+    Private Shared Sub StartWebUser()
+        Dim domain As AppDomain = AppDomain.CurrentDomain
+        WebRequest()
+        Dim all As New All
+        Dim result As Integer = all.Initialization("127.0.0.1", "garretec", "sa", "", CStr(domain.GetData("user")))
+        domain.SetData("result", result & " " & all.CultureName & " " & AllGlobal.DcmQid?.qid_tag & " " & DefinitionsDcm.TDgetCaption("tbildos") & " " & DefinitionsDcm.CDgetCaption("hol_date"))
+    End Sub
+
+    <Fact>
     Public Sub Job2_RowReadChangeUpdateAndInsert()
         Dim age As New Dcm_tagenda(Nothing)
         age.age_date = New Date(2026, 12, 14)
@@ -74,6 +101,43 @@ Public Class JobsTests
     End Sub
 
     <Fact>
+    Public Sub Job2_WrappersOfTheOtherTablesCreateChangeAndSave()
+        ' One wrapper per column type: Integer, String, Boolean, Decimal (tterm), integer date (tholiday), integer time (tray).
+        Dim term As New Dcm_tterm(Nothing)
+        term.te_tag = "T30" : term.te_days = 30 : term.te_monthend = True : term.te_discount = 2.5D
+        Dim termId As Integer = term.dcm.DataDcmNew("TEST")
+        Dim holiday As New Dcm_tholiday(Nothing)
+        holiday.hol_date = New Date(2026, 12, 25)
+        Dim holidayId As Integer = holiday.dcm.DataDcmNew("TEST")
+        Dim ray As New Dcm_tray(Nothing)
+        ray.ray_logtim = New Date(1, 1, 1, 9, 15, 0)
+        Dim rayId As Integer = ray.dcm.DataDcmNew("TEST")
+        Assert.Equal(1, CInt(db.DbDataRow("tterm", "te_id", termId)("te_monthend")))
+        Assert.Equal(20261225, CInt(db.DbDataRow("tholiday", "hol_id", holidayId)("hol_date")))
+        Assert.Equal(91500, CInt(db.DbDataRow("tray", "ray_id", rayId)("ray_logtim")))
+
+        term = New Dcm_tterm(Nothing, termId)
+        Assert.Equal("T30", term.te_tag)
+        Assert.True(term.te_monthend)
+        term.te_days = 60 : term.te_monthend = False : term.te_discount = 3.75D
+        term.Update(termId)
+        holiday = New Dcm_tholiday(Nothing, holidayId)
+        holiday.hol_date = CDate(holiday.hol_date).AddDays(1)
+        holiday.Update(holidayId)
+        ray = New Dcm_tray(Nothing, rayId)
+        ray.ray_logtim = CDate(ray.ray_logtim).AddMinutes(30)
+        ray.Update(rayId)
+
+        term = New Dcm_tterm(Nothing, termId)
+        Assert.Equal(60, term.te_days)
+        Assert.False(term.te_monthend)
+        Assert.Equal(3.75D, term.te_discount)
+        Assert.Equal("T30", term.te_tag)
+        Assert.Equal(New Date(2026, 12, 26), CDate(New Dcm_tholiday(Nothing, holidayId).hol_date).Date)
+        Assert.Equal(New TimeSpan(9, 45, 0), CDate(New Dcm_tray(Nothing, rayId).ray_logtim).TimeOfDay)
+    End Sub
+
+    <Fact>
     Public Sub Job2_ReadAddsMissingEmptyRow()
         ' Row 1 missing: the read adds it with one batch of three statements and no semicolons
         ' (SET IDENTITY_INSERT ... ON INSERT ... SET IDENTITY_INSERT ... OFF), then reads it.
@@ -82,7 +146,7 @@ Public Class JobsTests
         Assert.NotNull(row.dcm.Dr)
         Assert.Equal(1, row.staoff_id)
         Assert.Equal(0, row.staoff_office)
-        Assert.Equal(1, db.DbInt32("SELECT count(*) FROM tstaoff WHERE staoff_id = 1"))
+        Assert.NotNull(db.DbDataRow("tstaoff", "staoff_id", 1))
     End Sub
 
     <Fact>
