@@ -69,10 +69,10 @@ Friend Module TestDocs
 
     ''' <summary>MergeDocuments keeps the current record block in a private field that the loop keys read.</summary>
     Sub SetCurrentCicData(m As TalvoLin.docMerger, data As String)
-        GetType(TalvoLin.docMerger).GetField("currentCicData", BindingFlags.NonPublic Or BindingFlags.Instance).SetValue(m, data)
+        PrivateField("currentCicData").SetValue(m, data)
     End Sub
 
-    ''' <summary>A private field of docMerger that MergeDocuments sets behind its licence check.</summary>
+    ''' <summary>A private field of docMerger (MergeDocuments sets them behind its licence check).</summary>
     Function PrivateField(name As String) As FieldInfo
         Return GetType(TalvoLin.docMerger).GetField(name, BindingFlags.NonPublic Or BindingFlags.Instance)
     End Function
