@@ -827,7 +827,7 @@ End Function ' Function StaffBelongsToOffice
 
         ' When the culture changes the cached text is dropped. A missing culture file falls back
         ' to Clilex.nl-BE, on the first call too.
-        If Not lexFileName.Contains(cultureToUse) OrElse Not IO.File.Exists(lexFileName) Then
+        If Not lexFileName.EndsWith("." & cultureToUse) OrElse Not IO.File.Exists(lexFileName) Then
             lexFileName = PathLex & Clilex & "." & cultureToUse
             If Not IO.File.Exists(lexFileName) Then
                 lexFileName = PathLex & Clilex & ".nl-BE"
@@ -878,7 +878,7 @@ End Function ' Function StaffBelongsToOffice
         Dim startPos, endPos As Integer
 
         item = ""
-        If Not msgFileName.Contains(cultureToUse) OrElse Not IO.File.Exists(msgFileName) Then
+        If Not msgFileName.EndsWith("." & cultureToUse) OrElse Not IO.File.Exists(msgFileName) Then
             msgFileName = PathLex & Climsg & "." & cultureToUse
             If Not IO.File.Exists(msgFileName) Then
                 msgFileName = PathLex & Climsg & ".nl-BE"
@@ -950,7 +950,7 @@ End Function ' Function StaffBelongsToOffice
             cultureToUse = CultureName
         End If
 
-        If Not listFileName.Contains(cultureToUse) Then
+        If Not listFileName.EndsWith("." & cultureToUse) Then
             listFileName = PathLex & Clilist & "." & cultureToUse
             If Not IO.File.Exists(listFileName) Then
                 listFileName = PathLex & Clilist & ".nl-BE"
