@@ -104,7 +104,7 @@ Partial Public Class docMerger
                             ' Recursive calls always pass 0 here, so shape removal applies only to
                             ' the node the caller starts from, and only when its count is above 1.
                             If mainParagraphCounter > 1 And newPar.NodeType = NodeType.Paragraph Then
-                                For Each n As Node In CType(newPar, Paragraph).ChildNodes
+                                For Each n As Node In CType(newPar, Paragraph).ChildNodes.ToArray()
                                     If n.NodeType = NodeType.Shape Then
                                         n.Remove()
                                     End If
@@ -323,8 +323,8 @@ Partial Public Class docMerger
 
                     If preFixPar.PreviousSibling.NodeType = NodeType.Paragraph Then
                         preFixPar = preFixPar.PreviousSibling
-                        subCounter = subCounter + 1
                     End If
+                    subCounter = subCounter + 1
 
                 Loop
                 subCounter = 0
@@ -582,7 +582,7 @@ Partial Public Class docMerger
 
                 Dim neWRow As Row
                 ' When the template is the first row, copies go directly after it by index.
-                ' Otherwise the template row is taken to be at index 1.
+                ' Otherwise copies go after the template row's own index.
                 If startRow.IsFirstRow = True Then
                     If rowCounter > 1 Then
                         docTable.Rows.Insert(rowCounter - 1, firstRow.Clone(True))
@@ -590,9 +590,9 @@ Partial Public Class docMerger
                     neWRow = docTable.Rows(rowCounter - 1)
                 Else
                     If rowCounter > 1 Then
-                        docTable.Rows.Insert(rowCounter, firstRow.Clone(True))
+                        docTable.Rows.Insert(docTable.Rows.IndexOf(startRow) + rowCounter - 1, firstRow.Clone(True))
                     End If
-                    neWRow = docTable.Rows(rowCounter)
+                    neWRow = docTable.Rows(docTable.Rows.IndexOf(startRow) + rowCounter - 1)
                 End If
 
                 Dim cellCount As Integer = 0
@@ -634,8 +634,8 @@ Partial Public Class docMerger
 
                     ' Close markers are removed only in the row's last cell.
                     If cellCount = neWRow.Cells.Count - 1 Then
-                        Dim fRun As Integer = 0
                         For Each par As Paragraph In ce.Paragraphs
+                            Dim fRun As Integer = 0
                             Dim lastPar As String = par.ToString(SaveFormat.Text)
                             Do While fRun < CharCount(par.Range.Text, "{ß}", False)
                                 ReplaceRuns(par, "{ß}", "", True)
@@ -718,13 +718,14 @@ Partial Public Class docMerger
                     ' A match preceded by "." is part of a longer dotted key, so it is skipped.
                     ' The search resumes 15 characters past the match start, and that offset is
                     ' added back on return.
-                    startPos = findPosInCicData(strCiCData.ToLower.Substring(InStr(strCiCData.ToLower, findValue.ToLower) + 15), findValue.ToLower, InStr(strCiCData.ToLower, findValue.ToLower) + 15) + prevStartPos
+                    startPos = findPosInCicData(strCiCData.ToLower.Substring(InStr(strCiCData.ToLower, findValue.ToLower) + 15), findValue.ToLower, InStr(strCiCData.ToLower, findValue.ToLower) + 15)
+                    If startPos > 0 Then startPos = startPos + prevStartPos
                 Else
                     startPos = InStr(strCiCData.ToLower, findValue.ToLower) + prevStartPos
                 End If
             Else
                 If prevStartPos > 0 Then
-                    startPos = InStr(strCiCData.ToLower, findValue.ToLower) + prevStartPos + 20
+                    startPos = InStr(strCiCData.ToLower, findValue.ToLower) + prevStartPos
                 Else
                     startPos = InStr(strCiCData.ToLower, findValue.ToLower) + prevStartPos
                 End If
@@ -732,7 +733,7 @@ Partial Public Class docMerger
             End If
         Else
             If prevStartPos > 0 Then
-                startPos = 20
+                startPos = 0
             Else
                 startPos = 0
             End If
