@@ -30,7 +30,7 @@ Partial Public Class docMerger
                     ' Both sides are upper-cased, so the prefix match ignores case. The first
                     ' character of each trimmed line is skipped.
                     If Left(Trim(aLine.ToUpper).Substring(1), Len(startKey.ToUpper)).ToUpper = startKey.ToUpper Then
-                        Dim testValue As String = Replace(Trim(aLine.ToUpper).Substring(1), startKey.ToUpper, "").ToUpper
+                        Dim testValue As String = Replace(Trim(aLine.ToUpper).Substring(1), startKey.ToUpper, "", 1, 1).ToUpper
                         testValue = testValue.Substring(0, IndexOfOccurence(testValue, ".", 1))
                         ' Duplicate names are skipped, so each section is listed once.
                         If returnList.LastIndexOf(testValue) = -1 Then
