@@ -225,7 +225,7 @@ Partial Public Class docMerger
 
                 ' A leading page-break character is removed from the clone's first run so that
                 ' each copy does not repeat the break.
-                If ((firstPar.NodeType = NodeType.Paragraph) AndAlso (Left(firstPar.Range.Text, 1) = Chr(12))) Then
+                If ((firstPar IsNot Nothing) AndAlso (firstPar.NodeType = NodeType.Paragraph) AndAlso (Left(firstPar.Range.Text, 1) = Chr(12))) Then
                     firstPar.Runs(0).Text = firstPar.Runs(0).Text.Substring(1)
                 End If
 
@@ -237,7 +237,7 @@ Partial Public Class docMerger
 
                     counterOfloops = counterOfloops + 1
 
-                    Dim actPar As Aspose.Words.Paragraph = firstPar.Clone(True)
+                    Dim actPar As Aspose.Words.Paragraph = If(firstPar Is Nothing, Nothing, CType(firstPar.Clone(True), Paragraph))
                     'Zählt, die Anzahl der Schleifendurchläufe für boVorherigerDoForKey
                     parCount = parCount + 1
 
@@ -720,7 +720,7 @@ Partial Public Class docMerger
                                                                                 ReplaceRuns(parCell, "[|RL|]", "", True)
                                                                                 'muss nach der for-Verarbeitung passieren, da sonst das PAragraph object verloren geht
                                                                                 parCell = CType(parCell.NextSibling, Paragraph)
-                                                                            ElseIf InStr(startParLoop.Range.Text.ToLower(), "{ß") = 0 Then
+                                                                            ElseIf InStr(parCell.Range.Text.ToLower(), "{ß") = 0 Then
                                                                                 parCell = CType(parCell.NextSibling, Paragraph)
                                                                             Else
                                                                                 nextEl = False
