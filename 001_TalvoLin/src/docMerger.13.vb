@@ -27,7 +27,7 @@ Partial Public Class docMerger
             Next
         End If
         If checkForShapes Then
-            For Each nd As Node In docParagraph.ChildNodes
+            For Each nd As Node In docParagraph.ChildNodes.ToArray()
                 If nd.NodeType = NodeType.Shape Then
                     nd.Remove()
                 End If
@@ -76,8 +76,8 @@ Partial Public Class docMerger
                     ' node of the block.
                     If parItem.PreviousSibling.NodeType = NodeType.Paragraph Then
                         parItem = parItem.PreviousSibling
-                        parSubCounter += 1
                     End If
+                    parSubCounter += 1
                 End While
                 '{$f1}
                 '/p1.*/
