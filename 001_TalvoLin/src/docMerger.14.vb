@@ -40,12 +40,12 @@ Partial Public Class docMerger
             Dim doIfClosingPos As Integer = InStr(strString.ToLower, "{ß}")
 
             ' If a second opening tag follows the first before any closing tag, doIfPos becomes
-            ' InStr's result on the text after the first tag's "{".
+            ' the position of that second tag in the whole text.
             If InStr(strString.Substring(doIfPos).ToLower, "{ßif") > 0 And doIfClosingPos = 0 And doIfPos > 0 Then
-                doIfPos = InStr(strString.Substring(doIfPos).ToLower, "{ßif")
+                doIfPos = InStr(strString.Substring(doIfPos).ToLower, "{ßif") + doIfPos
             ElseIf InStr(strString.Substring(doIfPos).ToLower, "{ßif") > 0 And doIfClosingPos > 0 And
                     InStr(strString.Substring(doIfPos).ToLower, "{ßif") + doIfPos < doIfClosingPos And doIfPos > 0 Then
-                doIfPos = InStr(strString.Substring(doIfPos).ToLower, "{ßif")
+                doIfPos = InStr(strString.Substring(doIfPos).ToLower, "{ßif") + doIfPos
             ElseIf doIfPos > 0 And doIfClosingPos = 0 AndAlso docParagraph.NextSibling IsNot Nothing _
                 AndAlso FindIfinIf(docParagraph.NextSibling) = True Then
                 ' Leaving doIfPos at 0 with no closing tag sends this paragraph to the no-opening
@@ -161,7 +161,7 @@ Partial Public Class docMerger
                         If doIfPos = 1 Then
                             RemoveParagraph(doc1, docParagraph, False, False)
                         ElseIf InStr(docParagraph.Range.Text, strString.Substring(doIfPos - 1)) > 0 Then
-                            ReplaceRuns(docParagraph, strString.Substring(doIfPos - 1, 0), "", True)
+                            ReplaceRuns(docParagraph, strString.Substring(doIfPos - 1), "", True)
                         Else
                             ReplaceRuns(docParagraph, ClearValue(strString.Substring(doIfPos - 1), False, False), "", True)
                         End If
@@ -183,7 +183,7 @@ Partial Public Class docMerger
                         If doIfPos = 1 Then
                             RemoveParagraph(doc1, docParagraph, False, False)
                         ElseIf InStr(docParagraph.Range.Text, strString.Substring(doIfPos - 1)) > 0 Then
-                            ReplaceRuns(docParagraph, strString.Substring(doIfPos - 1, 0), "", True)
+                            ReplaceRuns(docParagraph, strString.Substring(doIfPos - 1), "", True)
                         Else
                             ReplaceRuns(docParagraph, ClearValue(strString.Substring(doIfPos - 1), False, False), "", True)
                         End If
@@ -204,7 +204,7 @@ Partial Public Class docMerger
                         If doIfPos = 1 Then
                             RemoveParagraph(doc1, docParagraph, False, False)
                         ElseIf InStr(docParagraph.Range.Text, strString.Substring(doIfPos - 1)) > 0 Then
-                            ReplaceRuns(docParagraph, strString.Substring(doIfPos - 1, 0), "", True)
+                            ReplaceRuns(docParagraph, strString.Substring(doIfPos - 1), "", True)
                         Else
                             ReplaceRuns(docParagraph, ClearValue(strString.Substring(doIfPos - 1), False, False), "", True)
                         End If
@@ -225,7 +225,7 @@ Partial Public Class docMerger
                         If doIfPos = 1 Then
                             RemoveParagraph(doc1, docParagraph, False, False)
                         ElseIf InStr(docParagraph.Range.Text, strString.Substring(doIfPos - 1)) > 0 Then
-                            ReplaceRuns(docParagraph, strString.Substring(doIfPos - 1, 0), "", True)
+                            ReplaceRuns(docParagraph, strString.Substring(doIfPos - 1), "", True)
                         Else
                             ReplaceRuns(docParagraph, ClearValue(strString.Substring(doIfPos - 1), False, False), "", True)
                         End If
@@ -246,7 +246,7 @@ Partial Public Class docMerger
                         If doIfPos = 1 Then
                             RemoveParagraph(doc1, docParagraph, False, False)
                         ElseIf InStr(docParagraph.Range.Text, strString.Substring(doIfPos - 1)) > 0 Then
-                            ReplaceRuns(docParagraph, strString.Substring(doIfPos - 1, 0), "", True)
+                            ReplaceRuns(docParagraph, strString.Substring(doIfPos - 1), "", True)
                         Else
                             ReplaceRuns(docParagraph, ClearValue(strString.Substring(doIfPos - 1), False, False), "", True)
                         End If
@@ -267,7 +267,7 @@ Partial Public Class docMerger
                         If doIfPos = 1 Then
                             RemoveParagraph(doc1, docParagraph, False, False)
                         ElseIf InStr(docParagraph.Range.Text, strString.Substring(doIfPos - 1)) > 0 Then
-                            ReplaceRuns(docParagraph, strString.Substring(doIfPos - 1, 0), "", True)
+                            ReplaceRuns(docParagraph, strString.Substring(doIfPos - 1), "", True)
                         Else
                             ReplaceRuns(docParagraph, ClearValue(strString.Substring(doIfPos - 1), False, False), "", True)
                         End If
