@@ -24,7 +24,7 @@ Partial Public Class docMerger
         Dim intStartPosIfClose As Integer = InStr(headerString.ToLower, "{ß}")
         If intStartPosIf > 0 Then
             If intStartPosIfClose > 0 Then
-                strHeaderText = headerString.Substring(intStartPosIf - 1, intStartPosIfClose - intStartPosIf + 2)
+                strHeaderText = headerString.Substring(intStartPosIf - 1, intStartPosIfClose - intStartPosIf + 3)
                 workingOnHeader = False
             Else
                 strHeaderText = headerString.Substring(intStartPosIf - 1)
