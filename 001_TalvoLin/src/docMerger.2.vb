@@ -58,9 +58,10 @@ Partial Public Class docMerger : Implements IDisposable
                     Dim n As Node = fp.FirstChild
                     Dim isBold As Boolean = False
                     Dim tNo As Integer = 0
+                    Dim childTotal As Integer = fp.ChildNodes.Count
                     ' tNo caps the walk at the clone's child count so the loop always ends. Any
                     ' exception stops the walk for this paragraph only.
-                    While Not n Is Nothing And tNo < fp.ChildNodes.Count
+                    While Not n Is Nothing And tNo < childTotal
                         Try
                             Dim nextNode As Node = n.NextSibling 'Get the next sibling node.
 
