@@ -117,16 +117,17 @@ Partial Public Class docMerger
                                 Exit For
                             End If
                         Next
-                        ' Every run and form field of the type letter gets that letterhead font.
+                        ' When one is found, every run and form field of the type letter gets that
+                        ' letterhead font.
                         ' The surrounding Catch means a failure here leaves fonts partly changed
                         ' but does not stop the merge.
                         For Each wordFile As Section In docTypeLetter.Sections
                             formField = wordFile.GetChildNodes(NodeType.Run, True)
                             For Each runEle As Run In formField
-                                runEle.Font.Name = letterHeadFont
+                                If letterHeadFont <> "" Then runEle.Font.Name = letterHeadFont
                             Next
                             For Each formF As FormField In wordFile.Range.FormFields
-                                formF.Font.Name = letterHeadFont
+                                If letterHeadFont <> "" Then formF.Font.Name = letterHeadFont
                             Next
                         Next
                     End If
@@ -200,14 +201,14 @@ Partial Public Class docMerger
                     builderList.MoveToSection(docMain.Sections.Count - 1)
                 Next
 
-                ' Each saved closing node is inserted after the last paragraph of the last
-                ' section, so the nodes end up in their original order.
+                ' Each saved closing node is appended at the end of the last section's body,
+                ' so the nodes end up in their original order.
                 If nodeList.Count > 0 Then
                     Dim docSecCountList As Integer = docMain.Sections.Count
                     Dim addParaList As Integer = docMain.Sections(docSecCountList - 1).Body.Paragraphs.Count
                     For Each nodeL As Node In nodeList
                         addParaList = docMain.Sections(docSecCountList - 1).Body.Paragraphs.Count
-                        docMain.Sections(docMain.Sections.Count - 1).Body.Paragraphs(addParaList - 1).ParentNode.InsertAfter(nodeL, docMain.Sections(docMain.Sections.Count - 1).Body.Paragraphs(addParaList - 1))
+                        docMain.Sections(docMain.Sections.Count - 1).Body.AppendChild(nodeL)
                     Next
                 End If
 
@@ -368,7 +369,9 @@ Partial Public Class docMerger
                 End If
             Catch ex As Exception
                 Dim exMsg = ex.Message
-
+                workingOnClone = False
+                docLoop = Nothing
+                Throw
             End Try
             workingOnClone = False
             If mergeDocPath = "" Then
@@ -442,7 +445,7 @@ Partial Public Class docMerger
                     If skipDocUpdates = False Then
                         Try
                             orgDoc.UpdatePageLayout()
-                            orgDoc.BuiltInDocumentProperties.Pages = docMain.PageCount
+                            orgDoc.BuiltInDocumentProperties.Pages = orgDoc.PageCount
                         Catch ex As Exception
 
                         End Try
