@@ -47,9 +47,9 @@ Partial Public Class docMerger
 
     Public Sub DoPrerequisites(doc1 As Aspose.Words.Document, strCicData As String, dosId As Integer)
 
-        ' Adds only the whole-hour part of the local UTC offset, so a +05:30 zone gets +5 hours.
-        doc1.BuiltInDocumentProperties.CreatedTime = System.DateTime.UtcNow.AddHours(System.TimeZone.CurrentTimeZone.GetUtcOffset(Now).Hours)
-        doc1.BuiltInDocumentProperties.LastSavedTime = System.DateTime.UtcNow.AddHours(System.TimeZone.CurrentTimeZone.GetUtcOffset(Now).Hours)
+        ' Adds the full local UTC offset, so a +05:30 zone gets +5 hours 30 minutes.
+        doc1.BuiltInDocumentProperties.CreatedTime = System.DateTime.UtcNow.Add(System.TimeZone.CurrentTimeZone.GetUtcOffset(Now))
+        doc1.BuiltInDocumentProperties.LastSavedTime = System.DateTime.UtcNow.Add(System.TimeZone.CurrentTimeZone.GetUtcOffset(Now))
 
         doc1.BuiltInDocumentProperties.Author = GetDataValue("Z.1.23", strCicData, 1, 1, False)
 
