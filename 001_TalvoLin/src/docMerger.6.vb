@@ -38,13 +38,13 @@ Partial Public Class docMerger
             'replace the headers and footers per section, as required
             If sc.HeadersFooters.Count > 0 Then
 
-                ' The capitalization switches become bracketed markers before any other
-                ' replacement and are changed back just before the final stop-code pass. The
-                ' replace covers the whole document, not just this header or footer.
-                doc1.Range.Replace("{!lc=1}", "[SETCAPITALSON]", getReplaceOptions)
-                doc1.Range.Replace("{!lc=0}", "[SETCAPITALSOFF]", getReplaceOptions)
-
                 For Each hf As HeaderFooter In sc.HeadersFooters
+
+                    ' The capitalization switches become bracketed markers before any other
+                    ' replacement and are changed back just before the final stop-code pass. The
+                    ' replace covers the whole document, not just this header or footer.
+                    doc1.Range.Replace("{!lc=1}", "[SETCAPITALSON]", getReplaceOptions)
+                    doc1.Range.Replace("{!lc=0}", "[SETCAPITALSOFF]", getReplaceOptions)
 
                     'in the header and footer, replace any stopcodes, if necessary
                     If hasStopCode And CheckReplaceItems(hf, 6) Then
@@ -200,9 +200,8 @@ Partial Public Class docMerger
                         Next
                     End If
 
-                    ' This runs once per header or footer, while the swap to markers above runs
-                    ' once per section. Any later header or footer in the same section therefore
-                    ' sees the switches in their original form.
+                    ' This runs once per header or footer, matching the swap to markers at the
+                    ' start of each header or footer.
                     doc1.Range.Replace("[SETCAPITALSON]", "{!lc=1}", getReplaceOptions)
                     doc1.Range.Replace("[SETCAPITALSOFF]", "{!lc=0}", getReplaceOptions)
 
