@@ -333,7 +333,7 @@ Partial Public Class docMerger
                     ' follows, the end lands before the start and the result is empty.
                     eindPosDataValue = beginPosDataValue + InStr(contentValue.Substring(beginPosDataValue), ";" & vbCrLf) - 2
                 Catch errorLocal As Exception
-                    eindPosDataValue = beginPosDataValue + InStr(contentValue.Substring(beginPosDataValue), vbCrLf) - 3
+                    eindPosDataValue = 0
                 End Try
             End If
 
