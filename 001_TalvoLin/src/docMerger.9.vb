@@ -370,7 +370,7 @@ Partial Public Class docMerger
                 ' earlier when the paragraph equals the snapshot.
                 Do While loopCount < CharCount(docParagraph.ToString(SaveFormat.Text), "[REEKSSTART]", False)
                     ReplaceRuns(docParagraph, "[REEKSSTART]", "", True)
-                    If testPar = docParagraph.ToString() Then
+                    If testPar = docParagraph.ToString(SaveFormat.Text) Then
                         Exit Do
                     End If
                     testPar = docParagraph.ToString(SaveFormat.Text)
@@ -381,7 +381,7 @@ Partial Public Class docMerger
                 testPar = docParagraph.ToString(SaveFormat.Text)
                 Do While loopCount < CharCount(docParagraph.ToString(SaveFormat.Text), "[REEKSEND]", False)
                     ReplaceRuns(docParagraph, "[REEKSEND]", "", True)
-                    If testPar = docParagraph.ToString() Then
+                    If testPar = docParagraph.ToString(SaveFormat.Text) Then
                         Exit Do
                     End If
                     testPar = docParagraph.ToString(SaveFormat.Text)
