@@ -316,10 +316,10 @@ Partial Public Class docMerger
             ' Only the last four characters are tested. Example: C:\T\LETTER.DOC becomes
             ' C:\T\LETTER.DOCX, while a path already ending in .DOCX is left alone.
             If Microsoft.VisualBasic.Right(strTempPath, 4).ToUpper = ".DOC" Then
-                strTempPath = Replace(strTempPath, ".DOC", ".DOCX").ToString()
+                strTempPath = Microsoft.VisualBasic.Left(strTempPath, strTempPath.Length - 4) & ".DOCX"
             End If
             If Microsoft.VisualBasic.Right(strSavePath, 4).ToUpper = ".DOC" Then
-                strSavePath = Replace(strSavePath, ".DOC", ".DOCX").ToString()
+                strSavePath = Microsoft.VisualBasic.Left(strSavePath, strSavePath.Length - 4) & ".DOCX"
             End If
 
             ' forceMonoRec is never cleared here, so an instance reused after a type 2 merge keeps
@@ -333,7 +333,7 @@ Partial Public Class docMerger
     End Sub
 
     ''' <summary>
-    ''' Expects a path ending in one digit followed by upper-case ".DOCX"; any other character there
+    ''' Expects a path ending in one digit followed by ".DOCX" in any case; any other character there
     ''' makes CInt throw. Example: if REPORT1.DOCX exists, REPORT2.DOCX is tried, and so on until a
     ''' name is free.
     ''' </summary>
@@ -341,7 +341,7 @@ Partial Public Class docMerger
         If System.IO.File.Exists(tmpFileName) = True Then
             Dim intNumberString As Integer = CInt(Microsoft.VisualBasic.Left(Right(tmpFileName, 6), 1))
             Dim newNumberString As Integer = intNumberString + 1
-            tmpFileName = Replace(tmpFileName, intNumberString & ".DOCX", newNumberString & ".DOCX")
+            tmpFileName = Microsoft.VisualBasic.Left(tmpFileName, tmpFileName.Length - 6) & newNumberString & Microsoft.VisualBasic.Right(tmpFileName, 5)
 
             Dim msgResult As Boolean = System.IO.File.Exists(tmpFileName)
             If msgResult = True Then
@@ -386,10 +386,10 @@ Partial Public Class docMerger
                     Dim tmpNode As Node = DirectCast(clonePar, Paragraph).FirstChild
                     Dim isAllBold As Boolean = False
                     Dim iCheck As Integer = 0
+                    Dim childTotal As Integer = DirectCast(clonePar, Paragraph).ChildNodes.Count
 
-                    ' ChildNodes.Count is read on each pass, so it shrinks as nodes are removed
-                    ' from the clone.
-                    While Not tmpNode Is Nothing And iCheck < DirectCast(clonePar, Paragraph).ChildNodes.Count
+                    ' iCheck caps the walk at the clone's child count before any node is removed.
+                    While Not tmpNode Is Nothing And iCheck < childTotal
                         Try
 
                             ' NextSibling is read before Remove, because a removed node is
