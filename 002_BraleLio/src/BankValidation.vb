@@ -18,7 +18,7 @@ Public Module BankValidation
                 If BBAN.Substring(0, 2) = "BE" Then
                     ' This skips the country code and the two IBAN check digits, so
                     ' "BE68539007547034" becomes "539007547034".
-                    useBBAN = BBAN.Substring(4)
+                    useBBAN = Mid(BBAN, 5)
                 Else
                     useBBAN = BBAN
                 End If
@@ -32,14 +32,14 @@ Public Module BankValidation
             Case "IT"
             Case "LU"
                 If BBAN.Substring(0, 2) = "LU" Then
-                    useBBAN = BBAN.Substring(4)
+                    useBBAN = Mid(BBAN, 5)
                 Else
                     useBBAN = BBAN
                 End If
                 ' A leading non-digit that is left after the prefix is removed means four more
                 ' leading characters are dropped.
-                If Not IsNumeric(useBBAN.Substring(0, 1)) Then
-                    useBBAN = useBBAN.Substring(4)
+                If Not IsNumeric(Mid(useBBAN, 1, 1)) Then
+                    useBBAN = Mid(useBBAN, 5)
                 End If
                 If BankIsLU(useBBAN) Then wBBAN = useBBAN
                 Exit Select
@@ -47,7 +47,7 @@ Public Module BankValidation
                 If BBAN.Substring(0, 2) = "NL" Then
                     ' This skips the country code, the check digits and the four-character bank
                     ' code, so "NL91ABNA0417164300" becomes "0417164300".
-                    useBBAN = BBAN.Substring(8)
+                    useBBAN = Mid(BBAN, 9)
                 Else
                     useBBAN = BBAN
                 End If
@@ -118,7 +118,7 @@ Public Module BankValidation
         Dim wsum As Decimal
         Dim wproduct As Decimal
         Dim wnummer As Integer = BBAN.Length
-        If (BBAN.Substring(0, 3) = "000") Or wnummer <= 7 Then Return True
+        If (Mid(BBAN, 1, 3) = "000") Or wnummer <= 7 Then Return True
         If wnummer > 10 Then wnummer = 10
         For wi As Integer = 0 To wnummer - 1 Step 1
             wproduct = (wnummer - wi) * Val(Mid(BBAN, wi + 1, 1))
@@ -339,9 +339,9 @@ Public Module BankValidation
                     controle = CStr(wControle)
                 End If
                 If printerversion = False Then
-                    Return IsoCountry & controle & BankAlphaUpperNumeric(BBAN)
+                    Return IsoCountry.ToUpper & controle & BankAlphaUpperNumeric(BBAN)
                 Else
-                    Return BankFormat(IsoCountry & controle & BBAN)
+                    Return BankFormat(IsoCountry.ToUpper & controle & BBAN)
                 End If
             End If
         End If
