@@ -1842,7 +1842,7 @@ CREATE TABLE tbillprovision (
     billpr_definitive int NOT NULL DEFAULT 0,
     billpr_createwho nvarchar(255) NOT NULL DEFAULT '',
     billpr_createdate int NOT NULL DEFAULT 0,
-    billpr_modify nvarchar(255) NOT NULL DEFAULT '',
+    billpr_modifywho nvarchar(255) NOT NULL DEFAULT '',
     billpr_modifydate int NOT NULL DEFAULT 0,
     billpr_header int NOT NULL DEFAULT 0,
     billpr_batch int NOT NULL DEFAULT 0

@@ -279,10 +279,10 @@ Public Class Dcm_tbillprovision
 
     Public Property billpr_modifywho As String
         Get
-            Return dcm.DataDcmGet(tableName, "billpr_modify", id)
+            Return dcm.DataDcmGet(tableName, "billpr_modifywho", id)
         End Get
         Set(value As String)
-            dcm.DataDcmSet(tableName, "billpr_modify", value, id)
+            dcm.DataDcmSet(tableName, "billpr_modifywho", value, id)
         End Set
     End Property
 
