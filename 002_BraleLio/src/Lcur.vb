@@ -91,7 +91,7 @@ Public Class Lcur
 
     ''' <summary>
     ''' Returns the rate from wOwnCur to wForeignCur at date wRatedt, where 0 means now. It returns
-    ''' 1 for equal currencies, for ids below 2, when no twk row exists, and on any exception.
+    ''' 1 for equal currencies, for ids below 2 and when no twk row exists; exceptions propagate.
     ''' Worked example: with euro-to-X = 1.1 and euro-to-Y = 150, X to euro is 1/1.1 = 0.909091, and
     ''' X to Y is 0.909091 × 150 = 136.36365.
     ''' </summary>
@@ -151,16 +151,16 @@ Public Class Lcur
             End If
 
             If wOwnCur <> AllGlobal.jEUR AndAlso wForeignCur = AllGlobal.jEUR Then
-                ' When the target is the euro, the search order is reversed: the earliest row on
-                ' or after the date is tried first, then the latest row before it.
-                wRow = dbHelper.DbDataRow("SELECT TOP 1 * FROM twk WHERE wk_country=" & AllGlobal.jEUROPA.ToString & " AND wk_currency=" & exchangeFrcur & " AND wk_dt>=" & exchangeDt & " ORDER BY wk_dt", Nothing)
+                ' When the target is the euro, the latest row on or before the date is tried
+                ' first, then the earliest row after it.
+                wRow = dbHelper.DbDataRow("SELECT TOP 1 * FROM twk WHERE wk_country=" & AllGlobal.jEUROPA.ToString & " AND wk_currency=" & exchangeFrcur & " AND wk_dt<=" & exchangeDt & " ORDER BY wk_dt DESC", Nothing)
                 If wRow IsNot Nothing Then
                     ' look for the first acceptable datarow
                     result = FormatNumber(CDec((1 / wRow("wk_rate")) * wRow("wk_quantity")), 6)
                     exchangeRate = result
                     Return result
                 Else
-                    wRow = dbHelper.DbDataRow("SELECT TOP 1 * FROM twk WHERE wk_country=" & AllGlobal.jEUROPA.ToString & " AND wk_currency=" & exchangeFrcur & " AND wk_dt<=" & exchangeDt & " ORDER BY wk_dt DESC", Nothing)
+                    wRow = dbHelper.DbDataRow("SELECT TOP 1 * FROM twk WHERE wk_country=" & AllGlobal.jEUROPA.ToString & " AND wk_currency=" & exchangeFrcur & " AND wk_dt>=" & exchangeDt & " ORDER BY wk_dt", Nothing)
                     If wRow IsNot Nothing Then
                         ' look for the first acceptable datarow
                         result = FormatNumber(CDec((1 / wRow("wk_rate")) * wRow("wk_quantity")), 6)
@@ -171,28 +171,30 @@ Public Class Lcur
                 Return result
             End If
 
-            ' If no row exists for the source currency, wk_rate stays 1, so the result is the
-            ' target's euro rate alone.
-            wRow = dbHelper.DbDataRow("SELECT TOP 1 * FROM twk WHERE wk_country=" & AllGlobal.jEUROPA.ToString & " AND wk_currency=" & exchangeFrcur & " AND wk_dt>=" & exchangeDt & " ORDER BY wk_dt", Nothing)
+            ' If no row exists for the source currency, 1 is returned as for the other
+            ' missing-row cases.
+            wRow = dbHelper.DbDataRow("SELECT TOP 1 * FROM twk WHERE wk_country=" & AllGlobal.jEUROPA.ToString & " AND wk_currency=" & exchangeFrcur & " AND wk_dt<=" & exchangeDt & " ORDER BY wk_dt DESC", Nothing)
             If wRow IsNot Nothing Then
                 '    convert first to euro
                 wk_rate = FormatNumber(CDec((1 / wRow("wk_rate")) * wRow("wk_quantity")), 6)
             Else
                 '    convert first to euro
-                wRow = dbHelper.DbDataRow("SELECT TOP 1 * FROM twk WHERE wk_country=" & AllGlobal.jEUROPA.ToString & " AND wk_currency=" & exchangeFrcur & " AND wk_dt<=" & exchangeDt & " ORDER BY wk_dt DESC", Nothing)
+                wRow = dbHelper.DbDataRow("SELECT TOP 1 * FROM twk WHERE wk_country=" & AllGlobal.jEUROPA.ToString & " AND wk_currency=" & exchangeFrcur & " AND wk_dt>=" & exchangeDt & " ORDER BY wk_dt", Nothing)
                 If wRow IsNot Nothing Then
                     wk_rate = FormatNumber(CDec((1 / wRow("wk_rate")) * wRow("wk_quantity")), 6)
+                Else
+                    Return result
                 End If
             End If
             ' convert to nes exchange
-            wRow = dbHelper.DbDataRow("SELECT TOP 1 * FROM twk WHERE wk_country=" & AllGlobal.jEUROPA.ToString & " AND wk_currency=" & exchangeTocur & " AND wk_dt>=" & exchangeDt & " ORDER BY wk_dt", Nothing)
+            wRow = dbHelper.DbDataRow("SELECT TOP 1 * FROM twk WHERE wk_country=" & AllGlobal.jEUROPA.ToString & " AND wk_currency=" & exchangeTocur & " AND wk_dt<=" & exchangeDt & " ORDER BY wk_dt DESC", Nothing)
             If wRow IsNot Nothing Then
                 ' Unlike the inverted leg, this product is not rounded.
                 result = (wRow("wk_rate") * wRow("wk_quantity")) * wk_rate
                 exchangeRate = result
                 Return result
             Else
-                wRow = dbHelper.DbDataRow("SELECT TOP 1 * FROM twk WHERE wk_country=" & AllGlobal.jEUROPA.ToString & " AND wk_currency=" & exchangeTocur & " AND wk_dt<=" & exchangeDt & " ORDER BY wk_dt DESC", Nothing)
+                wRow = dbHelper.DbDataRow("SELECT TOP 1 * FROM twk WHERE wk_country=" & AllGlobal.jEUROPA.ToString & " AND wk_currency=" & exchangeTocur & " AND wk_dt>=" & exchangeDt & " ORDER BY wk_dt", Nothing)
                 If wRow IsNot Nothing Then
                     result = (wRow("wk_rate") * wRow("wk_quantity")) * wk_rate
                     exchangeRate = result
@@ -201,6 +203,7 @@ Public Class Lcur
             End If
 
         Catch ex As Exception
+            Throw
         End Try
 
         Return result
