@@ -95,7 +95,7 @@ Public Class Agenda
         Dim wyNumericI As Integer = IntegerPart(CStr(Wtime))
         Dim wyNumericD As Integer = DecimalMinutes(CStr(Wtime))
         Dim wModulo As Integer
-        If wyNumericD > 60 Then
+        If wyNumericD >= 60 Then
             wModulo = wyNumericD Mod 60
             wyNumericI += (wyNumericD - wModulo) / 60
             wyNumericD = wModulo
@@ -292,9 +292,11 @@ Public Class Agenda
             wBillOnStaffId = StaffRowFromPerson(dcmAge.age_owner)("sta_id")
         End If
 
-        dcmAge.age_tas_timesheet = dcmTas.tas_timesheet
-        dcmAge.age_category = dcmTas.tas_category
-        dcmAge.age_buptypcat = dcmCat.cat_code
+        If Not buldozer = True Then
+            dcmAge.age_tas_timesheet = dcmTas.tas_timesheet
+            dcmAge.age_category = dcmTas.tas_category
+            dcmAge.age_buptypcat = dcmCat.cat_code
+        End If
 
         Dim wTas_timesheet As Boolean = dcmTas.tas_timesheet
         If buldozer = True Then
