@@ -51,11 +51,11 @@ Partial Public Class AddinModule
 
             Dim intLanguage As Integer = 0
 
-            If st.GetRegSetting("Language", "") = 0 Then
+            If Val(st.GetRegSetting("Language", "")) = 0 Then
                 intLanguage = 1
-            ElseIf st.GetRegSetting("Language", "") = 1 Then
+            ElseIf Val(st.GetRegSetting("Language", "")) = 1 Then
                 intLanguage = 2
-            ElseIf st.GetRegSetting("Language", "") = 2 Then
+            ElseIf Val(st.GetRegSetting("Language", "")) = 2 Then
 
                 intLanguage = 5
             Else
@@ -353,7 +353,7 @@ dbError:
             End If
 
         Catch ex As Exception
-
+            MsgBox(ex.Message)
 
         End Try
     End Sub
