@@ -152,11 +152,11 @@ Partial Public Class AddinModule
             Dim xWS As New selriRia.selriRia
             xWS.Url = st.GetRegSetting("CICEROWebUrl", "") & "/webservices/selriRia.asmx"
             Dim intLanguage As Integer = 0
-            If st.GetRegSetting("Language", "") = 0 Then
+            If Val(st.GetRegSetting("Language", "")) = 0 Then
                 intLanguage = 1
-            ElseIf st.GetRegSetting("Language", "") = 1 Then
+            ElseIf Val(st.GetRegSetting("Language", "")) = 1 Then
                 intLanguage = 2
-            ElseIf st.GetRegSetting("Language", "") = 2 Then
+            ElseIf Val(st.GetRegSetting("Language", "")) = 2 Then
                 intLanguage = 5
             Else
                 intLanguage = 1
@@ -307,10 +307,10 @@ Partial Public Class AddinModule
                         End If
 
                         Try
-                            newPath = newPath & "\" & Replace(aFn(0), "OK_", "").Substring(aFn(0).LastIndexOf("\") - 2)
+                            newPath = newPath & "\" & Replace(aFn(0), "OK_", "").Substring(Replace(aFn(0), "OK_", "").LastIndexOf("\")).Substring(1)
                         Catch exNewPath As Exception
                             'use convention
-                            newPath = newPath & "\" & "WebDAV_OPEN_FAILED.docx"
+                            newPath = newPath & "\" & "WebDAV_OPEN_FAILED.xlsx"
                         End Try
 
                         Try
@@ -432,7 +432,7 @@ Partial Public Class AddinModule
 
 
                     Catch ex As Exception
-
+                        MsgBox(ex.Message)
                     End Try
                 End If
 
