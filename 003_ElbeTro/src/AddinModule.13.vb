@@ -84,9 +84,27 @@ Partial Public Class AddinModule
                             Try
                                 Dim oInsp As Microsoft.Office.Interop.Outlook._Inspector = Me.OutlookApp.ActiveInspector
                                 If oInsp Is Nothing Then
-                                    outlookItem = Me.OutlookApp.ActiveExplorer.Selection(1)
+                                    Dim oExpl As Microsoft.Office.Interop.Outlook._Explorer = Me.OutlookApp.ActiveExplorer
+                                    Dim oSel As Microsoft.Office.Interop.Outlook.Selection = Nothing
+                                    Try
+                                        oSel = oExpl.Selection
+                                        outlookItem = oSel(1)
+                                    Finally
+                                        Try
+                                            If oSel IsNot Nothing Then System.Runtime.InteropServices.Marshal.ReleaseComObject(oSel)
+                                            If oExpl IsNot Nothing Then System.Runtime.InteropServices.Marshal.ReleaseComObject(oExpl)
+                                        Catch ex As Exception
+                                        End Try
+                                    End Try
                                 Else
-                                    outlookItem = oInsp.CurrentItem
+                                    Try
+                                        outlookItem = oInsp.CurrentItem
+                                    Finally
+                                        Try
+                                            System.Runtime.InteropServices.Marshal.ReleaseComObject(oInsp)
+                                        Catch ex As Exception
+                                        End Try
+                                    End Try
                                 End If
                                 Dim strSubject As String = ""
                                 Try
