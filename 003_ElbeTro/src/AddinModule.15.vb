@@ -73,19 +73,6 @@ Partial Public Class AddinModule
     Public Sub DoWsInits()
         'Web Services kunnen trager zijn, dus in een thread uitladen om opstarten OL niet te verleggen
 
-        'conversie credentials
-        Try
-            ' Each credential is read with DecryptValue(..., True) and written back with
-            ' EncryptValue(..., False). isConverted is set only after all three have been written.
-            If st.GetRegSetting("isConverted", "") = "" Then
-                st.SetRegSetting("WebServiceKey", st.EncryptValue(st.DecryptValue(st.GetRegSetting("WebServiceKey", ""), True), False))
-                st.SetRegSetting("Username", st.EncryptValue(st.DecryptValue(st.GetRegSetting("Username", ""), True), False))
-                st.SetRegSetting("Password", st.EncryptValue(st.DecryptValue(st.GetRegSetting("Password", ""), True), False))
-                st.SetRegSetting("isConverted", "true")
-            End If
-        Catch ex As Exception
-        End Try
-
         'toon algemene checks via cicero webservice
         Try
             If CBool(st.GetRegSetting("isEnabled", "")) = True Then
@@ -113,6 +100,20 @@ Partial Public Class AddinModule
 
         'nu normal login processing:
         CheckLogin()
+    End Sub
+
+    Private Sub ConvertCredentials()
+        Try
+            ' Each credential is read with DecryptValue(..., True) and written back with
+            ' EncryptValue(..., False). isConverted is set only after all three have been written.
+            If st.GetRegSetting("isConverted", "") = "" Then
+                st.SetRegSetting("WebServiceKey", st.EncryptValue(st.DecryptValue(st.GetRegSetting("WebServiceKey", ""), True), False))
+                st.SetRegSetting("Username", st.EncryptValue(st.DecryptValue(st.GetRegSetting("Username", ""), True), False))
+                st.SetRegSetting("Password", st.EncryptValue(st.DecryptValue(st.GetRegSetting("Password", ""), True), False))
+                st.SetRegSetting("isConverted", "true")
+            End If
+        Catch ex As Exception
+        End Try
     End Sub
 
     Public Sub CreateCICSettingsFromReg()
@@ -172,6 +173,10 @@ Partial Public Class AddinModule
                 Return
             End If
 
+            ' Credentials are converted before the thread starts, so InitPathTmp reads them in
+            ' the new format.
+            ConvertCredentials()
+
             ' InitPathTmp runs while this thread is still working, so neither may wait on the
             ' other.
             Dim initThread = New System.Threading.Thread(AddressOf DoWsInits)
@@ -224,7 +229,7 @@ Partial Public Class AddinModule
         ' An empty decrypted user name yields the shared root or the configured TMP folder itself,
         ' so fall back to UNKNOWN rather than treating the shared folder as one user's private
         ' folder.
-        If PathTmpGet = "C:\CLIDOCS\" Or PathTmpGet = "C:\CLIDOCS" Or PathTmpGet = "C:\CLIDOCS\\" Or PathTmpGet = st.GetRegSetting("TMPFolder", "") Then
+        If PathTmpGet = "C:\CLIDOCS\" Or PathTmpGet = "C:\CLIDOCS" Or PathTmpGet = "C:\CLIDOCS\\" Or PathTmpGet = st.GetRegSetting("TMPFolder", "") Or PathTmpGet.TrimEnd("\"c) = CStr(st.GetRegSetting("TMPFolder", "")).TrimEnd("\"c) Then
             PathTmpGet = "C:\CLIDOCS\UNKNOWN\"
         End If
         Try
