@@ -72,7 +72,7 @@ Partial Public Class AddinModule
 
         ' If the path still resolves to the bare root or to the configured TMPFolder itself, for
         ' example when the user name is empty, the UNKNOWN folder is used instead of the root.
-        If Qpattmp = "C:\CLIDOCS\" Or Qpattmp = "C:\CLIDOCS" Or Qpattmp = "C:\CLIDOCS\\" Or Qpattmp = st.GetRegSetting("TMPFolder", "") Then
+        If Qpattmp = "C:\CLIDOCS\" Or Qpattmp = "C:\CLIDOCS" Or Qpattmp = "C:\CLIDOCS\\" Or Qpattmp.TrimEnd("\"c) = (st.GetRegSetting("TMPFolder", "") & "").TrimEnd("\"c) Then
             Qpattmp = "C:\CLIDOCS\UNKNOWN\"
         End If
 
@@ -292,11 +292,13 @@ Partial Public Class AddinModule
     End Sub
 
     Public Sub EnableWebDAV()
+        Dim regKeyApp As RegistryKey = Nothing
+        Dim officeRegKey As RegistryKey = Nothing
 
         Try
 
             ' open the Office subkey
-            Dim regKeyApp As RegistryKey = _
+            regKeyApp = _
                 Registry.CurrentUser.OpenSubKey("Software\Microsoft\Office\15.0\", True)
             If regKeyApp Is Nothing Then
                 regKeyApp = Registry.CurrentUser.OpenSubKey("Software\Microsoft\Office\14.0\", True)
@@ -313,7 +315,7 @@ Partial Public Class AddinModule
             If regKeyApp Is Nothing Then Exit Sub
 
             ' get Internet key
-            Dim officeRegKey As RegistryKey = regKeyApp.OpenSubKey("Common\Internet\", True)
+            officeRegKey = regKeyApp.OpenSubKey("Common\Internet\", True)
             ' create it if don't exist
             If officeRegKey Is Nothing Then
                 officeRegKey = regKeyApp.CreateSubKey( _
@@ -327,18 +329,23 @@ Partial Public Class AddinModule
 
         Catch ex As Exception
 
+        Finally
+            If officeRegKey IsNot Nothing Then officeRegKey.Close()
+            If regKeyApp IsNot Nothing Then regKeyApp.Close()
         End Try
 
 
     End Sub
 
     Public Sub SetBrowserMode()
+        Dim regKeySoft As RegistryKey = Nothing
+        Dim officeRegKey As RegistryKey = Nothing
 
         Try
 
             ' open the Software\Microsoft subkey
             ' with write permission
-            Dim regKeySoft As RegistryKey = _
+            regKeySoft = _
                 Registry.CurrentUser.OpenSubKey("Software\Microsoft\Internet Explorer\", True)
             ' create it if don't exist
             If regKeySoft Is Nothing Then
@@ -347,7 +354,7 @@ Partial Public Class AddinModule
             End If
 
             ' open the browser emulation subkey
-            Dim officeRegKey As RegistryKey = regKeySoft.OpenSubKey("Main\FeatureControl\FEATURE_BROWSER_EMULATION\", True)
+            officeRegKey = regKeySoft.OpenSubKey("Main\FeatureControl\FEATURE_BROWSER_EMULATION\", True)
             ' create it if don't exist
             If officeRegKey Is Nothing Then
                 officeRegKey = regKeySoft.CreateSubKey( _
@@ -363,6 +370,11 @@ Partial Public Class AddinModule
 
         Catch ex As Exception
 
+        Finally
+            If officeRegKey IsNot Nothing Then officeRegKey.Close()
+            If regKeySoft IsNot Nothing Then regKeySoft.Close()
+            officeRegKey = Nothing
+            regKeySoft = Nothing
         End Try
 
         'set for 64 bit versions
@@ -371,7 +383,7 @@ Partial Public Class AddinModule
 
             ' open the Software\Microsoft subkey
             ' with write permission
-            Dim regKeySoft As RegistryKey = _
+            regKeySoft = _
                 Registry.CurrentUser.OpenSubKey("Software\WOW6432Node\Microsoft\Internet Explorer\", True)
             ' create it if don't exist
             If regKeySoft Is Nothing Then
@@ -380,7 +392,7 @@ Partial Public Class AddinModule
             End If
 
             ' open the browser emulation subkey
-            Dim officeRegKey As RegistryKey = regKeySoft.OpenSubKey("Main\FeatureControl\FEATURE_BROWSER_EMULATION\", True)
+            officeRegKey = regKeySoft.OpenSubKey("Main\FeatureControl\FEATURE_BROWSER_EMULATION\", True)
             ' create it if don't exist
             If officeRegKey Is Nothing Then
                 officeRegKey = regKeySoft.CreateSubKey( _
@@ -395,6 +407,9 @@ Partial Public Class AddinModule
 
         Catch ex As Exception
 
+        Finally
+            If officeRegKey IsNot Nothing Then officeRegKey.Close()
+            If regKeySoft IsNot Nothing Then regKeySoft.Close()
         End Try
 
     End Sub
