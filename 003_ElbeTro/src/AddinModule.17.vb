@@ -40,6 +40,7 @@ Partial Public Class AddinModule
             End If
 
         Catch ex As Exception
+            MsgBox(ex.Message)
 
 
         End Try
