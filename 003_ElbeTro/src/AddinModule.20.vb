@@ -123,12 +123,13 @@ Partial Public Class AddinModule
                             str = selriRia.updateCLIMail(st.DecryptValue(st.GetRegSetting("WebServiceKey", ""), False), st.GetRegSetting("Username", ""), st.GetRegSetting("Password", ""), lang, st.createFileBuffer(newPath), path)
 
                             ' Any reply other than "OK" is shown to the user as is. Exceptions
-                            ' from the call are swallowed without a message.
+                            ' from the call are shown by their message.
                             If str <> "OK" Then
                                 MsgBox(str)
                             End If
 
                         Catch ex As System.Exception
+                            MsgBox(ex.Message)
                         End Try
 
                     Else
@@ -301,14 +302,20 @@ Partial Public Class AddinModule
         End Try
 
     End Sub
+    Private taskEntryIdSavedByAddin As String = ""
+
     ''' <summary>
-    ''' This runs on a worker thread started by TaskItems_ItemChange. The item passed in is
+    ''' This is called by TaskItems_ItemChange. The item passed in is
     ''' released in the Finally below, so callers must not use it afterwards.
     ''' </summary>
     Public Sub DoTaskItems_ItemChange(ByVal item As Object)
         Try
             If CBool(st.GetRegSetting("isEnabled", "")) Then
                 Try
+                    If taskEntryIdSavedByAddin <> "" AndAlso CStr(item.EntryID) = taskEntryIdSavedByAddin Then
+                        taskEntryIdSavedByAddin = ""
+                        Exit Sub
+                    End If
                     ' The item is saved before its fields are read, so the values sent match
                     ' what is stored.
                     item.Save()
@@ -377,12 +384,16 @@ Partial Public Class AddinModule
                                 dateEnd = dateCICERO
                             End If
 
-                            item.StartDate = dateCICERO
-                            item.DueDate = dateEnd
+                            If item.StartDate <> dateCICERO OrElse item.DueDate <> dateEnd Then
+                                item.StartDate = dateCICERO
+                                item.DueDate = dateEnd
 
-                            item.Save()
+                                taskEntryIdSavedByAddin = CStr(item.EntryID)
+                                item.Save()
+                            End If
 
                         Catch ex As System.Exception
+                            taskEntryIdSavedByAddin = ""
                         End Try
 
                     End If
@@ -404,10 +415,8 @@ Partial Public Class AddinModule
         End Try
     End Sub
     Private Sub TaskItems_ItemChange(ByVal item As Object)
-        ' The Sub takes one Object, so it binds as a ParameterizedThreadStart and the changed
-        ' item is handed over through Start.
-        Dim t1 As New Thread(AddressOf DoTaskItems_ItemChange)
-        t1.Start(item)
+        ' The changed item is handed over directly, on the thread that raised the event.
+        DoTaskItems_ItemChange(item)
     End Sub
     Public Function GetUserPrimaryAddressByClient() As String
         Try
