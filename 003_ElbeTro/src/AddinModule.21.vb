@@ -58,7 +58,6 @@ Partial Public Class AddinModule
                                         objItemRespond = tmpRespond
 
                                         'release com object
-                                        System.Runtime.InteropServices.Marshal.ReleaseComObject(tmpRespond)
                                         System.Runtime.InteropServices.Marshal.ReleaseComObject(objExplorer)
                                     Else
                                         If OutlookApp.ActiveExplorer.Selection.Count > 0 Then
@@ -173,7 +172,6 @@ Partial Public Class AddinModule
                                         objItemRespond = tmpRespond
 
                                         'release com object
-                                        System.Runtime.InteropServices.Marshal.ReleaseComObject(tmpRespond)
                                         System.Runtime.InteropServices.Marshal.ReleaseComObject(objExplorer)
                                     Else
                                         If OutlookApp.ActiveExplorer.Selection.Count > 0 Then
@@ -290,11 +288,13 @@ Partial Public Class AddinModule
                                     dtRowEnd = dtRowStart
                                 End If
 
-                                'modify calendar item date
-                                item.Start = dtRowStart
-                                item.End = dtRowEnd
-                                'save event
-                                item.Save()
+                                If item.Start <> dtRowStart OrElse item.End <> dtRowEnd Then
+                                    'modify calendar item date
+                                    item.Start = dtRowStart
+                                    item.End = dtRowEnd
+                                    'save event
+                                    item.Save()
+                                End If
                             Catch ex As Exception
                                 'error retreiving datas
                             End Try
@@ -316,8 +316,7 @@ Partial Public Class AddinModule
         End Try
     End Sub
     Private Sub AppointmentItems_ItemChange(ByVal item As Object)
-        Dim thrSearch As New Thread(AddressOf DoAppointmentItems_Itemchange)
-        thrSearch.Start(item)
+        DoAppointmentItems_Itemchange(item)
     End Sub
 
     Private Sub AppointmentItems_ItemAdd(ByVal item As Object)
