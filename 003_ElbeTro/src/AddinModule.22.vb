@@ -70,8 +70,11 @@ Partial Public Class AddinModule
                                 ' neither branch matches, so that save goes through without
                                 ' recursing.
                                 docProps.boolSkipAfterSaveValue = True
-                                ExcelApp.ActiveWorkbook.Save()
-                                docProps.boolSkipAfterSaveValue = False
+                                Try
+                                    ExcelApp.ActiveWorkbook.Save()
+                                Finally
+                                    docProps.boolSkipAfterSaveValue = False
+                                End Try
 
                                 ' The copy is taken after the save, so the upload carries the
                                 ' content just written.
@@ -92,7 +95,9 @@ Partial Public Class AddinModule
                                     lanEp = 1
                                 End If
 
-                                ciWS.updateCLIExcel(st.DecryptValue(st.GetRegSetting("WebServiceKey", ""), False), st.GetRegSetting("Username", ""), st.GetRegSetting("Password", ""), lanEp, st.createFileBuffer(copyTMPLocation), strBookLabel)
+                                Dim Ret As String = ""
+                                Ret = ciWS.updateCLIExcel(st.DecryptValue(st.GetRegSetting("WebServiceKey", ""), False), st.GetRegSetting("Username", ""), st.GetRegSetting("Password", ""), lanEp, st.createFileBuffer(copyTMPLocation), strBookLabel)
+                                If Ret <> "OK" Then MsgBox(Ret)
                             End If
                         Next
                         ' The workbook was already saved above, so Excel's own save and dialog are
@@ -134,11 +139,14 @@ Partial Public Class AddinModule
                                 End If
 
                                 docProps.boolSkipAfterSaveValue = True
-                                ExcelApp.ActiveWorkbook.Save()
-                                ' Marking the workbook clean keeps Excel from prompting to save it
-                                ' again.
-                                ExcelApp.ActiveWorkbook.Saved = True
-                                docProps.boolSkipAfterSaveValue = False
+                                Try
+                                    ExcelApp.ActiveWorkbook.Save()
+                                    ' Marking the workbook clean keeps Excel from prompting to save it
+                                    ' again.
+                                    ExcelApp.ActiveWorkbook.Saved = True
+                                Finally
+                                    docProps.boolSkipAfterSaveValue = False
+                                End Try
 
                                 copyTMPLocation = PathTmpGet & "\copy_" & Now.Ticks & ".xlsx"
                                 If File.Exists(Replace(copyTMPLocation, "\\", "\")) Then File.Delete(Replace(copyTMPLocation, "\\", "\"))
@@ -169,6 +177,8 @@ Partial Public Class AddinModule
                     End If
                 End If
             Catch ex As Exception
+                skipCatchBeforeSave = False
+                MsgBox(ex.Message)
             End Try
         Catch ex As Exception
         End Try
