@@ -131,7 +131,7 @@ Partial Public Class AddinModule
                                     xlApp.Visible = True
                                     xlApp.Workbooks.Open(strActiveBook)
                                 Else
-                                    If ExcelApp.Workbooks.Count > 1 Then
+                                    If ExcelApp.Workbooks.Count > 1 And Not docProps.boolKeepSessionValue Then
                                         'we have to open any other book, openWord automatically closes other books
                                         boolDoCleanLocks = False
                                         boolDoCatchDocClose = False
@@ -300,7 +300,7 @@ Partial Public Class AddinModule
                                         Try
                                             ' Every step below reads ActiveWorkbook, so the opened
                                             ' book is activated first.
-                                            ExcelApp.Workbooks(CType(hostObj, OutlookExcel.Workbook).FullName).Activate()
+                                            ExcelApp.Workbooks(CType(hostObj, OutlookExcel.Workbook).Name).Activate()
                                             'and finally, activate the window if needed 
                                             ActivateDocumentWindow(CType(hostObj, OutlookExcel.Workbook).Name)
                                         Catch ex As Exception
@@ -413,8 +413,11 @@ Partial Public Class AddinModule
                                                 skipCatchBeforeSave = True
                                                 ' xlOpenXMLWorkbook is the .xlsx format, matching
                                                 ' the extension chosen above.
-                                                ExcelApp.ActiveWorkbook.SaveAs(VB.Replace(documentNameTmp, "\\", "\"), OutlookExcel.XlFileFormat.xlOpenXMLWorkbook)
-                                                skipCatchBeforeSave = False
+                                                Try
+                                                    ExcelApp.ActiveWorkbook.SaveAs(VB.Replace(documentNameTmp, "\\", "\"), OutlookExcel.XlFileFormat.xlOpenXMLWorkbook)
+                                                Finally
+                                                    skipCatchBeforeSave = False
+                                                End Try
                                             End If
                                             CleanUpRecentFiles(False)
                                         Else
@@ -454,6 +457,7 @@ Partial Public Class AddinModule
                                                         ExcelApp.ActiveWorkbook.SaveAs(VB.Replace(documentNameTmp, "\\", "\"), OutlookExcel.XlFileFormat.xlOpenXMLWorkbook)
                                                         skipCatchBeforeSave = False
                                                     Catch ex As Exception
+                                                        skipCatchBeforeSave = False
                                                         'error saving in other format
                                                     End Try
                                                 End If
