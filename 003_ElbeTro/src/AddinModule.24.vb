@@ -179,7 +179,7 @@ Partial Public Class AddinModule
                 docProps.boolKeepSessionValue = True
 
                 Dim objdoc As Word.Document
-                objdoc = New Word.Document
+                objdoc = Nothing
 
                 With WordApp.Documents
                     ' Opens the merged temp copy, not the original document.
@@ -197,8 +197,8 @@ Partial Public Class AddinModule
 
     Public Function SReplace(ByVal strReplace As String, ByVal oldValue As String, ByVal newValue As String, Optional ByVal isCaseSensative As Boolean = False) As String
         Try
-            ' Text comparison makes matching ignore case.
-            SReplace = Replace(strReplace, oldValue, newValue, , , CompareMethod.Text)
+            ' Text comparison makes matching ignore case unless case sensitivity is requested.
+            SReplace = Replace(strReplace, oldValue, newValue, , , If(isCaseSensative, CompareMethod.Binary, CompareMethod.Text))
         Catch ex As Exception
             SReplace = strReplace
         End Try
