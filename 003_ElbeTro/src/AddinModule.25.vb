@@ -34,13 +34,13 @@ Partial Public Class AddinModule
                 msgWordApp.Selection.Find.Text = "{?"
                 msgWordApp.Selection.Find.MatchCase = False
                 msgWordApp.Selection.Find.Forward = True
-                msgWordApp.Selection.Find.Execute()
+                Dim found = msgWordApp.Selection.Find.Execute()
 
-                ' A failed Find leaves the selection where it was, so a start of zero is read as
-                ' "no field found".
+                ' A failed Find leaves the selection where it was, so the result of Execute
+                ' decides whether a field was found.
                 Dim start = msgWordApp.Selection.Start
 
-                If CInt(start) > 0 Then
+                If CBool(found) Then
                     'a left boundary is found
                     'continue find the closed right brace
                     msgWordApp.Selection.MoveRight(1)
@@ -91,6 +91,7 @@ Partial Public Class AddinModule
 
                         If mailItem IsNot Nothing Then
                             Marshal.ReleaseComObject(mailItem)
+                            mailItem = Nothing
                         End If
                     Catch exc As Exception
                     End Try
@@ -151,8 +152,8 @@ Partial Public Class AddinModule
             'save and release:
             Try
 
-                ' Finally also runs on the Exit Sub paths, so the mail is saved there too.
-                mailItem.Save()
+                ' Finally also runs on the Exit Sub paths; a mail item already released there is skipped.
+                If mailItem IsNot Nothing Then mailItem.Save()
                 If msgWordApp IsNot Nothing Then
 
                     Try
