@@ -56,8 +56,8 @@ Partial Public Class AddinModule
                             ' define some commonly used variables
                             If TypeOf hostDoc Is Microsoft.Office.Interop.Outlook._Explorer Then
 
+                                Dim myinspectoritem As Microsoft.Office.Interop.Outlook.Explorer = Nothing
                                 Try
-                                    Dim myinspectoritem As Microsoft.Office.Interop.Outlook.Explorer = Nothing
                                     Dim acitem As Object = Nothing
                                     myinspectoritem = OutlookApp.ActiveExplorer()
                                     If Not myinspectoritem Is Nothing Then
@@ -85,6 +85,7 @@ Partial Public Class AddinModule
                                                     MsgBox("No message found")
                                                 End If
                                             End If
+                                            Try : Runtime.InteropServices.Marshal.ReleaseComObject(myinspectoritem) : Catch : End Try
 
                                         End If
                                     End If
@@ -94,6 +95,9 @@ Partial Public Class AddinModule
                                     Exit Select
 
                                 Catch ex As Exception
+                                    If Not myinspectoritem Is Nothing Then
+                                        Try : Runtime.InteropServices.Marshal.ReleaseComObject(myinspectoritem) : Catch : End Try
+                                    End If
                                     ' This may have been fired from Attachment Save As Dialog in Inspector.
 
                                     If OutlookApp.ActiveExplorer.Selection.Count > 0 Then
@@ -135,6 +139,10 @@ Partial Public Class AddinModule
                                         BookInspectorMSG(False, doUpdateSubmissionDT, isNewMail, Nothing, False)
 
                                     End If
+                                    If Not myitem Is Nothing Then
+                                        Runtime.InteropServices.Marshal.ReleaseComObject(myitem)
+                                    End If
+                                    Runtime.InteropServices.Marshal.ReleaseComObject(myitempropertyasitem)
 
 
                                 End If
