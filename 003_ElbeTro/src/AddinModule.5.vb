@@ -133,16 +133,26 @@ Partial Public Class AddinModule
             Dim cWS As New ElbeTro.selriRia.selriRia
             cWS.Url = st.GetRegSetting("CICEROWebUrl", "") & "/webservices/selriRia.asmx"
             Dim langToSend As Integer = 0
-            If st.GetRegSetting("Language", "") = 0 Then
+            If Val(st.GetRegSetting("Language", "")) = 0 Then
                 langToSend = 1
-            ElseIf st.GetRegSetting("Language", "") = 1 Then
+            ElseIf Val(st.GetRegSetting("Language", "")) = 1 Then
                 langToSend = 2
-            ElseIf st.GetRegSetting("Language", "") = 2 Then
+            ElseIf Val(st.GetRegSetting("Language", "")) = 2 Then
                 langToSend = 5
             Else
                 langToSend = 1
             End If
-            Dim xRes As String = cWS.saveElbeTro(st.DecryptValue(st.GetRegSetting("WebServiceKey", ""), False), st.GetRegSetting("Username", ""), st.GetRegSetting("Password", ""), langToSend, st.createFileBuffer(DocCopy))
+            Dim xRes As String = ""
+            Try
+                xRes = cWS.saveElbeTro(st.DecryptValue(st.GetRegSetting("WebServiceKey", ""), False), st.GetRegSetting("Username", ""), st.GetRegSetting("Password", ""), langToSend, st.createFileBuffer(DocCopy))
+            Catch ex As Exception
+                Try
+                    System.IO.File.Delete(DocCopy)
+                Catch ex2 As Exception
+
+                End Try
+                Throw
+            End Try
 
             WordApp.ActiveDocument.BuiltInDocumentProperties("Title") = ""
             WordApp.ActiveDocument.BuiltInDocumentProperties("Comments") = ""
@@ -248,7 +258,7 @@ Partial Public Class AddinModule
                                 docIdPath = xRes.Split("|")
                             End If
                             Try
-                                openPath = openPath & "\" & Replace(docIdPath(0), "OK_", "").Substring(docIdPath(0).LastIndexOf("\") - 2)
+                                openPath = openPath & "\" & Replace(docIdPath(0), "OK_", "").Substring(Replace(docIdPath(0), "OK_", "").LastIndexOf("\")).Substring(1)
                             Catch ex As Exception
                                 openPath = openPath & "\" & "WebDAV_OPEN_FAILED.docx"
                             End Try
@@ -366,6 +376,7 @@ Partial Public Class AddinModule
                                 CleanUpRecentFiles(False)
                             End Try
                         Catch ex As Exception
+                            MsgBox(ex.Message)
                         End Try
                     End If
 
