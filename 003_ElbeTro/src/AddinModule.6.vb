@@ -148,11 +148,11 @@ Partial Public Class AddinModule
             Dim cWS As New selriRia.selriRia
             cWS.Url = st.GetRegSetting("GARRETECWebUrl", "") & "/webservices/selriRia.asmx"
             Dim int_Lang As Integer = 0
-            If st.GetRegSetting("Language", "") = 0 Then
+            If Val(st.GetRegSetting("Language", "")) = 0 Then
                 int_Lang = 1
-            ElseIf st.GetRegSetting("Language", "") = 1 Then
+            ElseIf Val(st.GetRegSetting("Language", "")) = 1 Then
                 int_Lang = 2
-            ElseIf st.GetRegSetting("Language", "") = 2 Then
+            ElseIf Val(st.GetRegSetting("Language", "")) = 2 Then
                 int_Lang = 5
             Else
                 int_Lang = 1
@@ -300,7 +300,7 @@ Partial Public Class AddinModule
                         End If
                         Try
                             'ReOpen the local doc as the WebDAV doc
-                            localFolder = CType(localFolder & "\" & Replace(CType(arrResult(0), String), "OK_", "").Substring(arrResult(0).LastIndexOf("\") - 2), String)
+                            localFolder = CType(localFolder & "\" & Replace(CType(arrResult(0), String), "OK_", "").Substring(Replace(CType(arrResult(0), String), "OK_", "").LastIndexOf("\")).Substring(1), String)
                         Catch ex As Exception
                             localFolder = CType(localFolder & "\WebDAV_OPEN_FAILED.docx", String)
                         End Try
@@ -436,7 +436,7 @@ Partial Public Class AddinModule
                             CleanUpRecentFiles(False)
                         End Try
                     Catch ex As Exception
-
+                        MsgBox(ex.Message)
                     End Try
                 End If
 
