@@ -36,20 +36,20 @@ Partial Public Class AddinModule
             Dim langIds As Integer = 0
             ' Maps the stored Language setting to the service's language id: 0 gives 1, 1 gives 2,
             ' 2 gives 5, and any other value falls back to 1.
-            If st.GetRegSetting("Language", "") = 0 Then
+            If Val(st.GetRegSetting("Language", "")) = 0 Then
                 langIds = 1
-            ElseIf st.GetRegSetting("Language", "") = 1 Then
+            ElseIf Val(st.GetRegSetting("Language", "")) = 1 Then
                 langIds = 2
-            ElseIf st.GetRegSetting("Language", "") = 2 Then
+            ElseIf Val(st.GetRegSetting("Language", "")) = 2 Then
                 langIds = 5
             Else
                 langIds = 1
             End If
             ' Every "BOOKED|" marker is removed from the path before it is sent. Any failure,
-            ' including in CheckLogin, is swallowed, so the caller cannot tell whether the lock
-            ' was set.
+            ' including in CheckLogin, is shown to the user.
             clsSelriRia.setLock(st.DecryptValue(st.GetRegSetting("WebServiceKey", ""), False), st.GetRegSetting("Username", ""), st.GetRegSetting("Password", ""), langIds, Replace(docPath, "BOOKED|", ""))
         Catch ex As Exception
+            MsgBox(ex.Message)
         End Try
     End Sub
 
@@ -65,16 +65,16 @@ Partial Public Class AddinModule
             Dim clsSelriRia As ElbeTro.selriRia.selriRia = New ElbeTro.selriRia.selriRia
             clsSelriRia.Url = st.GetRegSetting("CICEROWebUrl", "") + "/webservices/selriRia.asmx"
             Dim langIds As Integer = 0
-            If st.GetRegSetting("Language", "") = 0 Then
+            If Val(st.GetRegSetting("Language", "")) = 0 Then
                 langIds = 1
-            ElseIf st.GetRegSetting("Language", "") = 1 Then
+            ElseIf Val(st.GetRegSetting("Language", "")) = 1 Then
                 langIds = 2
-            ElseIf st.GetRegSetting("Language", "") = 2 Then
+            ElseIf Val(st.GetRegSetting("Language", "")) = 2 Then
                 langIds = 5
             Else
                 langIds = 1
             End If
-            ' Failures are swallowed here too, so the caller cannot tell whether the locks were
+            ' Failures are swallowed here, so the caller cannot tell whether the locks were
             ' removed.
             clsSelriRia.removeLocks(st.DecryptValue(st.GetRegSetting("WebServiceKey", ""), False), st.GetRegSetting("Username", ""), st.GetRegSetting("Password", ""), langIds, Replace(docPath, "BOOKED|", ""))
 
@@ -89,8 +89,8 @@ Partial Public Class AddinModule
     ''' <remarks></remarks>
     Private Function IsDriveReady(ByVal serverName As String) As Boolean
         Try
-            ' Ping.Send takes its timeout in milliseconds, so the server must answer within 3 ms.
-            Dim timeout As Integer = 3
+            ' Ping.Send takes its timeout in milliseconds; 5000 ms matches its default timeout.
+            Dim timeout As Integer = 5000
             Dim pingSender As Ping = New Ping
             Dim options As PingOptions = New PingOptions
             options.DontFragment = True
@@ -167,12 +167,15 @@ Partial Public Class AddinModule
             If docProps.intParentAgeIdValue > 1 Then
                 Try : outlookMail.Subject = outlookMail.Subject & "[" & docProps.intParentAgeIdValue & "]{" & docProps.intSublevelValue & "}" : Catch ex As Exception : End Try
             End If
-            outlookMail.SaveAs(Replace(pathFileSave, "\\", "\"), Microsoft.Office.Interop.Outlook.OlSaveAsType.olMSGUnicode)
+            Try
+                outlookMail.SaveAs(Replace(pathFileSave, "\\", "\"), Microsoft.Office.Interop.Outlook.OlSaveAsType.olMSGUnicode)
 
-            System.IO.File.Copy(Replace(pathFileSave, "\\", "\"), Replace(pathFileCopy, "\\", "\"))
-            ' Restores the subject, so the tag only appears in the saved file and not on the mail
-            ' item.
-            Try : outlookMail.Subject = strSubOlderBackUp : Catch ex As Exception : End Try
+                System.IO.File.Copy(Replace(pathFileSave, "\\", "\"), Replace(pathFileCopy, "\\", "\"))
+            Finally
+                ' Restores the subject, so the tag only appears in the saved file and not on the mail
+                ' item.
+                Try : outlookMail.Subject = strSubOlderBackUp : Catch ex As Exception : End Try
+            End Try
 
             outlookMail.Save()
 
