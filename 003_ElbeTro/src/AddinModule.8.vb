@@ -153,11 +153,11 @@ Partial Public Class AddinModule
             ciceroservice = New selriRia.selriRia
             ciceroservice.Url = st.GetRegSetting("CICEROWebUrl", "") & "/webservices/selriRia.asmx"
             lgLanguage = 0
-            If st.GetRegSetting("Language", "") = 0 Then
+            If Val(st.GetRegSetting("Language", "")) = 0 Then
                 lgLanguage = 1
-            ElseIf st.GetRegSetting("Language", "") = 1 Then
+            ElseIf Val(st.GetRegSetting("Language", "")) = 1 Then
                 lgLanguage = 2
-            ElseIf st.GetRegSetting("Language", "") = 2 Then
+            ElseIf Val(st.GetRegSetting("Language", "")) = 2 Then
                 lgLanguage = 5
             Else
                 lgLanguage = 1
@@ -287,7 +287,7 @@ Partial Public Class AddinModule
                                 filelist = strReturn.Split("|")
                             End If
                             Try
-                                strPathName = strPathName & "\" & Replace(filelist(0), "OK_", "", 1, -1, vbTextCompare).Substring(filelist(0).LastIndexOf("\") - 2)
+                                strPathName = strPathName & "\" & Replace(filelist(0), "OK_", "", 1, -1, vbTextCompare).Substring(Replace(filelist(0), "OK_", "", 1, -1, vbTextCompare).LastIndexOf("\")).Substring(1)
                             Catch ex As Exception
                                 strPathName = strPathName & "\" & "WebDAV_OPEN_FAILED.xlsx"
                                 'don't worry about this
@@ -406,7 +406,7 @@ Partial Public Class AddinModule
                             End Try
 
                         Catch ex As Exception
-                            'don't really care here, it's just clean up
+                            MsgBox(ex.Message)
                         End Try
                     End If
 
