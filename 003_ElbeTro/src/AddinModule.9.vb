@@ -31,8 +31,8 @@ Partial Public Class AddinModule
                     Try
                         Dim item As Object = Me.OutlookApp.ActiveExplorer.Selection.Item(cnt + 1)
                         If IsValidItem(item) Then
-                            emls.Add(item)
                             refStr &= SaveMSG(Me.OutlookApp.ActiveExplorer.Selection.Item(cnt + 1)) + "|"
+                            emls.Add(item)
                         End If
                     Catch ex As Exception
                     End Try
@@ -52,11 +52,11 @@ Partial Public Class AddinModule
             ws.Url = st.GetRegSetting("CICEROWebUrl") & "/webservices/selriRia.asmx"
 
             Dim le As Integer = 0
-            If st.GetRegSetting("Language") = 0 Then
+            If Val(st.GetRegSetting("Language")) = 0 Then
                 le = 1
-            ElseIf st.GetRegSetting("Language") = 1 Then
+            ElseIf Val(st.GetRegSetting("Language")) = 1 Then
                 le = 2
-            ElseIf st.GetRegSetting("Language") = 2 Then
+            ElseIf Val(st.GetRegSetting("Language")) = 2 Then
                 le = 5
             Else
                 le = 1
@@ -71,6 +71,15 @@ Partial Public Class AddinModule
                     System.Threading.Thread.Sleep(100)
                 Else
                     MsgBox(resStr)
+                    Try
+                        For Each uploadedID As String In batchedCliMailIDs.Split("|"c)
+                            If uploadedID <> "" Then
+                                ws.removeCLIMail(st.DecryptValue(st.GetRegSetting("WebServiceKey")), st.GetRegSetting("Username"), st.GetRegSetting("Password"), le, uploadedID)
+                                System.Threading.Thread.Sleep(100)
+                            End If
+                        Next
+                    Catch ex As Exception
+                    End Try
                     Exit Sub
                 End If
             Next
@@ -149,6 +158,7 @@ Partial Public Class AddinModule
                 End Try
             End If
         Catch e As Exception
+            MsgBox(e.Message)
         End Try
     End Sub
 End Class
