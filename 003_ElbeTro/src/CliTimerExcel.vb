@@ -11,6 +11,7 @@ Friend Class CLITimerExcel
 
     Dim _timer As Timer
     Dim _seconds As Integer
+    Private ReadOnly _lock As New Object
 
     Private Property _timerValue() As Timer
         Get
@@ -38,10 +39,12 @@ Friend Class CLITimerExcel
 
             ' Older timers are stopped first so that a second Start never leaves two timers adding
             ' to the same count.
+            SyncLock _lock
             StopAllTimers()
 
             ' The count starts at 1, not 0. After three ticks getTimeElapsed returns 31.
             _secondsValue = 1
+            End SyncLock
 
             ' Step 1
             '   Choose an interval (here 10 seconds). The elapsed event is fired automatically within the elapsed interval.
@@ -65,6 +68,7 @@ Friend Class CLITimerExcel
 
     Sub Finish()
 
+        SyncLock _lock
         Try
 
             _secondsValue = 0
@@ -75,6 +79,7 @@ Friend Class CLITimerExcel
         Catch ex As Exception
 
         End Try
+        End SyncLock
 
     End Sub
 
@@ -84,7 +89,11 @@ Friend Class CLITimerExcel
 
             ' This runs on a thread-pool thread, not the caller's thread. The step is 10 seconds,
             ' so a 25-second run reports 21.
-            _secondsValue += 10
+            SyncLock _lock
+                If CType(sender, Timers.Timer).Enabled Then
+                    _secondsValue += 10
+                End If
+            End SyncLock
 
         Catch ex As Exception
 
