@@ -156,6 +156,7 @@ Public Class standard
             regKey2.SetValue("Excel.exe", "11001", Microsoft.Win32.RegistryValueKind.DWord)
 
             regKey2.Close()
+            regKey.Close()
 
         Catch ex As Exception
 
@@ -453,7 +454,7 @@ Public Class standard
         ' If the certificate is a valid, signed certificate, return true.
         If sslPolicyErrors = SslPolicyErrors.None Then Return True
 		' If there are errors in the certificate chain, look at each error to determine the cause.
-		If (sslPolicyErrors And SslPolicyErrors.RemoteCertificateChainErrors) <> 0 Then
+		If sslPolicyErrors = SslPolicyErrors.RemoteCertificateChainErrors Then
 		If (chain IsNot Nothing AndAlso chain.ChainStatus IsNot Nothing) Then
 			For Each status In chain.ChainStatus
 				If (certificate.Subject = certificate.Issuer) AndAlso (status.Status = X509ChainStatusFlags.UntrustedRoot) Then
@@ -564,7 +565,7 @@ Public Class standard
             If CLng(wtok1(0)) = 1 And CLng(wtok1(1)) = 1 And wSplit = 99 Then
                 wSplit = "99" & wSplit
             Else
-                If CLng(wSplit) < CLng(wSplit) + 28 Then
+                If CLng(wSplit) <= 29 Then
                     If CLng(wtok1(0)) = 1 And CLng(wtok1(1)) = 1 And wSplit = 0 Then
                         wSplit = "19" & wSplit
                     Else
@@ -612,6 +613,8 @@ Public Class standard
             Else
                 wYear = 2000 + Val(Left(CStr(Wdt), 2))
             End If
+            wMonth = Convert.ToInt32(Mid(CStr(Wdt), 3, 2))
+            wDay = Convert.ToInt32(Mid(CStr(Wdt), 5, 2))
         Else
             wYear = DateStartOn.Year
             wMonth = DateStartOn.Month
