@@ -69,7 +69,7 @@ Public Class Db
                         If Not HttpContext.Current.Cache("myTransactionConnection" & HttpContext.Current.Session.SessionID) Is Nothing Then
                             dbConnection = CType(HttpContext.Current.Cache("myTransactionConnection" & HttpContext.Current.Session.SessionID), SqlConnection)
                         Else
-                            System.Web.HttpContext.Current.Cache.Add("myTransactionConnection" & HttpContext.Current.Session.SessionID, dbConnection, Nothing, DateTime.MaxValue, TimeSpan.FromMinutes(1), System.Web.Caching.CacheItemPriority.Normal, Nothing)
+                            System.Web.HttpContext.Current.Cache.Add("myTransactionConnection" & HttpContext.Current.Session.SessionID, dbConnection, Nothing, DateTime.MaxValue, TimeSpan.FromMinutes(1), System.Web.Caching.CacheItemPriority.Normal, New System.Web.Caching.CacheItemRemovedCallback(AddressOf OnTransactionConnectionRemoved))
                         End If
                         dbCommand = New SqlCommand(wSelectQuery2, dbConnection)
                         dbCommand.CommandTimeout = DbCommandTimeout
@@ -91,7 +91,7 @@ Public Class Db
                                 End If
                                 dbAdapter.Fill(myDataSet)
                             Catch ex As Exception
-                                'ignore
+                                Throw
                             Finally
                                 If dbConnection.State Then dbConnection.Close()
                                 dbConnection.Dispose()
@@ -177,7 +177,7 @@ Public Class Db
                         If Not HttpContext.Current.Cache("myTransactionConnection" & HttpContext.Current.Session.SessionID) Is Nothing Then
                             dbConnection = CType(HttpContext.Current.Cache("myTransactionConnection" & HttpContext.Current.Session.SessionID), SqlConnection)
                         Else
-                            System.Web.HttpContext.Current.Cache.Add("myTransactionConnection" & HttpContext.Current.Session.SessionID, dbConnection, Nothing, DateTime.MaxValue, TimeSpan.FromMinutes(1), System.Web.Caching.CacheItemPriority.Normal, Nothing)
+                            System.Web.HttpContext.Current.Cache.Add("myTransactionConnection" & HttpContext.Current.Session.SessionID, dbConnection, Nothing, DateTime.MaxValue, TimeSpan.FromMinutes(1), System.Web.Caching.CacheItemPriority.Normal, New System.Web.Caching.CacheItemRemovedCallback(AddressOf OnTransactionConnectionRemoved))
                         End If
                         dbCommand = New SqlCommand(wSelectQuery2, dbConnection)
                         dbCommand.CommandTimeout = DbCommandTimeout
@@ -199,7 +199,7 @@ Public Class Db
                                 End If
                                 dbAdapter.Fill(myDataTable)
                             Catch ex As Exception
-                                'ignore
+                                Throw
                             Finally
                                 If dbConnection.State Then dbConnection.Close()
                                 dbConnection.Dispose()
@@ -322,7 +322,7 @@ Public Class Db
                         If Not HttpContext.Current.Cache("myTransactionConnection" & HttpContext.Current.Session.SessionID) Is Nothing Then
                             dbConnection = CType(HttpContext.Current.Cache("myTransactionConnection" & HttpContext.Current.Session.SessionID), SqlConnection)
                         Else
-                            System.Web.HttpContext.Current.Cache.Add("myTransactionConnection" & HttpContext.Current.Session.SessionID, dbConnection, Nothing, DateTime.MaxValue, TimeSpan.FromMinutes(1), System.Web.Caching.CacheItemPriority.Normal, Nothing)
+                            System.Web.HttpContext.Current.Cache.Add("myTransactionConnection" & HttpContext.Current.Session.SessionID, dbConnection, Nothing, DateTime.MaxValue, TimeSpan.FromMinutes(1), System.Web.Caching.CacheItemPriority.Normal, New System.Web.Caching.CacheItemRemovedCallback(AddressOf OnTransactionConnectionRemoved))
                         End If
                         Try
                             dbCommand = New SqlCommand(wSelectQuery2, dbConnection)
@@ -338,7 +338,7 @@ Public Class Db
                             End If
 
                         Catch ex As Exception
-                            wDbExecuteValue = 0
+                            Throw
                         End Try
                     Else
                         If Not HttpContext.Current.Cache("myTransactionConnection" & HttpContext.Current.Session.SessionID) Is Nothing Then
@@ -358,7 +358,7 @@ Public Class Db
                                 End If
 
                             Catch ex As Exception
-                                'ignore
+                                Throw
                             Finally
                                 If dbConnection.State Then dbConnection.Close()
                                 dbConnection.Dispose()
@@ -577,7 +577,8 @@ Public Class Db
     End Function
 
     Public Function DbSqlNow() As String
-        Return "'" & Now.Year.ToString & "/" & Right("00" & Now.Month.ToString, 2) & "/" & Now.Day.ToString & " " & Right("00" & Now.Hour.ToString, 2) & ":" & Right("00" & Now.Minute.ToString, 2) & ":" & Right("00" & Now.Second.ToString, 2) & "'"
+        Dim wNow As DateTime = Now
+        Return "'" & wNow.Year.ToString & "/" & Right("00" & wNow.Month.ToString, 2) & "/" & wNow.Day.ToString & " " & Right("00" & wNow.Hour.ToString, 2) & ":" & Right("00" & wNow.Minute.ToString, 2) & ":" & Right("00" & wNow.Second.ToString, 2) & "'"
     End Function
 
     Public Function DbSqlDate(ByVal Wdate As System.DateTime, Optional dateOnly As Boolean = False) As String
@@ -686,6 +687,15 @@ Public Class Db
         End If
 
     End Function
+
+    Private Shared Sub OnTransactionConnectionRemoved(ByVal key As String, ByVal value As Object, ByVal reason As System.Web.Caching.CacheItemRemovedReason)
+        If reason <> System.Web.Caching.CacheItemRemovedReason.Removed Then
+            Dim wConnection As SqlConnection = TryCast(value, SqlConnection)
+            If Not wConnection Is Nothing Then
+                wConnection.Dispose()
+            End If
+        End If
+    End Sub
 #End Region
 
 End Class
