@@ -174,4 +174,26 @@ Public Class DocMergerMergeTests
         Assert.False(File.Exists(outPath))
     End Sub
 
+    <Fact>
+    Public Sub TableLoopBelowTwoHeaderRowsFillsTheRowsAfterThem()
+        Dim tpl = TempFile("template.docx"), dataPath = TempFile("data.txt"), outPath = TempFile("letter.docx")
+        File.WriteAllText(dataPath, Data)
+        MakeDocx(tpl, Nothing, Tbl({"Art", "Price"}, {"Name", "Unit"}, {"{ßfk,x,ART.*}{#NAME}", "{#PRICE}{ß}"}))
+
+        MergeAsTheProgramDoes(New docMerger, tpl, dataPath, outPath)
+
+        Assert.Equal({"Art|Price", "Name|Unit", "Bolt|1,50", "Nut|0,20"}, BodyLines(outPath))
+    End Sub
+
+    <Fact>
+    Public Sub NestedLoopWhoseBlockHoldsATableEnds()
+        Dim tpl = TempFile("template.docx"), dataPath = TempFile("data.txt"), outPath = TempFile("letter.docx")
+        File.WriteAllText(dataPath, Data)
+        MakeDocx(tpl, Nothing, P("{ßfk,x,ART.*}Item {#NAME}"), P("{ßfk,x,[p].SUB.*}Sub"), Tbl({"a", "b"}), P("{ß}"), P("{ß}"))
+
+        Dim merge = Threading.Tasks.Task.Run(Sub() MergeAsTheProgramDoes(New docMerger, tpl, dataPath, outPath))
+
+        Assert.True(merge.Wait(TimeSpan.FromSeconds(30)), "The merge did not end.")
+    End Sub
+
 End Class
