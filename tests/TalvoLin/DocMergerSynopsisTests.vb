@@ -15,9 +15,8 @@ Public Class DocMergerSynopsisTests
                  P("End {$logstop}"), P("After"), P("{$LOGSTART}second"), P("{$logstop}"))
         Dim doc As New Document(path)
 
-        ' The field walk stops when its count reaches the shrinking child count, so the code goes and
-        ' the result with its end mark stays.
-        Assert.Equal(" Start" & vbCrLf & "Page 3" & ControlChar.FieldEndChar & " of the log" & vbCrLf & "End ", New docMerger().ReadSynopsis(doc))
+        ' The field's code, result and marks all go from the text read.
+        Assert.Equal(" Start" & vbCrLf & "Page  of the log" & vbCrLf & "End ", New docMerger().ReadSynopsis(doc))
         ' The markers of the block read are blocked in the document, later blocks are left.
         Assert.Equal({"Intro", "{$logstartblocked} Start", "Page 3 of the log", "End {$logstopblocked}", "After", "{$LOGSTART}second", "{$logstop}"}, Texts(doc))
     End Sub
