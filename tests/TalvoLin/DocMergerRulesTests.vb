@@ -51,4 +51,28 @@ Public Class DocMergerRulesTests
         Assert.ThrowsAny(Of ArgumentException)(Function() New LocaleChanger(-1))
     End Sub
 
+    <Fact>
+    Public Sub ASecondConditionBeforeTheFirstCloseIsEvaluatedWhereItStands()
+        Dim tpl = TempFile("template.docx"), dataPath = TempFile("data.txt"), outPath = TempFile("letter.docx")
+        IO.File.WriteAllText(dataPath, "// IncDos" & vbCrLf & "FLD.1   : ""ACME NV"";" & vbCrLf & "FLD.    : ""RecTag"";" & vbCrLf)
+        MakeDocx(tpl, Nothing, P("Intro {ßif <1> ""=""ACME NV""}shown{ßif <1> ""=""OTHER""} hidden{ß} tail{ß}"), P("Bye"))
+
+        DocMergerMergeTests.MergeAsTheProgramDoes(New docMerger, tpl, dataPath, outPath)
+
+        Assert.Equal({"Intro shown tail", "Bye"}, BodyLines(outPath))
+    End Sub
+
+    <Fact>
+    Public Sub DoHeaderRemovesTheHeaderBlockWithItsClosingTag()
+        Dim path = TempFile("header.docx")
+        MakeDocx(path, Nothing, P("{ßheader}Kop{ß}Text"))
+        Dim doc As New Document(path)
+        Dim par = doc.FirstSection.Body.FirstParagraph
+
+        Dim m As New docMerger
+        m.DoHeader(doc, par, "")
+
+        Assert.Equal("Text", par.ToString(SaveFormat.Text).TrimEnd())
+    End Sub
+
 End Class
