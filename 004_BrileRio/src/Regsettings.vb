@@ -671,7 +671,8 @@ Public Class Regsettings
         Return Date.IsLeapYear(wYear)
     End Function
     Public Function DtNow() As Integer
-        Return CInt(Now().Year * 10000 + Now().Month * 100 + Now().Day)
+        Dim wNow As DateTime = Now
+        Return CInt(wNow.Year * 10000 + wNow.Month * 100 + wNow.Day)
     End Function
     Public Function DtToDate(ByVal wDt As Integer, Optional ByVal Wtime As Integer = 0) As Object
         On Error GoTo L0
