@@ -207,8 +207,9 @@ Public Class JobsTests
         Assert.Equal(110D, cur.GetValuta(100D, 2, 3, 20260301))          ' EUR -> USD, last rate before
         Assert.Equal(1.1D, cur.GetRate(2, 3, 20251201))                   ' none before: first after
         Assert.Equal(1.2D, cur.GetRate(2, 3, 20260701))
-        Assert.Equal(91.67D, cur.GetValuta(110D, 3, 2, 20260301))         ' USD -> EUR, first rate after
-        Assert.Equal(133.33328D, cur.GetRate(3, 4, 20260301))             ' USD -> JPY over the euro
+        Assert.Equal(100D, cur.GetValuta(110D, 3, 2, 20260301))           ' USD -> EUR, last rate before
+        Assert.Equal(145.45456D, cur.GetRate(3, 4, 20260301))             ' USD -> JPY over the euro
+        Assert.Equal(1D, cur.GetRate(5, 3, 20260301))                     ' no rate for the source
         Assert.Equal(197D, cur.GetValuta(1.234D, 2, 4, 20260301))         ' JPY has no decimals
         Assert.Equal(150D, cur.GetValuta(100D, 2, 3, 0, 1.5D))
         Assert.Equal(66.67D, cur.GetValuta(100D, 2, 3, 0, 1.5D, True))
