@@ -184,6 +184,11 @@ Public Class JobsTests
         Assert.Equal(337.5D, age.age_price)
         Assert.Equal(0, db.DbInt32("SELECT count(*) FROM tageiline WHERE ageilin_agenda=" & id))
 
+        ' A bulldozer reprice takes the stored category code, not the task's: code 1 is priced at the task price, 80 x 2h15.
+        db.DbExecute("UPDATE tagenda SET age_buptypcat = 1 WHERE age_id = " & id)
+        agenda.AgendaCreateOrUpdate(New Dcm_tagenda(Nothing, id), id, "Advies", "", True)
+        Assert.Equal(180D, New Dcm_tagenda(Nothing, id).age_price)
+
         agenda.AgendaBookSynopsis(id, "kort" & vbCrLf & "verslag", "brief.docx", False, "Onderwerp", "a@x.be", "b@y.be", 1)
         agenda.AgendaBookSynopsis(id, "nieuw", "", True)
         Dim doc As DataRow = db.DbDataRow("SELECT * FROM tagedoc WHERE agedoc_ridmam=" & id)
@@ -199,6 +204,7 @@ Public Class JobsTests
     <Fact>
     Public Sub Job3_MinutesToHoursMinutes()
         Assert.Equal(2.15D, New Agenda().MinutesToHoursMinutes(135))
+        Assert.Equal(2D, New Agenda().UrenMinuten(1.6D))
     End Sub
 
     <Fact>
