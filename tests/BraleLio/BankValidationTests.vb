@@ -19,6 +19,7 @@ Public Class BankValidationTests
         Assert.Equal("BE68539007547034", BankToIBAN("XX", "BE68539007547034"))   ' already an IBAN
         Assert.Equal("BE68 5390 0754 7034 ", BankToIBAN("BE", "539007547034", True))
         Assert.Null(BankToIBAN("B", "539007547034"))
+        Assert.Equal("BE68539007547034", BankToIBAN("be", "539007547034"))
         Assert.Equal("NL91 ABNA 0417 1643 00", BankFormat("nl91 abna 0417 1643 00".ToUpper))
     End Sub
 
@@ -31,6 +32,7 @@ Public Class BankValidationTests
         Assert.Equal("0019400644750000", BankToBBAN("LU", "LU280019400644750000"))
         Assert.Equal("KO", BankToBBAN("DE", "DE89370400440532013000"))
         Assert.Equal("KO", BankToBBAN("BE", "BE"))
+        Assert.Equal("KO", BankToBBAN("BE", "BE6"))
         Assert.True(BankIsBE("539007547034"))
         Assert.False(BankIsBE("539007547035"))
         Assert.True(BankIsBE("000000009797"))                          ' remainder 0 needs check digits 97
