@@ -169,4 +169,25 @@ Public Class AddinSyncTests
             Assert.Equal({"ElbeTro|NOK|Unknown document: " & stored}, h.Dialogs.ToArray())
         End Using
     End Sub
+
+    ' Each change of a task reaches the agenda, also the one after a change whose answer left the
+    ' task's dates as they were.
+    <Fact>
+    Public Sub EveryTaskChangeReachesTheAgenda()
+        Using h As New AddinHarness()
+            h.Start("Outlook")
+            Dim ol As Microsoft.Office.Interop.Outlook.Application = CType(h.App, Microsoft.Office.Interop.Outlook.Application)
+            Dim task As Microsoft.Office.Interop.Outlook.TaskItem = CType(ol.CreateItem(Microsoft.Office.Interop.Outlook.OlItemType.olTaskItem), Microsoft.Office.Interop.Outlook.TaskItem)
+            task.Subject = "File brief"
+            task.StartDate = #1/6/2027 2:30:00 PM#
+            task.Save()
+            Assert.True(h.WaitFor(Function() Not CBool(h.Get("boolIsNewItem")) AndAlso Not CBool(h.Get("boolIsNewItemOther"))))
+            Dim prio As Func(Of String) = Function() XDocument.Load(Directory.GetFiles(Path.Combine(h.Ws.StateFolder, "agenda"), "*.xml").Single()).Root.Element("Prio").Value
+            For Each importance As Microsoft.Office.Interop.Outlook.OlImportance In {Microsoft.Office.Interop.Outlook.OlImportance.olImportanceHigh, Microsoft.Office.Interop.Outlook.OlImportance.olImportanceLow, Microsoft.Office.Interop.Outlook.OlImportance.olImportanceNormal}
+                task.Importance = importance
+                task.Save()
+                Assert.True(h.WaitFor(Function() prio() = CStr(CInt(importance) + 1), 5), "Prio after " & importance.ToString())
+            Next
+        End Using
+    End Sub
 End Class
