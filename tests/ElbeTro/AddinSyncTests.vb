@@ -170,6 +170,22 @@ Public Class AddinSyncTests
         End Using
     End Sub
 
+    <Fact>
+    Public Sub SavingABookedWorkbookTheServiceNoLongerKnowsShowsTheRefusal()
+        Using h As New AddinHarness()
+            h.Start("Excel")
+            Dim xl As Excel.Application = CType(h.App, Excel.Application)
+            xl.Workbooks.Add()
+            Dim stored As String = Book(h)
+            For Each f As String In Directory.GetFiles(Path.Combine(h.Ws.StateFolder, "CLIExcel"), "*.xml")
+                File.Delete(f)
+            Next
+            h.Dialogs.Clear()
+            xl.ActiveWorkbook.Save()
+            Assert.Equal({"ElbeTro|NOK|Unknown document: " & stored}, h.Dialogs.ToArray())
+        End Using
+    End Sub
+
     ' Each change of a task reaches the agenda, also the one after a change whose answer left the
     ' task's dates as they were.
     <Fact>
