@@ -21,6 +21,7 @@ Class CLITimer
         End Set
     End Property
     Private _seconds As Integer
+    Private ReadOnly _lock As New Object
 
     ''' <summary>
     ''' Only one timer counts at a time because earlier ones are stopped first. The count starts at
@@ -28,9 +29,11 @@ Class CLITimer
     ''' </summary>
     Sub Start()
         Try
+            SyncLock _lock
             StopAllTimers()
 
             _secondsValue = 1
+            End SyncLock
             _timerValue = New Timers.Timer(10000)
 
             cliTimers.Add(_timerValue)
@@ -46,6 +49,7 @@ Class CLITimer
     ''' This zeroes the count, so getTimeElapsed must be read before Finish.
     ''' </summary>
     Sub Finish()
+        SyncLock _lock
         Try
             _secondsValue = 0
             _timerValue.Enabled = False
@@ -54,6 +58,7 @@ Class CLITimer
             _timerValue.Stop()
         Catch ex As Exception
         End Try
+        End SyncLock
 
     End Sub
 
@@ -62,7 +67,11 @@ Class CLITimer
     ''' </summary>
     Sub Handler(ByVal sender As Object, ByVal e As System.Timers.ElapsedEventArgs)
         Try
-            _secondsValue = _secondsValue + 10
+            SyncLock _lock
+                If CType(sender, Timers.Timer).Enabled Then
+                    _secondsValue = _secondsValue + 10
+                End If
+            End SyncLock
         Catch ex As Exception
         End Try
     End Sub
