@@ -311,6 +311,7 @@ Partial Public Class AddinModule
                             ClearDocProps()
 
                         Catch ex As Exception
+                            skipCatchBeforeSave = False
                             Dim strError As String = ex.Message
                         End Try
                     Case ADXOfficeHostApp.ohaExcel
@@ -534,6 +535,7 @@ Partial Public Class AddinModule
                             ClearDocProps()
 
                         Catch ex As Exception
+                            skipCatchBeforeSave = False
                         End Try
                     ' Outlook has nothing to save or upload here, so only the state is cleared.
                     Case ADXOfficeHostApp.ohaOutlook

@@ -180,6 +180,7 @@ Partial Public Class AddinModule
 
                     End If
                 Catch ex As Exception
+                    skipCatchBeforeSave = False
                     MsgBox(ex.Message)
                 End Try
             End If
