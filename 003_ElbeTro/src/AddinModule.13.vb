@@ -122,11 +122,11 @@ Partial Public Class AddinModule
                                     Dim wsci As New selriRia.selriRia()
                                     wsci.Url = st.GetRegSetting("GARRETECWebUrl", "") & "/webservices/selriRia.asmx"
                                     Dim iLang As Integer = 0
-                                    If st.GetRegSetting("Language", "") = 0 Then
+                                    If Val(st.GetRegSetting("Language", "")) = 0 Then
                                         iLang = 1
-                                    ElseIf st.GetRegSetting("Language", "") = 1 Then
+                                    ElseIf Val(st.GetRegSetting("Language", "")) = 1 Then
                                         iLang = 2
-                                    ElseIf st.GetRegSetting("Language", "") = 2 Then
+                                    ElseIf Val(st.GetRegSetting("Language", "")) = 2 Then
                                         iLang = 5
                                     Else
                                         iLang = 1
@@ -147,11 +147,11 @@ Partial Public Class AddinModule
                 End Try
             End Try
             Dim iLanguage As Integer = 0
-            If st.GetRegSetting("Language", "") = 0 Then
+            If Val(st.GetRegSetting("Language", "")) = 0 Then
                 iLanguage = 1
-            ElseIf st.GetRegSetting("Language", "") = 1 Then
+            ElseIf Val(st.GetRegSetting("Language", "")) = 1 Then
                 iLanguage = 2
-            ElseIf st.GetRegSetting("Language", "") = 2 Then
+            ElseIf Val(st.GetRegSetting("Language", "")) = 2 Then
                 iLanguage = 5
             Else
                 iLanguage = 1
@@ -389,11 +389,11 @@ Partial Public Class AddinModule
             Dim endDate As Date = outView.SelectedEndTime
             Dim duration As Integer = DateDiff(DateInterval.Minute, startDate, endDate)
             Dim iLanguage As Integer = 0
-            If st.GetRegSetting("Language", "") = 0 Then
+            If Val(st.GetRegSetting("Language", "")) = 0 Then
                 iLanguage = 1
-            ElseIf st.GetRegSetting("Language", "") = 1 Then
+            ElseIf Val(st.GetRegSetting("Language", "")) = 1 Then
                 iLanguage = 2
-            ElseIf st.GetRegSetting("Language", "") = 2 Then
+            ElseIf Val(st.GetRegSetting("Language", "")) = 2 Then
                 iLanguage = 5
             Else
                 iLanguage = 1

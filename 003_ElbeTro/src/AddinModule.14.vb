@@ -62,11 +62,11 @@ Partial Public Class AddinModule
 
             ' Maps the stored language setting to the value the web service expects: 0→1, 1→2,
             ' 2→5, and anything else→1.
-            If st.GetRegSetting("Language", "") = 0 Then
+            If Val(st.GetRegSetting("Language", "")) = 0 Then
                 cliLang = 1
-            ElseIf st.GetRegSetting("Language", "") = 1 Then
+            ElseIf Val(st.GetRegSetting("Language", "")) = 1 Then
                 cliLang = 2
-            ElseIf st.GetRegSetting("Language", "") = 2 Then
+            ElseIf Val(st.GetRegSetting("Language", "")) = 2 Then
                 cliLang = 5
             Else
                 cliLang = 1

@@ -85,11 +85,11 @@ Partial Public Class AddinModule
                 If newVersion > thisVersion Then
                     ' Language 0 gives Dutch, 1 and 2 give the same English text, and any other
                     ' value shows nothing.
-                    If st.GetRegSetting("Language", 0) = 0 Then
+                    If Val(st.GetRegSetting("Language", 0)) = 0 Then
                         MessageBox.Show("Er is een nieuwere versie van ElbeTro (" & newVersion.ToString & ") beschikbaar die geïnstalleerd dient te worden om een correcte werking te kunnen garanderen! Neem hiervoor contact op met uw netwerkbeheerder.", "ElbeTro Update Beschikbaar!", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
-                    ElseIf st.GetRegSetting("Language", 0) = 1 Then
+                    ElseIf Val(st.GetRegSetting("Language", 0)) = 1 Then
                         MessageBox.Show("A newer version of ElbeTro (" & newVersion.ToString & ") is available; make sure you update to the latest version for correct operation! Please contact your network administrator.", "ElbeTro Update Available!", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
-                    ElseIf st.GetRegSetting("Language", 0) = 2 Then
+                    ElseIf Val(st.GetRegSetting("Language", 0)) = 2 Then
                         MessageBox.Show("A newer version of ElbeTro (" & newVersion.ToString & ") is available; make sure you update to the latest version for correct operation! Please contact your network administrator.", "ElbeTro Update Available!", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
                     End If
                 End If

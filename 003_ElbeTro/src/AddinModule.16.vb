@@ -229,7 +229,7 @@ Partial Public Class AddinModule
 
         Try
             ' Language 0 gives Dutch captions. Any other value gives English.
-            If st.GetRegSetting("Language", "") = 0 Then
+            If Val(st.GetRegSetting("Language", "")) = 0 Then
                 AdxRibbonButton4.Caption = "Document Sluiten"
                 AdxRibbonButton13.Caption = "Afzender toevoegen"
                 AdxRibbonButton16.Caption = "Afzender zoeken"

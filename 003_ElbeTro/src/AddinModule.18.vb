@@ -84,11 +84,11 @@ Partial Public Class AddinModule
                                     ' code gets the English one. The same code is sent with the
                                     ' upload.
                                     Dim intTaalCode% = 0
-                                    If st.GetRegSetting("Language", "") = 0 Then
+                                    If Val(st.GetRegSetting("Language", "")) = 0 Then
                                         intTaalCode = 1
-                                    ElseIf st.GetRegSetting("Language", "") = 1 Then
+                                    ElseIf Val(st.GetRegSetting("Language", "")) = 1 Then
                                         intTaalCode = 2
-                                    ElseIf st.GetRegSetting("Language", "") = 2 Then
+                                    ElseIf Val(st.GetRegSetting("Language", "")) = 2 Then
                                         intTaalCode = 5
                                     Else
                                         intTaalCode = 1
@@ -204,11 +204,11 @@ Partial Public Class AddinModule
                                 If isOpenedWithGarretec = True Then
 
                                     Dim intTaalCode% = 0
-                                    If st.GetRegSetting("Language", "") = 0 Then
+                                    If Val(st.GetRegSetting("Language", "")) = 0 Then
                                         intTaalCode = 1
-                                    ElseIf st.GetRegSetting("Language", "") = 1 Then
+                                    ElseIf Val(st.GetRegSetting("Language", "")) = 1 Then
                                         intTaalCode = 2
-                                    ElseIf st.GetRegSetting("Language", "") = 2 Then
+                                    ElseIf Val(st.GetRegSetting("Language", "")) = 2 Then
                                         intTaalCode = 5
                                     Else
                                         intTaalCode = 1
@@ -343,11 +343,11 @@ Partial Public Class AddinModule
                                     skipCatchBeforeSave = False
 
                                     Dim intTaalCode% = 0
-                                    If st.GetRegSetting("Language", "") = 0 Then
+                                    If Val(st.GetRegSetting("Language", "")) = 0 Then
                                         intTaalCode = 1
-                                    ElseIf st.GetRegSetting("Language", "") = 1 Then
+                                    ElseIf Val(st.GetRegSetting("Language", "")) = 1 Then
                                         intTaalCode = 2
-                                    ElseIf st.GetRegSetting("Language", "") = 2 Then
+                                    ElseIf Val(st.GetRegSetting("Language", "")) = 2 Then
                                         intTaalCode = 5
                                     Else
                                         intTaalCode = 1
@@ -442,11 +442,11 @@ Partial Public Class AddinModule
                                     ExcelApp.ActiveWorkbook.Saved = True
 
                                     Dim intTaalCode% = 0
-                                    If st.GetRegSetting("Language", "") = 0 Then
+                                    If Val(st.GetRegSetting("Language", "")) = 0 Then
                                         intTaalCode = 1
-                                    ElseIf st.GetRegSetting("Language", "") = 1 Then
+                                    ElseIf Val(st.GetRegSetting("Language", "")) = 1 Then
                                         intTaalCode = 2
-                                    ElseIf st.GetRegSetting("Language", "") = 2 Then
+                                    ElseIf Val(st.GetRegSetting("Language", "")) = 2 Then
                                         intTaalCode = 5
                                     Else
                                         intTaalCode = 1

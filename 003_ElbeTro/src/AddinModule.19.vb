@@ -74,11 +74,11 @@ Partial Public Class AddinModule
                                 Dim intLanguageId As Integer = 0
                                 ' The Language setting maps to the server's language id, and any
                                 ' value outside 0 to 2 falls back to 1.
-                                If st.GetRegSetting("Language") = 0 Then
+                                If Val(st.GetRegSetting("Language")) = 0 Then
                                     intLanguageId = 1
-                                ElseIf st.GetRegSetting("Language") = 1 Then
+                                ElseIf Val(st.GetRegSetting("Language")) = 1 Then
                                     intLanguageId = 2
-                                ElseIf st.GetRegSetting("Language") = 2 Then
+                                ElseIf Val(st.GetRegSetting("Language")) = 2 Then
                                     intLanguageId = 5
                                 Else
                                     intLanguageId = 1
@@ -156,11 +156,11 @@ Partial Public Class AddinModule
                                 'bind webservice to right url
                                 _ThisWS.Url = st.GetRegSetting("CICEROWebUrl") + "/webservices/selriRia.asmx"
                                 Dim intLanguageId As Integer = 0
-                                If st.GetRegSetting("Language") = 0 Then
+                                If Val(st.GetRegSetting("Language")) = 0 Then
                                     intLanguageId = 1
-                                ElseIf st.GetRegSetting("Language") = 1 Then
+                                ElseIf Val(st.GetRegSetting("Language")) = 1 Then
                                     intLanguageId = 2
-                                ElseIf st.GetRegSetting("Language") = 2 Then
+                                ElseIf Val(st.GetRegSetting("Language")) = 2 Then
                                     intLanguageId = 5
                                 Else
                                     intLanguageId = 1
@@ -471,11 +471,11 @@ Partial Public Class AddinModule
                 'bind webservice to right url
                 _ThisWS.Url = st.GetRegSetting("CICEROWebUrl") + "/webservices/selriRia.asmx"
                 Dim intLanguageId As Integer = 0
-                If st.GetRegSetting("Language") = 0 Then
+                If Val(st.GetRegSetting("Language")) = 0 Then
                     intLanguageId = 1
-                ElseIf st.GetRegSetting("Language") = 1 Then
+                ElseIf Val(st.GetRegSetting("Language")) = 1 Then
                     intLanguageId = 2
-                ElseIf st.GetRegSetting("Language") = 2 Then
+                ElseIf Val(st.GetRegSetting("Language")) = 2 Then
                     intLanguageId = 5
                 Else
                     intLanguageId = 1
@@ -509,9 +509,9 @@ Partial Public Class AddinModule
                 Dim _ThisWS As New selriRia.selriRia
                 'bind webservice to right url
                 _ThisWS.Url = st.GetRegSetting("CICEROWebUrl") + "/webservices/selriRia.asmx"
-                If st.GetRegSetting("Language") = 0 Then
-                ElseIf st.GetRegSetting("Language") = 1 Then
-                ElseIf st.GetRegSetting("Language") = 2 Then
+                If Val(st.GetRegSetting("Language")) = 0 Then
+                ElseIf Val(st.GetRegSetting("Language")) = 1 Then
+                ElseIf Val(st.GetRegSetting("Language")) = 2 Then
                 End If
 
             Catch ex2 As Exception

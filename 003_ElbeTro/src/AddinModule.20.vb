@@ -109,11 +109,11 @@ Partial Public Class AddinModule
                             Dim lang As Integer = 0
                             ' Registry language 0, 1 and 2 map to service values 1, 2 and 5.
                             ' Anything else is sent as 1.
-                            If st.GetRegSetting("Language", "") = 0 Then
+                            If Val(st.GetRegSetting("Language", "")) = 0 Then
                                 lang = 1
-                            ElseIf st.GetRegSetting("Language", "") = 1 Then
+                            ElseIf Val(st.GetRegSetting("Language", "")) = 1 Then
                                 lang = 2
-                            ElseIf st.GetRegSetting("Language", "") = 2 Then
+                            ElseIf Val(st.GetRegSetting("Language", "")) = 2 Then
                                 lang = 5
                             Else
                                 lang = 1

@@ -88,11 +88,11 @@ Partial Public Class AddinModule
                     objGarretec.Url = st.GetRegSetting("GARRETECWebUrl", "") + "/webservices/selriRia.asmx"
 
                     Dim intUserLanguage As Integer = 0
-                    If st.GetRegSetting("Language", "") = 0 Then
+                    If Val(st.GetRegSetting("Language", "")) = 0 Then
                         intUserLanguage = 1
-                    ElseIf st.GetRegSetting("Language", "") = 1 Then
+                    ElseIf Val(st.GetRegSetting("Language", "")) = 1 Then
                         intUserLanguage = 2
-                    ElseIf st.GetRegSetting("Language", "") = 2 Then
+                    ElseIf Val(st.GetRegSetting("Language", "")) = 2 Then
                         intUserLanguage = 5
                     Else
                         intUserLanguage = 1 'default italiano
@@ -202,11 +202,11 @@ Partial Public Class AddinModule
                     objGarretec.Url = st.GetRegSetting("GARRETECWebUrl", "") + "/webservices/selriRia.asmx"
 
                     Dim intUserLanguage As Integer = 0
-                    If st.GetRegSetting("Language", "") = 0 Then
+                    If Val(st.GetRegSetting("Language", "")) = 0 Then
                         intUserLanguage = 1
-                    ElseIf st.GetRegSetting("Language", "") = 1 Then
+                    ElseIf Val(st.GetRegSetting("Language", "")) = 1 Then
                         intUserLanguage = 2
-                    ElseIf st.GetRegSetting("Language", "") = 2 Then
+                    ElseIf Val(st.GetRegSetting("Language", "")) = 2 Then
                         intUserLanguage = 5
                     Else
                         intUserLanguage = 1 'default italiano

@@ -85,11 +85,11 @@ Partial Public Class AddinModule
                                 Dim lanEp As Integer = 0
                                 ' The Language setting maps 0 to 1, 1 to 2 and 2 to 5. Any other
                                 ' value falls back to 1.
-                                If st.GetRegSetting("Language", "") = 0 Then
+                                If Val(st.GetRegSetting("Language", "")) = 0 Then
                                     lanEp = 1
-                                ElseIf st.GetRegSetting("Language", "") = 1 Then
+                                ElseIf Val(st.GetRegSetting("Language", "")) = 1 Then
                                     lanEp = 2
-                                ElseIf st.GetRegSetting("Language", "") = 2 Then
+                                ElseIf Val(st.GetRegSetting("Language", "")) = 2 Then
                                     lanEp = 5
                                 Else
                                     lanEp = 1
@@ -156,11 +156,11 @@ Partial Public Class AddinModule
                                 Dim ciWS As New selriRia.selriRia
                                 ciWS.Url = st.GetRegSetting("CICEROWebUrl", "") & "/webservices/selriRia.asmx"
                                 Dim lanEp As Integer = 0
-                                If st.GetRegSetting("Language", "") = 0 Then
+                                If Val(st.GetRegSetting("Language", "")) = 0 Then
                                     lanEp = 1
-                                ElseIf st.GetRegSetting("Language", "") = 1 Then
+                                ElseIf Val(st.GetRegSetting("Language", "")) = 1 Then
                                     lanEp = 2
-                                ElseIf st.GetRegSetting("Language", "") = 2 Then
+                                ElseIf Val(st.GetRegSetting("Language", "")) = 2 Then
                                     lanEp = 5
                                 Else
                                     lanEp = 1

@@ -39,7 +39,7 @@ Partial Public Class AddinModule
                         End If
                     End If
                     If boolInactiveMsgReq Then
-                        If st.GetRegSetting("Language", "") = 0 Then
+                        If Val(st.GetRegSetting("Language", "")) = 0 Then
                             MessageBox.Show("LET OP: ElbeTro is niet ingeschakeld! Wijzigingen aan het document worden niet in GARRETEC bewaard!", "ElbeTro Inactief!", MessageBoxButtons.OK, MessageBoxIcon.Warning)
                         Else
                             MessageBox.Show("ATTENTION: ElbeTro is not enabled! Changes to the document will not be saved in GARRETEC!", "ElbeTro Inactive!", MessageBoxButtons.OK, MessageBoxIcon.Warning)
@@ -181,11 +181,11 @@ Partial Public Class AddinModule
                                                     ' anything else falls back to 1.
                                                     Dim lngLang As Integer = 0
                                                     'Language: 0 = Nederlands; 1 = English
-                                                    If st.GetRegSetting("Language", "") = 0 Then
+                                                    If Val(st.GetRegSetting("Language", "")) = 0 Then
                                                         lngLang = 1
-                                                    ElseIf st.GetRegSetting("Language", "") = 1 Then
+                                                    ElseIf Val(st.GetRegSetting("Language", "")) = 1 Then
                                                         lngLang = 2
-                                                    ElseIf st.GetRegSetting("Language", "") = 2 Then
+                                                    ElseIf Val(st.GetRegSetting("Language", "")) = 2 Then
                                                         lngLang = 5
                                                     Else
                                                         lngLang = 1
@@ -225,11 +225,11 @@ Partial Public Class AddinModule
                                                 cicws.Url = st.GetRegSetting("GARRETECWebUrl", "") & "/webservices/selriRia.asmx"
                                                 Dim lngLang As Integer = 0
                                                 'Language: 0 = Nederlands; 1 = English
-                                                If st.GetRegSetting("Language", "") = 0 Then
+                                                If Val(st.GetRegSetting("Language", "")) = 0 Then
                                                     lngLang = 1
-                                                ElseIf st.GetRegSetting("Language", "") = 1 Then
+                                                ElseIf Val(st.GetRegSetting("Language", "")) = 1 Then
                                                     lngLang = 2
-                                                ElseIf st.GetRegSetting("Language", "") = 2 Then
+                                                ElseIf Val(st.GetRegSetting("Language", "")) = 2 Then
                                                     lngLang = 5
                                                 Else
                                                     lngLang = 1

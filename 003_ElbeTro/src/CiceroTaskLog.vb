@@ -29,11 +29,11 @@ Public Class CiceroTaskLog
             Dim taalnummer As Integer = 0
             ' Maps the stored language 0, 1, 2 to service language numbers 1, 2, 5; anything else
             ' gets 1.
-            If st.GetRegSetting("Language", "") = 0 Then
+            If Val(st.GetRegSetting("Language", "")) = 0 Then
                 taalnummer = 1
-            ElseIf st.GetRegSetting("Language", "") = 1 Then
+            ElseIf Val(st.GetRegSetting("Language", "")) = 1 Then
                 taalnummer = 2
-            ElseIf st.GetRegSetting("Language", "") = 2 Then
+            ElseIf Val(st.GetRegSetting("Language", "")) = 2 Then
                 taalnummer = 5
             Else
                 taalnummer = 1

@@ -19,9 +19,9 @@ Public Class GarretecDMS
             End If
             ' Same language numbers as the rest of the add-in: 0, 1, 2 become 1, 2, 5.
             Dim iLanguage As Integer = 1
-            If st.GetRegSetting("Language", "") = 1 Then
+            If Val(st.GetRegSetting("Language", "")) = 1 Then
                 iLanguage = 2
-            ElseIf st.GetRegSetting("Language", "") = 2 Then
+            ElseIf Val(st.GetRegSetting("Language", "")) = 2 Then
                 iLanguage = 5
             End If
             Dim url As String = st.GetRegSetting("GARRETECWebUrl", "") & "/contents/tools/fileCLIDms.aspx?u=" & System.Web.HttpUtility.UrlEncode(st.GetRegSetting("Username", "")) & "&p=" & System.Web.HttpUtility.UrlEncode(st.GetRegSetting("Password", "")) & "&l=" & iLanguage & "&dGUID=" & System.Web.HttpUtility.UrlEncode(Guid.NewGuid.ToString)
