@@ -84,9 +84,27 @@ Partial Public Class AddinModule
                             Try
                                 Dim oInsp As Microsoft.Office.Interop.Outlook._Inspector = Me.OutlookApp.ActiveInspector
                                 If oInsp Is Nothing Then
-                                    outlookItem = Me.OutlookApp.ActiveExplorer.Selection(1)
+                                    Dim oExpl As Microsoft.Office.Interop.Outlook._Explorer = Me.OutlookApp.ActiveExplorer
+                                    Dim oSel As Microsoft.Office.Interop.Outlook.Selection = Nothing
+                                    Try
+                                        oSel = oExpl.Selection
+                                        outlookItem = oSel(1)
+                                    Finally
+                                        Try
+                                            If oSel IsNot Nothing Then System.Runtime.InteropServices.Marshal.ReleaseComObject(oSel)
+                                            If oExpl IsNot Nothing Then System.Runtime.InteropServices.Marshal.ReleaseComObject(oExpl)
+                                        Catch ex As Exception
+                                        End Try
+                                    End Try
                                 Else
-                                    outlookItem = oInsp.CurrentItem
+                                    Try
+                                        outlookItem = oInsp.CurrentItem
+                                    Finally
+                                        Try
+                                            System.Runtime.InteropServices.Marshal.ReleaseComObject(oInsp)
+                                        Catch ex As Exception
+                                        End Try
+                                    End Try
                                 End If
                                 Dim strSubject As String = ""
                                 Try
@@ -104,11 +122,11 @@ Partial Public Class AddinModule
                                     Dim wsci As New selriRia.selriRia()
                                     wsci.Url = st.GetRegSetting("GARRETECWebUrl", "") & "/webservices/selriRia.asmx"
                                     Dim iLang As Integer = 0
-                                    If st.GetRegSetting("Language", "") = 0 Then
+                                    If Val(st.GetRegSetting("Language", "")) = 0 Then
                                         iLang = 1
-                                    ElseIf st.GetRegSetting("Language", "") = 1 Then
+                                    ElseIf Val(st.GetRegSetting("Language", "")) = 1 Then
                                         iLang = 2
-                                    ElseIf st.GetRegSetting("Language", "") = 2 Then
+                                    ElseIf Val(st.GetRegSetting("Language", "")) = 2 Then
                                         iLang = 5
                                     Else
                                         iLang = 1
@@ -129,11 +147,11 @@ Partial Public Class AddinModule
                 End Try
             End Try
             Dim iLanguage As Integer = 0
-            If st.GetRegSetting("Language", "") = 0 Then
+            If Val(st.GetRegSetting("Language", "")) = 0 Then
                 iLanguage = 1
-            ElseIf st.GetRegSetting("Language", "") = 1 Then
+            ElseIf Val(st.GetRegSetting("Language", "")) = 1 Then
                 iLanguage = 2
-            ElseIf st.GetRegSetting("Language", "") = 2 Then
+            ElseIf Val(st.GetRegSetting("Language", "")) = 2 Then
                 iLanguage = 5
             Else
                 iLanguage = 1
@@ -371,11 +389,11 @@ Partial Public Class AddinModule
             Dim endDate As Date = outView.SelectedEndTime
             Dim duration As Integer = DateDiff(DateInterval.Minute, startDate, endDate)
             Dim iLanguage As Integer = 0
-            If st.GetRegSetting("Language", "") = 0 Then
+            If Val(st.GetRegSetting("Language", "")) = 0 Then
                 iLanguage = 1
-            ElseIf st.GetRegSetting("Language", "") = 1 Then
+            ElseIf Val(st.GetRegSetting("Language", "")) = 1 Then
                 iLanguage = 2
-            ElseIf st.GetRegSetting("Language", "") = 2 Then
+            ElseIf Val(st.GetRegSetting("Language", "")) = 2 Then
                 iLanguage = 5
             Else
                 iLanguage = 1

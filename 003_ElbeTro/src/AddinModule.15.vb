@@ -73,19 +73,6 @@ Partial Public Class AddinModule
     Public Sub DoWsInits()
         'Web Services kunnen trager zijn, dus in een thread uitladen om opstarten OL niet te verleggen
 
-        'conversie credentials
-        Try
-            ' Each credential is read with DecryptValue(..., True) and written back with
-            ' EncryptValue(..., False). isConverted is set only after all three have been written.
-            If st.GetRegSetting("isConverted", "") = "" Then
-                st.SetRegSetting("WebServiceKey", st.EncryptValue(st.DecryptValue(st.GetRegSetting("WebServiceKey", ""), True), False))
-                st.SetRegSetting("Username", st.EncryptValue(st.DecryptValue(st.GetRegSetting("Username", ""), True), False))
-                st.SetRegSetting("Password", st.EncryptValue(st.DecryptValue(st.GetRegSetting("Password", ""), True), False))
-                st.SetRegSetting("isConverted", "true")
-            End If
-        Catch ex As Exception
-        End Try
-
         'toon algemene checks via cicero webservice
         Try
             If CBool(st.GetRegSetting("isEnabled", "")) = True Then
@@ -98,11 +85,11 @@ Partial Public Class AddinModule
                 If newVersion > thisVersion Then
                     ' Language 0 gives Dutch, 1 and 2 give the same English text, and any other
                     ' value shows nothing.
-                    If st.GetRegSetting("Language", 0) = 0 Then
+                    If Val(st.GetRegSetting("Language", 0)) = 0 Then
                         MessageBox.Show("Er is een nieuwere versie van ElbeTro (" & newVersion.ToString & ") beschikbaar die geïnstalleerd dient te worden om een correcte werking te kunnen garanderen! Neem hiervoor contact op met uw netwerkbeheerder.", "ElbeTro Update Beschikbaar!", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
-                    ElseIf st.GetRegSetting("Language", 0) = 1 Then
+                    ElseIf Val(st.GetRegSetting("Language", 0)) = 1 Then
                         MessageBox.Show("A newer version of ElbeTro (" & newVersion.ToString & ") is available; make sure you update to the latest version for correct operation! Please contact your network administrator.", "ElbeTro Update Available!", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
-                    ElseIf st.GetRegSetting("Language", 0) = 2 Then
+                    ElseIf Val(st.GetRegSetting("Language", 0)) = 2 Then
                         MessageBox.Show("A newer version of ElbeTro (" & newVersion.ToString & ") is available; make sure you update to the latest version for correct operation! Please contact your network administrator.", "ElbeTro Update Available!", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
                     End If
                 End If
@@ -113,6 +100,20 @@ Partial Public Class AddinModule
 
         'nu normal login processing:
         CheckLogin()
+    End Sub
+
+    Private Sub ConvertCredentials()
+        Try
+            ' Each credential is read with DecryptValue(..., True) and written back with
+            ' EncryptValue(..., False). isConverted is set only after all three have been written.
+            If st.GetRegSetting("isConverted", "") = "" Then
+                st.SetRegSetting("WebServiceKey", st.EncryptValue(st.DecryptValue(st.GetRegSetting("WebServiceKey", ""), True), False))
+                st.SetRegSetting("Username", st.EncryptValue(st.DecryptValue(st.GetRegSetting("Username", ""), True), False))
+                st.SetRegSetting("Password", st.EncryptValue(st.DecryptValue(st.GetRegSetting("Password", ""), True), False))
+                st.SetRegSetting("isConverted", "true")
+            End If
+        Catch ex As Exception
+        End Try
     End Sub
 
     Public Sub CreateCICSettingsFromReg()
@@ -172,6 +173,10 @@ Partial Public Class AddinModule
                 Return
             End If
 
+            ' Credentials are converted before the thread starts, so InitPathTmp reads them in
+            ' the new format.
+            ConvertCredentials()
+
             ' InitPathTmp runs while this thread is still working, so neither may wait on the
             ' other.
             Dim initThread = New System.Threading.Thread(AddressOf DoWsInits)
@@ -224,7 +229,7 @@ Partial Public Class AddinModule
         ' An empty decrypted user name yields the shared root or the configured TMP folder itself,
         ' so fall back to UNKNOWN rather than treating the shared folder as one user's private
         ' folder.
-        If PathTmpGet = "C:\CLIDOCS\" Or PathTmpGet = "C:\CLIDOCS" Or PathTmpGet = "C:\CLIDOCS\\" Or PathTmpGet = st.GetRegSetting("TMPFolder", "") Then
+        If PathTmpGet = "C:\CLIDOCS\" Or PathTmpGet = "C:\CLIDOCS" Or PathTmpGet = "C:\CLIDOCS\\" Or PathTmpGet = st.GetRegSetting("TMPFolder", "") Or PathTmpGet.TrimEnd("\"c) = CStr(st.GetRegSetting("TMPFolder", "")).TrimEnd("\"c) Then
             PathTmpGet = "C:\CLIDOCS\UNKNOWN\"
         End If
         Try

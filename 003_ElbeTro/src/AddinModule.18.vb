@@ -84,11 +84,11 @@ Partial Public Class AddinModule
                                     ' code gets the English one. The same code is sent with the
                                     ' upload.
                                     Dim intTaalCode% = 0
-                                    If st.GetRegSetting("Language", "") = 0 Then
+                                    If Val(st.GetRegSetting("Language", "")) = 0 Then
                                         intTaalCode = 1
-                                    ElseIf st.GetRegSetting("Language", "") = 1 Then
+                                    ElseIf Val(st.GetRegSetting("Language", "")) = 1 Then
                                         intTaalCode = 2
-                                    ElseIf st.GetRegSetting("Language", "") = 2 Then
+                                    ElseIf Val(st.GetRegSetting("Language", "")) = 2 Then
                                         intTaalCode = 5
                                     Else
                                         intTaalCode = 1
@@ -204,11 +204,11 @@ Partial Public Class AddinModule
                                 If isOpenedWithGarretec = True Then
 
                                     Dim intTaalCode% = 0
-                                    If st.GetRegSetting("Language", "") = 0 Then
+                                    If Val(st.GetRegSetting("Language", "")) = 0 Then
                                         intTaalCode = 1
-                                    ElseIf st.GetRegSetting("Language", "") = 1 Then
+                                    ElseIf Val(st.GetRegSetting("Language", "")) = 1 Then
                                         intTaalCode = 2
-                                    ElseIf st.GetRegSetting("Language", "") = 2 Then
+                                    ElseIf Val(st.GetRegSetting("Language", "")) = 2 Then
                                         intTaalCode = 5
                                     Else
                                         intTaalCode = 1
@@ -311,6 +311,7 @@ Partial Public Class AddinModule
                             ClearDocProps()
 
                         Catch ex As Exception
+                            skipCatchBeforeSave = False
                             Dim strError As String = ex.Message
                         End Try
                     Case ADXOfficeHostApp.ohaExcel
@@ -342,11 +343,11 @@ Partial Public Class AddinModule
                                     skipCatchBeforeSave = False
 
                                     Dim intTaalCode% = 0
-                                    If st.GetRegSetting("Language", "") = 0 Then
+                                    If Val(st.GetRegSetting("Language", "")) = 0 Then
                                         intTaalCode = 1
-                                    ElseIf st.GetRegSetting("Language", "") = 1 Then
+                                    ElseIf Val(st.GetRegSetting("Language", "")) = 1 Then
                                         intTaalCode = 2
-                                    ElseIf st.GetRegSetting("Language", "") = 2 Then
+                                    ElseIf Val(st.GetRegSetting("Language", "")) = 2 Then
                                         intTaalCode = 5
                                     Else
                                         intTaalCode = 1
@@ -441,11 +442,11 @@ Partial Public Class AddinModule
                                     ExcelApp.ActiveWorkbook.Saved = True
 
                                     Dim intTaalCode% = 0
-                                    If st.GetRegSetting("Language", "") = 0 Then
+                                    If Val(st.GetRegSetting("Language", "")) = 0 Then
                                         intTaalCode = 1
-                                    ElseIf st.GetRegSetting("Language", "") = 1 Then
+                                    ElseIf Val(st.GetRegSetting("Language", "")) = 1 Then
                                         intTaalCode = 2
-                                    ElseIf st.GetRegSetting("Language", "") = 2 Then
+                                    ElseIf Val(st.GetRegSetting("Language", "")) = 2 Then
                                         intTaalCode = 5
                                     Else
                                         intTaalCode = 1
@@ -534,6 +535,7 @@ Partial Public Class AddinModule
                             ClearDocProps()
 
                         Catch ex As Exception
+                            skipCatchBeforeSave = False
                         End Try
                     ' Outlook has nothing to save or upload here, so only the state is cleared.
                     Case ADXOfficeHostApp.ohaOutlook

@@ -70,8 +70,11 @@ Partial Public Class AddinModule
                                 ' neither branch matches, so that save goes through without
                                 ' recursing.
                                 docProps.boolSkipAfterSaveValue = True
-                                ExcelApp.ActiveWorkbook.Save()
-                                docProps.boolSkipAfterSaveValue = False
+                                Try
+                                    ExcelApp.ActiveWorkbook.Save()
+                                Finally
+                                    docProps.boolSkipAfterSaveValue = False
+                                End Try
 
                                 ' The copy is taken after the save, so the upload carries the
                                 ' content just written.
@@ -82,17 +85,19 @@ Partial Public Class AddinModule
                                 Dim lanEp As Integer = 0
                                 ' The Language setting maps 0 to 1, 1 to 2 and 2 to 5. Any other
                                 ' value falls back to 1.
-                                If st.GetRegSetting("Language", "") = 0 Then
+                                If Val(st.GetRegSetting("Language", "")) = 0 Then
                                     lanEp = 1
-                                ElseIf st.GetRegSetting("Language", "") = 1 Then
+                                ElseIf Val(st.GetRegSetting("Language", "")) = 1 Then
                                     lanEp = 2
-                                ElseIf st.GetRegSetting("Language", "") = 2 Then
+                                ElseIf Val(st.GetRegSetting("Language", "")) = 2 Then
                                     lanEp = 5
                                 Else
                                     lanEp = 1
                                 End If
 
-                                ciWS.updateCLIExcel(st.DecryptValue(st.GetRegSetting("WebServiceKey", ""), False), st.GetRegSetting("Username", ""), st.GetRegSetting("Password", ""), lanEp, st.createFileBuffer(copyTMPLocation), strBookLabel)
+                                Dim Ret As String = ""
+                                Ret = ciWS.updateCLIExcel(st.DecryptValue(st.GetRegSetting("WebServiceKey", ""), False), st.GetRegSetting("Username", ""), st.GetRegSetting("Password", ""), lanEp, st.createFileBuffer(copyTMPLocation), strBookLabel)
+                                If Ret <> "OK" Then MsgBox(Ret)
                             End If
                         Next
                         ' The workbook was already saved above, so Excel's own save and dialog are
@@ -134,11 +139,14 @@ Partial Public Class AddinModule
                                 End If
 
                                 docProps.boolSkipAfterSaveValue = True
-                                ExcelApp.ActiveWorkbook.Save()
-                                ' Marking the workbook clean keeps Excel from prompting to save it
-                                ' again.
-                                ExcelApp.ActiveWorkbook.Saved = True
-                                docProps.boolSkipAfterSaveValue = False
+                                Try
+                                    ExcelApp.ActiveWorkbook.Save()
+                                    ' Marking the workbook clean keeps Excel from prompting to save it
+                                    ' again.
+                                    ExcelApp.ActiveWorkbook.Saved = True
+                                Finally
+                                    docProps.boolSkipAfterSaveValue = False
+                                End Try
 
                                 copyTMPLocation = PathTmpGet & "\copy_" & Now.Ticks & ".xlsx"
                                 If File.Exists(Replace(copyTMPLocation, "\\", "\")) Then File.Delete(Replace(copyTMPLocation, "\\", "\"))
@@ -148,11 +156,11 @@ Partial Public Class AddinModule
                                 Dim ciWS As New selriRia.selriRia
                                 ciWS.Url = st.GetRegSetting("CICEROWebUrl", "") & "/webservices/selriRia.asmx"
                                 Dim lanEp As Integer = 0
-                                If st.GetRegSetting("Language", "") = 0 Then
+                                If Val(st.GetRegSetting("Language", "")) = 0 Then
                                     lanEp = 1
-                                ElseIf st.GetRegSetting("Language", "") = 1 Then
+                                ElseIf Val(st.GetRegSetting("Language", "")) = 1 Then
                                     lanEp = 2
-                                ElseIf st.GetRegSetting("Language", "") = 2 Then
+                                ElseIf Val(st.GetRegSetting("Language", "")) = 2 Then
                                     lanEp = 5
                                 Else
                                     lanEp = 1
@@ -169,6 +177,8 @@ Partial Public Class AddinModule
                     End If
                 End If
             Catch ex As Exception
+                skipCatchBeforeSave = False
+                MsgBox(ex.Message)
             End Try
         Catch ex As Exception
         End Try

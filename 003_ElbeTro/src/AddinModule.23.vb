@@ -39,7 +39,7 @@ Partial Public Class AddinModule
                         End If
                     End If
                     If boolInactiveMsgReq Then
-                        If st.GetRegSetting("Language", "") = 0 Then
+                        If Val(st.GetRegSetting("Language", "")) = 0 Then
                             MessageBox.Show("LET OP: ElbeTro is niet ingeschakeld! Wijzigingen aan het document worden niet in GARRETEC bewaard!", "ElbeTro Inactief!", MessageBoxButtons.OK, MessageBoxIcon.Warning)
                         Else
                             MessageBox.Show("ATTENTION: ElbeTro is not enabled! Changes to the document will not be saved in GARRETEC!", "ElbeTro Inactive!", MessageBoxButtons.OK, MessageBoxIcon.Warning)
@@ -131,7 +131,7 @@ Partial Public Class AddinModule
                                     xlApp.Visible = True
                                     xlApp.Workbooks.Open(strActiveBook)
                                 Else
-                                    If ExcelApp.Workbooks.Count > 1 Then
+                                    If ExcelApp.Workbooks.Count > 1 And Not docProps.boolKeepSessionValue Then
                                         'we have to open any other book, openWord automatically closes other books
                                         boolDoCleanLocks = False
                                         boolDoCatchDocClose = False
@@ -181,11 +181,11 @@ Partial Public Class AddinModule
                                                     ' anything else falls back to 1.
                                                     Dim lngLang As Integer = 0
                                                     'Language: 0 = Nederlands; 1 = English
-                                                    If st.GetRegSetting("Language", "") = 0 Then
+                                                    If Val(st.GetRegSetting("Language", "")) = 0 Then
                                                         lngLang = 1
-                                                    ElseIf st.GetRegSetting("Language", "") = 1 Then
+                                                    ElseIf Val(st.GetRegSetting("Language", "")) = 1 Then
                                                         lngLang = 2
-                                                    ElseIf st.GetRegSetting("Language", "") = 2 Then
+                                                    ElseIf Val(st.GetRegSetting("Language", "")) = 2 Then
                                                         lngLang = 5
                                                     Else
                                                         lngLang = 1
@@ -225,11 +225,11 @@ Partial Public Class AddinModule
                                                 cicws.Url = st.GetRegSetting("GARRETECWebUrl", "") & "/webservices/selriRia.asmx"
                                                 Dim lngLang As Integer = 0
                                                 'Language: 0 = Nederlands; 1 = English
-                                                If st.GetRegSetting("Language", "") = 0 Then
+                                                If Val(st.GetRegSetting("Language", "")) = 0 Then
                                                     lngLang = 1
-                                                ElseIf st.GetRegSetting("Language", "") = 1 Then
+                                                ElseIf Val(st.GetRegSetting("Language", "")) = 1 Then
                                                     lngLang = 2
-                                                ElseIf st.GetRegSetting("Language", "") = 2 Then
+                                                ElseIf Val(st.GetRegSetting("Language", "")) = 2 Then
                                                     lngLang = 5
                                                 Else
                                                     lngLang = 1
@@ -300,7 +300,7 @@ Partial Public Class AddinModule
                                         Try
                                             ' Every step below reads ActiveWorkbook, so the opened
                                             ' book is activated first.
-                                            ExcelApp.Workbooks(CType(hostObj, OutlookExcel.Workbook).FullName).Activate()
+                                            ExcelApp.Workbooks(CType(hostObj, OutlookExcel.Workbook).Name).Activate()
                                             'and finally, activate the window if needed 
                                             ActivateDocumentWindow(CType(hostObj, OutlookExcel.Workbook).Name)
                                         Catch ex As Exception
@@ -413,8 +413,11 @@ Partial Public Class AddinModule
                                                 skipCatchBeforeSave = True
                                                 ' xlOpenXMLWorkbook is the .xlsx format, matching
                                                 ' the extension chosen above.
-                                                ExcelApp.ActiveWorkbook.SaveAs(VB.Replace(documentNameTmp, "\\", "\"), OutlookExcel.XlFileFormat.xlOpenXMLWorkbook)
-                                                skipCatchBeforeSave = False
+                                                Try
+                                                    ExcelApp.ActiveWorkbook.SaveAs(VB.Replace(documentNameTmp, "\\", "\"), OutlookExcel.XlFileFormat.xlOpenXMLWorkbook)
+                                                Finally
+                                                    skipCatchBeforeSave = False
+                                                End Try
                                             End If
                                             CleanUpRecentFiles(False)
                                         Else
@@ -454,6 +457,7 @@ Partial Public Class AddinModule
                                                         ExcelApp.ActiveWorkbook.SaveAs(VB.Replace(documentNameTmp, "\\", "\"), OutlookExcel.XlFileFormat.xlOpenXMLWorkbook)
                                                         skipCatchBeforeSave = False
                                                     Catch ex As Exception
+                                                        skipCatchBeforeSave = False
                                                         'error saving in other format
                                                     End Try
                                                 End If

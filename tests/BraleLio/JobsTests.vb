@@ -184,6 +184,11 @@ Public Class JobsTests
         Assert.Equal(337.5D, age.age_price)
         Assert.Equal(0, db.DbInt32("SELECT count(*) FROM tageiline WHERE ageilin_agenda=" & id))
 
+        ' A bulldozer reprice takes the stored category code, not the task's: code 1 is priced at the task price, 80 x 2h15.
+        db.DbExecute("UPDATE tagenda SET age_buptypcat = 1 WHERE age_id = " & id)
+        agenda.AgendaCreateOrUpdate(New Dcm_tagenda(Nothing, id), id, "Advies", "", True)
+        Assert.Equal(180D, New Dcm_tagenda(Nothing, id).age_price)
+
         agenda.AgendaBookSynopsis(id, "kort" & vbCrLf & "verslag", "brief.docx", False, "Onderwerp", "a@x.be", "b@y.be", 1)
         agenda.AgendaBookSynopsis(id, "nieuw", "", True)
         Dim doc As DataRow = db.DbDataRow("SELECT * FROM tagedoc WHERE agedoc_ridmam=" & id)
@@ -199,6 +204,7 @@ Public Class JobsTests
     <Fact>
     Public Sub Job3_MinutesToHoursMinutes()
         Assert.Equal(2.15D, New Agenda().MinutesToHoursMinutes(135))
+        Assert.Equal(2D, New Agenda().UrenMinuten(1.6D))
     End Sub
 
     <Fact>
@@ -207,8 +213,9 @@ Public Class JobsTests
         Assert.Equal(110D, cur.GetValuta(100D, 2, 3, 20260301))          ' EUR -> USD, last rate before
         Assert.Equal(1.1D, cur.GetRate(2, 3, 20251201))                   ' none before: first after
         Assert.Equal(1.2D, cur.GetRate(2, 3, 20260701))
-        Assert.Equal(91.67D, cur.GetValuta(110D, 3, 2, 20260301))         ' USD -> EUR, first rate after
-        Assert.Equal(133.33328D, cur.GetRate(3, 4, 20260301))             ' USD -> JPY over the euro
+        Assert.Equal(100D, cur.GetValuta(110D, 3, 2, 20260301))           ' USD -> EUR, last rate before
+        Assert.Equal(145.45456D, cur.GetRate(3, 4, 20260301))             ' USD -> JPY over the euro
+        Assert.Equal(1D, cur.GetRate(5, 3, 20260301))                     ' no rate for the source
         Assert.Equal(197D, cur.GetValuta(1.234D, 2, 4, 20260301))         ' JPY has no decimals
         Assert.Equal(150D, cur.GetValuta(100D, 2, 3, 0, 1.5D))
         Assert.Equal(66.67D, cur.GetValuta(100D, 2, 3, 0, 1.5D, True))
