@@ -1,4 +1,4 @@
-' Example for 002 BraleLio: starts the library on the SQL replacement, writes a person, a dossier and
+' Example for BraleLio: starts the library on the SQL replacement, writes a person, a dossier and
 ' a jargon text, then runs some of its jobs on them and prints the results.
 Imports System.Data.SqlClient
 Imports BraleLio

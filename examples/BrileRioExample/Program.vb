@@ -1,4 +1,4 @@
-' Example for 004 BrileRio: writes a setting into the SQL replacement, reads it back through Db and
+' Example for BrileRio: writes a setting into the SQL replacement, reads it back through Db and
 ' Regsettings the way the program does, and prints a few conversions.
 Imports System.Data.SqlClient
 Imports BrileRio

@@ -4,7 +4,7 @@
 ' back result sets, row counts and errors (SqlException). The SQL itself runs in SqlEngine on SQLite.
 
 ''' <summary>
-''' The server. Tests start it in-process: <c>Dim s As New TdsServer(14331, "002_BraleLio/sql/schema.sql") : s.Start()</c>, later <c>s.Stop()</c>.
+''' The server. Tests start it in-process: <c>Dim s As New TdsServer(14331, "BraleLio/sql/schema.sql") : s.Start()</c>, later <c>s.Stop()</c>.
 ''' </summary>
 Public Class TdsServer
     Public ReadOnly Engine As SqlEngine

@@ -4,7 +4,7 @@ Imports System.Web.SessionState
 Imports BraleLio
 Imports BrileRio
 
-' Jobs 1-7 of 002_BraleLio and 004_BrileRio against the SQL replacement (see JobsData).
+' Jobs 1-7 of BraleLio and BrileRio against the SQL replacement (see JobsData).
 <Collection("sql")>
 Public Class JobsTests
     Private ReadOnly data As JobsData

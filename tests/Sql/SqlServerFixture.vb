@@ -5,7 +5,7 @@
 '
 ' or call SqlServerFixture.Start() from a fixture of your own. It starts the SQL Server replacement
 ' (stubs/SqlServer) once per test run, in-process on a free 127.0.0.1 port, with a new in-memory
-' database built from 002_BraleLio/sql/schema.sql; points the connection string web_garretec
+' database built from BraleLio/sql/schema.sql; points the connection string web_garretec
 ' (tests/App.config) at that port and sets DbConn.DbServername, so BrileRio.Db and everything built on
 ' it talks to it. All tests share the database: make rows or tables under names of your own test.
 ' SqlServerFixture.InSession(Function() ...) runs code inside a web request with a new session
@@ -50,17 +50,17 @@ Public Class SqlServerFixture
         End SyncLock
     End Function
 
-    ''' <summary>002_BraleLio/sql/schema.sql, found by walking up from the test assembly's folder (or the current one).</summary>
+    ''' <summary>BraleLio/sql/schema.sql, found by walking up from the test assembly's folder (or the current one).</summary>
     Public Shared Function SchemaFile() As String
         For Each folder In {AppDomain.CurrentDomain.BaseDirectory, Environment.CurrentDirectory}
             Dim dir = New DirectoryInfo(folder)
             While dir IsNot Nothing
-                Dim f = Path.Combine(dir.FullName, "002_BraleLio", "sql", "schema.sql")
+                Dim f = Path.Combine(dir.FullName, "BraleLio", "sql", "schema.sql")
                 If File.Exists(f) Then Return f
                 dir = dir.Parent
             End While
         Next
-        Throw New FileNotFoundException("002_BraleLio/sql/schema.sql not found above " & AppDomain.CurrentDomain.BaseDirectory)
+        Throw New FileNotFoundException("BraleLio/sql/schema.sql not found above " & AppDomain.CurrentDomain.BaseDirectory)
     End Function
 
     ''' <summary>Runs f with HttpContext.Current set to a new request with a new, empty session.</summary>

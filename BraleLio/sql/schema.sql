@@ -1,5 +1,5 @@
 -- The project's database schema (T-SQL, plainest working form): the tables, dictionary rows,
--- settings and stored procedures that 004_BrileRio and 002_BraleLio read and write.
+-- settings and stored procedures that BrileRio and BraleLio read and write.
 
 -- Settings read by Regsettings.GetConfigSettings: one row per setting, one value per user (userId 1 = global).
 CREATE TABLE web_settings (
@@ -1091,7 +1091,7 @@ INSERT INTO tcolumntip (coltip_column, coltip_culture, coltip_caption)
 -- End of Jobs 8-14
 
 -- ============================================================================================
--- Tables of the other Dcm_t wrappers: every table that a Dcm_t<table> class in 002_BraleLio/src
+-- Tables of the other Dcm_t wrappers: every table that a Dcm_t<table> class in BraleLio/src
 -- names (tableName) and the sections above do not hold, with the columns its properties read
 -- (Integer int, Decimal decimal, String nvarchar, Boolean int 0/1 with col_ctrl 15; Object: an
 -- integer date with col_ctrl 6, a time (..tim/..time) with 7, ..datetime datetime, create/modify
