@@ -37,7 +37,7 @@ INSERT INTO web_user_settings (wsId, userId, value) VALUES (7, 1, ',');
 INSERT INTO web_user_settings (wsId, userId, value) VALUES (8, 1, '.');
 
 -- ============================================================================================
--- Jobs 1-7 (start-up, table rows, agenda, currency, bank, payment reference/VAT, invoice lookups)
+-- Start-up, table rows, agenda, currency, bank, payment reference/VAT and invoice lookups
 -- Tables: the data dictionary (ttable, ttabletip, tcolumn, tcolumntip, tbrowser) and tqid,
 -- tlanguage, tcurrency, tcountry, tcity, toffice, tperson, tstaff, tpartner, tclient, tgroup,
 -- tcategory, tvast, ttask, tdossier, tparty, taddress, tparadd, tphone, tform, ttitle,
@@ -1040,11 +1040,11 @@ CREATE PROCEDURE Qgetperson @perId int
 AS
 SELECT * FROM tperson WHERE per_id = @perId;
 GO
--- End of Jobs 1-7
+-- End of start-up, table rows, agenda, currency, bank, VAT and invoice lookups
 
 -- ============================================================================================
--- Jobs 8-14 (dossier folders, settings/rights/staff, texts, per-user store, job messages, paths,
--- files). tpit, tjargon, tsynonym, toffice, tstaff, tperson and the procedures QGETdossier and
+-- Dossier folders, settings/rights/staff, texts, per-user store, job messages, paths and
+-- files. tpit, tjargon, tsynonym, toffice, tstaff, tperson and the procedures QGETdossier and
 -- QPICjargon are above. Rights (All.ProgramRights) and staff per office (All.StaffBelongsToOffice)
 -- are read with plain SQL, so these two tables need no dictionary rows.
 -- ============================================================================================
@@ -1080,7 +1080,7 @@ CREATE TABLE tstaoff (
 );
 INSERT INTO tdog (dog_tag) VALUES ('?');
 INSERT INTO tstaoff DEFAULT VALUES;
--- Dictionary rows, as for the tables of jobs 1-7, so that Dcm_tdog and Dcm_tstaoff can read them too.
+-- Dictionary rows, as for the tables of the first section, so that Dcm_tdog and Dcm_tstaoff can read them too.
 INSERT INTO ttable (tab_tag, tab_prefix) VALUES ('tdog', 'dog'), ('tstaoff', 'staoff');
 INSERT INTO tcolumn (col_tablename, col_tag, col_datatype, col_ctrl, col_isprimary) VALUES
     ('tdog', 'dog_id', 'int', -1, 1), ('tstaoff', 'staoff_id', 'int', -1, 1);
@@ -1088,7 +1088,7 @@ INSERT INTO ttabletip (tabtip_table, tabtip_culture, tabtip_caption)
     SELECT tab_id, 'nl-NL', tab_tag FROM ttable WHERE tab_tag IN ('tdog', 'tstaoff');
 INSERT INTO tcolumntip (coltip_column, coltip_culture, coltip_caption)
     SELECT col_id, 'nl-NL', col_tag FROM tcolumn WHERE col_tablename IN ('tdog', 'tstaoff');
--- End of Jobs 8-14
+-- End of dossier folders, settings, texts, per-user store, job messages, paths and files
 
 -- ============================================================================================
 -- Tables of the other Dcm_t wrappers: every table that a Dcm_t<table> class in BraleLio/src

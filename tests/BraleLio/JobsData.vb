@@ -3,7 +3,7 @@ Imports System.Threading
 Imports BraleLio
 Imports BrileRio
 
-' Shared set-up for the tests of jobs 1-7, made once on the SQL replacement of the "sql" collection:
+' Shared set-up for the tests of JobsTests, made once on the SQL replacement of the "sql" collection:
 ' the program's start-up (All.Initialization, not a web request) and a few rows the jobs read.
 Public Class JobsData
     Private Shared instance As JobsData

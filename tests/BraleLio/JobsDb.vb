@@ -2,7 +2,7 @@ Imports System.Data.SqlClient
 Imports BraleLio
 
 ''' <summary>
-''' Database side of the tests of jobs 8 to 14 (collection "sql", whose SqlServerFixture runs the SQL
+''' Database side of the tests of dossier folders, settings, texts, store, job messages and paths (collection "sql", whose SqlServerFixture runs the SQL
 ''' replacement): runs the program's start-up (All.Initialization) once and writes test rows with
 ''' parameterised SQL.
 ''' </summary>

@@ -4,7 +4,7 @@ Imports System.Web
 Imports System.Web.SessionState
 
 ''' <summary>
-''' Shared set-up for the tests of jobs 8 to 14: the lex files shipped with BraleLio, fresh temporary
+''' Shared set-up for the tests of dossier folders, settings, texts, store, job messages and paths: the lex files shipped with BraleLio, fresh temporary
 ''' folders and a web request with a session, as the web application gives the library.
 ''' </summary>
 Public Module JobsEnv
@@ -15,7 +15,7 @@ Public Module JobsEnv
     End Function
 
     Public Function NewTempDir() As String
-        Dim dir As String = Path.Combine(Path.GetTempPath(), "jobs8to14_" & Guid.NewGuid().ToString("N"))
+        Dim dir As String = Path.Combine(Path.GetTempPath(), "bralelio_" & Guid.NewGuid().ToString("N"))
         Directory.CreateDirectory(dir)
         Return dir & "/"
     End Function

@@ -4,7 +4,7 @@ Imports System.Web.SessionState
 Imports BraleLio
 Imports BrileRio
 
-' Jobs 1-7 of BraleLio and BrileRio against the SQL replacement (see JobsData).
+' Start-up, table rows, agenda, currency, bank, VAT and invoice lookups of BraleLio and BrileRio against the SQL replacement (see JobsData).
 <Collection("sql")>
 Public Class JobsTests
     Private ReadOnly data As JobsData
@@ -17,7 +17,7 @@ Public Class JobsTests
     End Sub
 
     <Fact>
-    Public Sub Job1_StartupLoadsDictionaryAndQid()
+    Public Sub StartupLoadsDictionaryAndQid()
         Assert.Equal(0, data.InitResult)
         Assert.Equal("age_id", DefinitionsDcm.TDget("tagenda").PrimaryKey)
         Assert.Equal("tdossier", DefinitionsDcm.TDgetCaption("TDOSSIER"))
@@ -33,7 +33,7 @@ Public Class JobsTests
     End Sub
 
     <Fact>
-    Public Sub Job1_WebStartupNeedsStaffRow()
+    Public Sub WebStartupNeedsStaffRow()
         ' A signed-in web user needs a staff row (return 2); the known user gets 0.
         Try
             Dim all As New All
@@ -46,7 +46,7 @@ Public Class JobsTests
     End Sub
 
     <Fact>
-    Public Sub Job1_WebUserInFrenchGetsTheDictionary()
+    Public Sub WebUserInFrenchGetsTheDictionary()
         ' The dictionary loads once per process, so the start-up runs in a fresh application domain.
         Dim tag As String = JobsDb.UniqueTag("JOBS_FR")
         JobsDb.Exec("INSERT INTO tperson (per_tag, per_language) VALUES (@p0, 3)", tag)
@@ -73,7 +73,7 @@ Public Class JobsTests
     End Sub
 
     <Fact>
-    Public Sub Job2_RowReadChangeUpdateAndInsert()
+    Public Sub RowReadChangeUpdateAndInsert()
         Dim age As New Dcm_tagenda(Nothing)
         age.age_date = New Date(2026, 12, 14)
         age.age_time = New Date(1, 1, 1, 10, 30, 0)
@@ -101,7 +101,7 @@ Public Class JobsTests
     End Sub
 
     <Fact>
-    Public Sub Job2_WrappersOfTheOtherTablesCreateChangeAndSave()
+    Public Sub WrappersOfTheOtherTablesCreateChangeAndSave()
         ' One wrapper per column type: Integer, String, Boolean, Decimal (tterm), integer date (tholiday), integer time (tray).
         Dim term As New Dcm_tterm(Nothing)
         term.te_tag = "T30" : term.te_days = 30 : term.te_monthend = True : term.te_discount = 2.5D
@@ -138,7 +138,7 @@ Public Class JobsTests
     End Sub
 
     <Fact>
-    Public Sub Job2_ReadAddsMissingEmptyRow()
+    Public Sub ReadAddsMissingEmptyRow()
         ' Row 1 missing: the read adds it with one batch of three statements and no semicolons
         ' (SET IDENTITY_INSERT ... ON INSERT ... SET IDENTITY_INSERT ... OFF), then reads it.
         db.DbExecute("DELETE FROM tstaoff WHERE staoff_id = 1")
@@ -150,7 +150,7 @@ Public Class JobsTests
     End Sub
 
     <Fact>
-    Public Sub Job3_AgendaBooksPricesTipsAndSynopsis()
+    Public Sub AgendaBooksPricesTipsAndSynopsis()
         Dim agenda As New Agenda
         Dim dos As Integer = data.Id("tdossier", "dos_tag", "JOBS_D1")
         Dim jan As Integer = data.Id("tperson", "per_tag", "JOBS_JAN")
@@ -202,13 +202,13 @@ Public Class JobsTests
     End Sub
 
     <Fact>
-    Public Sub Job3_MinutesToHoursMinutes()
+    Public Sub MinutesToHoursMinutes()
         Assert.Equal(2.15D, New Agenda().MinutesToHoursMinutes(135))
         Assert.Equal(2D, New Agenda().UrenMinuten(1.6D))
     End Sub
 
     <Fact>
-    Public Sub Job4_CurrencyFromRates()
+    Public Sub CurrencyFromRates()
         Dim cur As New Lcur
         Assert.Equal(110D, cur.GetValuta(100D, 2, 3, 20260301))          ' EUR -> USD, last rate before
         Assert.Equal(1.1D, cur.GetRate(2, 3, 20251201))                   ' none before: first after
@@ -224,7 +224,7 @@ Public Class JobsTests
     End Sub
 
     <Fact>
-    Public Sub Job5_BicFromIban()
+    Public Sub BicFromIban()
         Assert.Equal("BPOTBEB1", BankBic("BE68539007547034"))
         Assert.Equal("ABNANL2A", BankBic("NL91ABNA0417164300"))
         Assert.True(BankBic("BE71096123456769") = "")                   ' unknown bank
@@ -232,7 +232,7 @@ Public Class JobsTests
     End Sub
 
     <Fact>
-    Public Sub Job6_PaymentReferenceAndVat()
+    Public Sub PaymentReferenceAndVat()
         Assert.Equal("000000012326", GMVerkoop("123"))
         Assert.Equal("+++000/0000/12326+++", GMVerkoop("123", True))
         Assert.Equal("000000009797", GMVerkoop("97"))
@@ -256,7 +256,7 @@ Public Class JobsTests
     End Sub
 
     <Fact>
-    Public Sub Job7_InvoiceLookups()
+    Public Sub InvoiceLookups()
         Dim all As New All
         Dim dos As Integer = data.Id("tdossier", "dos_tag", "JOBS_D1")
         Dim jan As Integer = data.Id("tperson", "per_tag", "JOBS_JAN")
@@ -302,7 +302,7 @@ Public Class JobsTests
     End Sub
 
     <Fact>
-    Public Sub Job7_MissingPartyGivesThePlaceholderParty()
+    Public Sub MissingPartyGivesThePlaceholderParty()
         Dim dos As Integer = data.Id("tdossier", "dos_tag", "JOBS_D1")
         Assert.Equal(0, CInt(Qnuc.qQesPar4Typ(dos, 90)("par_person")))
         Assert.Equal(1, CInt(Qnuc.qQesPar4Add(dos, 999999)("par_id")))

@@ -6,7 +6,7 @@ Imports Outlook = Microsoft.Office.Interop.Outlook
 Imports Word = Microsoft.Office.Interop.Word
 
 ''' <summary>
-''' Jobs 3, 4 and 6 of the add-in, driven as Office drives it (AddinHarness): BookMe, StoreMe and
+''' Booking and storing jobs of the add-in, driven as Office drives it (AddinHarness): BookMe, StoreMe and
 ''' the mail shortcuts.
 ''' </summary>
 <Collection("ElbeTro settings file")>

@@ -4,7 +4,7 @@ Imports Word = Microsoft.Office.Interop.Word
 Imports Excel = Microsoft.Office.Interop.Excel
 
 ''' <summary>
-''' Jobs 7 to 14 of the add-in, driven as a host drives it (AddinHarness) against the web-service
+''' Mail, agenda and pane jobs of the add-in, driven as a host drives it (AddinHarness) against the web-service
 ''' replacement: DMS attach, relations, merge follow-up, auto-filing, time logging, agenda sync,
 ''' Joblogger appointment, the DMS pane and the task log.
 ''' </summary>
@@ -72,7 +72,7 @@ Public Class AddinJobsTests
                End Sub
     End Function
 
-    ' Job 7: a mail on a booked matter gets the files chosen on the DMS page as attachments.
+    ' A mail on a booked matter gets the files chosen on the DMS page as attachments.
     <Fact>
     Public Sub DmsAttachAddsTheFilesChosenOnTheMatter()
         Using h As New AddinHarness()
@@ -102,7 +102,7 @@ Public Class AddinJobsTests
         End Using
     End Sub
 
-    ' Job 8: Add/Search Sender take the selected mail (or the inline response) and hand the sender
+    ' Add/Search Sender take the selected mail (or the inline response) and hand the sender
     ' to the relation page; without a mail the person is told so.
     <Fact>
     Public Sub RelationButtonsNeedAMail()
@@ -127,7 +127,7 @@ Public Class AddinJobsTests
         End Using
     End Sub
 
-    ' Job 9: a merged mail opened in an inspector moves to Drafts with its first field selected;
+    ' A merged mail opened in an inspector moves to Drafts with its first field selected;
     ' F9 then goes to the next field once the person has filled the selected one.
     <Fact>
     Public Sub MergedMailMovesToDraftsAndF9WalksTheFields()
@@ -157,7 +157,7 @@ Public Class AddinJobsTests
         End Using
     End Sub
 
-    ' Job 9 in Word: a merged document (its title holds "CICDocMerge|") opened in Word starts a merge
+    ' A merged document (its title holds "CICDocMerge|") opened in Word starts a merge
     ' session: F9 selects the next field, removes one left as it is and, with none left, drops the log
     ' markers and ends the session; Shift+F9 distributes the synopsis and stops at the document
     ' library's licence check, which refuses.
@@ -210,7 +210,7 @@ Public Class AddinJobsTests
         End Using
     End Sub
 
-    ' Job 10: sending a mail books it (AutoBookMe, the default) or stores it (AutoStoreMe).
+    ' Sending a mail books it (AutoBookMe, the default) or stores it (AutoStoreMe).
     <Theory>
     <InlineData("True", "False", "book")>
     <InlineData("False", "True", "store")>
@@ -237,7 +237,7 @@ Public Class AddinJobsTests
         End Using
     End Sub
 
-    ' Job 11: the time spent in a new mail's inspector and in a new workbook goes with the booking;
+    ' The time spent in a new mail's inspector and in a new workbook goes with the booking;
     ' a received mail carries no time.
     <Fact>
     Public Sub TimeSpentGoesWithTheBooking()
@@ -265,7 +265,7 @@ Public Class AddinJobsTests
         End Using
     End Sub
 
-    ' Job 11 in Word: the time spent in a new document goes with its booking.
+    ' The time spent in a new document goes with its booking.
     <Fact>
     Public Sub TimeSpentInANewWordDocumentGoesWithTheBooking()
         Using h As New AddinHarness({"TimerEnabled|True"})
@@ -288,7 +288,7 @@ Public Class AddinJobsTests
         End Using
     End Sub
 
-    ' Job 12: calendar and task changes reach the agenda (not the one Outlook raises itself right
+    ' Calendar and task changes reach the agenda (not the one Outlook raises itself right
     ' after adding an item); a Teams link sends the body too; deleting asks the person.
     <Fact>
     Public Sub CalendarAndTaskChangesReachTheAgenda()
@@ -360,7 +360,7 @@ Public Class AddinJobsTests
         End Using
     End Sub
 
-    ' Job 13: Appointment (Joblogger) from the calendar's context menu opens the appointment page
+    ' Appointment (Joblogger) from the calendar's context menu opens the appointment page
     ' for the selected time slot.
     <Fact>
     Public Sub JobloggerOpensTheAppointmentPageForTheSelectedSlot()
@@ -379,7 +379,7 @@ Public Class AddinJobsTests
         End Using
     End Sub
 
-    ' Job 14: the DMS pane shows the DMS page while the add-in is on and starts again when a task in
+    ' The DMS pane shows the DMS page while the add-in is on and starts again when a task in
     ' it ends; the task log shows what was done; with the add-in off the pane shows its notice.
     <Fact>
     Public Sub DmsPaneAndTaskLog()
@@ -414,7 +414,7 @@ Public Class AddinJobsTests
         End Using
     End Sub
 
-    ' Job 14: the Task log button beside Settings shows the task log form with what BookMe and
+    ' The Task log button beside Settings shows the task log form with what BookMe and
     ' StoreMe did, newest first.
     <Fact>
     Public Sub TaskLogButtonShowsTheEntriesNewestFirst()

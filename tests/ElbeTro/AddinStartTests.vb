@@ -1,7 +1,7 @@
 Imports System.IO
 
 ''' <summary>
-''' Jobs 1 and 2 of the add-in, driven as Office drives it (AddinHarness): start-up and login,
+''' Start-up and settings of the add-in, driven as Office drives it (AddinHarness): start-up and login,
 ''' shutdown, and the Settings dialog.
 ''' </summary>
 <Collection("ElbeTro settings file")>

@@ -3,7 +3,7 @@ Imports Excel = Microsoft.Office.Interop.Excel
 Imports Word = Microsoft.Office.Interop.Word
 
 ''' <summary>
-''' Job 5 of the add-in and the shutdown of job 1, driven as Office drives it (AddinHarness): a
+''' Document sync of the add-in and its shutdown, driven as Office drives it (AddinHarness): a
 ''' stored document kept in sync with the web service.
 ''' </summary>
 <Collection("ElbeTro settings file")>
