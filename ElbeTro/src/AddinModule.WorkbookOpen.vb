@@ -7,7 +7,7 @@ Imports System.Runtime.InteropServices
 Imports AddinExpress.MSO
 Imports VB = Microsoft.VisualBasic
 
-Imports OutlookExcel = Microsoft.Office.Interop.Excel
+Imports Excel = Microsoft.Office.Interop.Excel
 
 Imports System.IO
 
@@ -72,10 +72,10 @@ Partial Public Class AddinModule
                         End If
                         ' The path is read before Close; the new Excel instance opens the book
                         ' from it.
-                        Dim strActiveBook As String = CType(hostObj, OutlookExcel.Workbook).FullName
-                        CType(hostObj, OutlookExcel.Workbook).Close()
+                        Dim strActiveBook As String = CType(hostObj, Excel.Workbook).FullName
+                        CType(hostObj, Excel.Workbook).Close()
                         'open the new one
-                        Dim xlApp As OutlookExcel.Application = New OutlookExcel.Application
+                        Dim xlApp As Excel.Application = New Excel.Application
                         ' A new automation instance of Excel starts hidden.
                         xlApp.Visible = True
                         xlApp.Workbooks.Open(strActiveBook)
@@ -89,10 +89,10 @@ Partial Public Class AddinModule
                             Else
                                 ExcelApp.ActiveWorkbook.Saved = True
                             End If
-                            Dim strActiveBook As String = CType(hostObj, OutlookExcel.Workbook).FullName
-                            CType(hostObj, OutlookExcel.Workbook).Close()
+                            Dim strActiveBook As String = CType(hostObj, Excel.Workbook).FullName
+                            CType(hostObj, Excel.Workbook).Close()
                             'open the new one
-                            Dim xlApp As OutlookExcel.Application = New OutlookExcel.Application
+                            Dim xlApp As Excel.Application = New Excel.Application
                             xlApp.Visible = True
                             xlApp.Workbooks.Open(strActiveBook)
                         Else
@@ -108,10 +108,10 @@ Partial Public Class AddinModule
                                 Else
                                     ExcelApp.ActiveWorkbook.Saved = True
                                 End If
-                                Dim strActiveBook As String = CType(hostObj, OutlookExcel.Workbook).FullName
-                                CType(hostObj, OutlookExcel.Workbook).Close()
+                                Dim strActiveBook As String = CType(hostObj, Excel.Workbook).FullName
+                                CType(hostObj, Excel.Workbook).Close()
                                 'open the new one
-                                Dim xlApp As OutlookExcel.Application = New OutlookExcel.Application
+                                Dim xlApp As Excel.Application = New Excel.Application
                                 xlApp.Visible = True
                                 xlApp.Workbooks.Open(strActiveBook)
                             Else
@@ -124,10 +124,10 @@ Partial Public Class AddinModule
                                     Else
                                         ExcelApp.ActiveWorkbook.Saved = True
                                     End If
-                                    Dim strActiveBook As String = CType(hostObj, OutlookExcel.Workbook).FullName
-                                    CType(hostObj, OutlookExcel.Workbook).Close()
+                                    Dim strActiveBook As String = CType(hostObj, Excel.Workbook).FullName
+                                    CType(hostObj, Excel.Workbook).Close()
                                     'open the new one
-                                    Dim xlApp As OutlookExcel.Application = New OutlookExcel.Application
+                                    Dim xlApp As Excel.Application = New Excel.Application
                                     xlApp.Visible = True
                                     xlApp.Workbooks.Open(strActiveBook)
                                 Else
@@ -140,10 +140,10 @@ Partial Public Class AddinModule
                                         Else
                                             ExcelApp.ActiveWorkbook.Saved = True
                                         End If
-                                        Dim strActiveBook As String = CType(hostObj, OutlookExcel.Workbook).FullName
-                                        CType(hostObj, OutlookExcel.Workbook).Close()
+                                        Dim strActiveBook As String = CType(hostObj, Excel.Workbook).FullName
+                                        CType(hostObj, Excel.Workbook).Close()
                                         'open the new one
-                                        Dim xlApp As OutlookExcel.Application = New OutlookExcel.Application
+                                        Dim xlApp As Excel.Application = New Excel.Application
                                         xlApp.Visible = True
                                         xlApp.Workbooks.Open(strActiveBook)
                                     Else
@@ -153,7 +153,7 @@ Partial Public Class AddinModule
                                         ' An "https" path marks an Office 365 book. Such books
                                         ' skip the lock check and all temporary-folder saves
                                         ' below.
-                                        If VB.InStr(CType(hostObj, OutlookExcel.Workbook).FullName, "https") > 0 Then
+                                        If VB.InStr(CType(hostObj, Excel.Workbook).FullName, "https") > 0 Then
                                             docProps.boolIsO365 = True
                                             ' The metadata lookup runs only when the title has
                                             ' neither marker; marked books carry their data in the
@@ -194,7 +194,7 @@ Partial Public Class AddinModule
                                                     ' Only the first row is read: column 0 becomes the
                                                     ' session id and column 1 the save path. An empty
                                                     ' result or a failed call leaves both unchanged.
-                                                    docMetaDataDs = cicws.getDocumentMetaData(st.DecryptValue(st.GetRegSetting("WebServiceKey", ""), False), st.GetRegSetting("Username", ""), st.GetRegSetting("Password", ""), lngLang, CType(hostObj, OutlookExcel.Workbook).FullName)
+                                                    docMetaDataDs = cicws.getDocumentMetaData(st.DecryptValue(st.GetRegSetting("WebServiceKey", ""), False), st.GetRegSetting("Username", ""), st.GetRegSetting("Password", ""), lngLang, CType(hostObj, Excel.Workbook).FullName)
                                                     If docMetaDataDs.Tables.Count > 0 Then
                                                         If docMetaDataDs.Tables(0).Rows.Count > 0 Then
                                                             'harvest the metadata we need to keep the session going...
@@ -300,9 +300,9 @@ Partial Public Class AddinModule
                                         Try
                                             ' Every step below reads ActiveWorkbook, so the opened
                                             ' book is activated first.
-                                            ExcelApp.Workbooks(CType(hostObj, OutlookExcel.Workbook).Name).Activate()
+                                            ExcelApp.Workbooks(CType(hostObj, Excel.Workbook).Name).Activate()
                                             'and finally, activate the window if needed 
-                                            ActivateDocumentWindow(CType(hostObj, OutlookExcel.Workbook).Name)
+                                            ActivateDocumentWindow(CType(hostObj, Excel.Workbook).Name)
                                         Catch ex As Exception
                                             'error activating window
                                         End Try
@@ -414,7 +414,7 @@ Partial Public Class AddinModule
                                                 ' xlOpenXMLWorkbook is the .xlsx format, matching
                                                 ' the extension chosen above.
                                                 Try
-                                                    ExcelApp.ActiveWorkbook.SaveAs(VB.Replace(documentNameTmp, "\\", "\"), OutlookExcel.XlFileFormat.xlOpenXMLWorkbook)
+                                                    ExcelApp.ActiveWorkbook.SaveAs(VB.Replace(documentNameTmp, "\\", "\"), Excel.XlFileFormat.xlOpenXMLWorkbook)
                                                 Finally
                                                     skipCatchBeforeSave = False
                                                 End Try
@@ -454,7 +454,7 @@ Partial Public Class AddinModule
                                                     End If
                                                     Try
                                                         skipCatchBeforeSave = True
-                                                        ExcelApp.ActiveWorkbook.SaveAs(VB.Replace(documentNameTmp, "\\", "\"), OutlookExcel.XlFileFormat.xlOpenXMLWorkbook)
+                                                        ExcelApp.ActiveWorkbook.SaveAs(VB.Replace(documentNameTmp, "\\", "\"), Excel.XlFileFormat.xlOpenXMLWorkbook)
                                                         skipCatchBeforeSave = False
                                                     Catch ex As Exception
                                                         skipCatchBeforeSave = False
@@ -468,9 +468,9 @@ Partial Public Class AddinModule
                                                 ' moved to a new Excel instance; otherwise the F9
                                                 ' and merger options are turned off.
                                                 If docProps.hasMergeSessionValue Then
-                                                    Dim savePath As String = CType(hostObj, OutlookExcel.Workbook).FullName
-                                                    CType(hostObj, OutlookExcel.Workbook).Close()
-                                                    Dim xlApp As OutlookExcel.Application = New OutlookExcel.Application
+                                                    Dim savePath As String = CType(hostObj, Excel.Workbook).FullName
+                                                    CType(hostObj, Excel.Workbook).Close()
+                                                    Dim xlApp As Excel.Application = New Excel.Application
                                                     xlApp.Visible = True
                                                     xlApp.Workbooks.Open(savePath)
                                                     If Not docProps.boolIsO365 Then
