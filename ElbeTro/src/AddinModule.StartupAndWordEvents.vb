@@ -441,7 +441,7 @@ Partial Public Class AddinModule
 
         Try
             ' 120 is the virtual key code of F9. Nothing happens while the add-in is disabled.
-            If CBool(st.GetRegSetting("isEnabled", "")) And e.VirtualKey = 120 Then
+            If CBool(st.GetRegSetting("isEnabled", "")) And e.VirtualKey = Keys.F9 Then
                 Try
                     Dim objWindow As Object = Nothing
 
@@ -460,15 +460,15 @@ Partial Public Class AddinModule
                                 ' Shift+F9 saves and runs DoSynopsis(True) whenever the text
                                 ' contains "{$logstart}", whether or not canUseF9Value is set.
                                 If docProps.canUseF9Value Then
-                                    If e.VirtualKey = 120 And Not e.Shift Then
+                                    If e.VirtualKey = Keys.F9 And Not e.Shift Then
                                         WordApp.ActiveDocument.Save()
                                         HandleFieldItems(False)
-                                    ElseIf e.VirtualKey = 120 And e.Shift And InStr(WordApp.ActiveDocument.Range().Text, "{$logstart}", CompareMethod.Text) > 0 Then
+                                    ElseIf e.VirtualKey = Keys.F9 And e.Shift And InStr(WordApp.ActiveDocument.Range().Text, "{$logstart}", CompareMethod.Text) > 0 Then
                                         WordApp.ActiveDocument.Save()
                                         DoSynopsis(True)
                                     End If
                                 Else
-                                    If e.VirtualKey = 120 And e.Shift And InStr(WordApp.ActiveDocument.Range().Text, "{$logstart}", CompareMethod.Text) > 0 Then
+                                    If e.VirtualKey = Keys.F9 And e.Shift And InStr(WordApp.ActiveDocument.Range().Text, "{$logstart}", CompareMethod.Text) > 0 Then
                                         WordApp.ActiveDocument.Save()
                                         DoSynopsis(True)
                                     End If
@@ -478,7 +478,7 @@ Partial Public Class AddinModule
                             Case ADXOfficeHostApp.ohaOutlook
                                 Cursor.Current = Cursors.WaitCursor
                                 ' In Outlook only plain F9 is handled, and only for mail items.
-                                If docProps.canUseF9Value AndAlso (e.VirtualKey = 120 And Not e.Shift) Then
+                                If docProps.canUseF9Value AndAlso (e.VirtualKey = Keys.F9 And Not e.Shift) Then
                                     Dim objInspector As MSOutlook.Inspector = CType(objWindow, MSOutlook.Inspector)
                                     Dim objItem As Object = objInspector.CurrentItem
                                     If TypeOf objItem Is MSOutlook.MailItem Then

@@ -225,7 +225,7 @@ Partial Public Class docMerger
 
                 ' A leading page-break character is removed from the clone's first run so that
                 ' each copy does not repeat the break.
-                If ((firstPar IsNot Nothing) AndAlso (firstPar.NodeType = NodeType.Paragraph) AndAlso (Left(firstPar.Range.Text, 1) = Chr(12))) Then
+                If ((firstPar IsNot Nothing) AndAlso (firstPar.NodeType = NodeType.Paragraph) AndAlso (Left(firstPar.Range.Text, 1) = vbFormFeed)) Then
                     firstPar.Runs(0).Text = firstPar.Runs(0).Text.Substring(1)
                 End If
 

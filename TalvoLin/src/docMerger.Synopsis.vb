@@ -115,16 +115,16 @@ Partial Public Class docMerger : Implements IDisposable
                         ' Paragraphs are stored by section index, so a block spanning sections is
                         ' split across several lists.
                         arrSectionsList(z).Add(p.Clone(True))
-                        ' Line breaks inside a paragraph (Chr(11)) become CRLF in the returned
+                        ' Line breaks inside a paragraph (vbVerticalTab) become CRLF in the returned
                         ' text.
-                        dataAll = dataAll + Replace(fp.Range.Text, Chr(11), vbCrLf) + vbCrLf
+                        dataAll = dataAll + Replace(fp.Range.Text, vbVerticalTab, vbCrLf) + vbCrLf
                     End If
                     startStory = True
 
                     If InStr(p.Range.Text.ToLower(), "{$logstop}") > 0 Then
                         ReplaceRuns(p, "{$logstop}", "{$logstopblocked}", True)
                         arrSectionsList(z).Add(p.Clone(True))
-                        dataAll = dataAll + Replace(fp.Range.Text, Chr(11), vbCrLf)
+                        dataAll = dataAll + Replace(fp.Range.Text, vbVerticalTab, vbCrLf)
                         startStory = False
                         ' Only the first start-to-stop block is collected. Later markers are left
                         ' for the recursive DistributeSynopsis passes.
@@ -150,10 +150,10 @@ SynopsisCollected:
         ' becomes CRLF again. For example "a" & CR & LF & "b" & CR gives "a" & CRLF & "b". Any
         ' literal "vbCrLf" already in the text also becomes a line break.
         dataAll = Replace(dataAll, vbCrLf, "vbCrLf")
-        dataAll = Replace(dataAll, Chr(10), "")
-        dataAll = Replace(dataAll, Chr(11), "")
-        dataAll = Replace(dataAll, Chr(12), "")
-        dataAll = Replace(dataAll, Chr(13), "")
+        dataAll = Replace(dataAll, vbLf, "")
+        dataAll = Replace(dataAll, vbVerticalTab, "")
+        dataAll = Replace(dataAll, vbFormFeed, "")
+        dataAll = Replace(dataAll, vbCr, "")
         dataAll = Replace(dataAll, ChrW(13), "")
         dataAll = Replace(dataAll, ChrW(10), "")
 

@@ -474,8 +474,8 @@ doneReading:
         str = Replace(str, vbVerticalTab, "")
         str = Replace(str, vbFormFeed, "")
         str = Replace(str, vbCr, "")
-        str = Replace(str, Chr(13), "")
-        str = Replace(str, Chr(10), "")
+        str = Replace(str, vbCr, "")
+        str = Replace(str, vbLf, "")
         str = Replace(str, "vbCrLf", vbCrLf)
         reader1 = Nothing
         Return str
