@@ -154,6 +154,12 @@ Public Class AddinJobsTests
             h.Addin.RaiseKeyDown(120)
             Assert.Equal("Dear Jan, from .", editor.Content.Text)
             Assert.False(h.DocProps.canUseF9Value)
+
+            ' A field at the very start of the body is selected as well.
+            Dim atStart As Outlook.MailItem = NewMail(ol, "CICDocMerge|Note[42]{3}", "{?name} wrote.")
+            atStart.Move(ol.Session.GetDefaultFolder(Outlook.OlDefaultFolders.olFolderInbox))
+            atStart.Display()
+            Assert.Equal("{?name}", CType(atStart.GetInspector().WordEditor, Word.Document).Application.Selection.Text)
         End Using
     End Sub
 
