@@ -551,7 +551,7 @@ Partial Public Class docMerger
                         If InStr(startParLoop.Range.Text.ToUpper, "[|RL|]") > 0 Then
                             Dim loop1 As Integer = 0
                             Dim lastParRange = startParLoop.Range.Text
-                            While (loop1 < CharCount(CStr(startParLoop.Range.Text), CStr("[|RL|]"), False))
+                            While (loop1 < CharCount(startParLoop.Range.Text, "[|RL|]", False))
 
                                 ReplaceRuns(startParLoop, "[|RL|]", "", True)
                                 loop1 = loop1 + 1
@@ -593,14 +593,14 @@ Partial Public Class docMerger
                         ' InStr > 1 means text stands before the tag in this copy. That text
                         ' belongs to the template, not the body, and is removed for every copy
                         ' except the first single-identifier one.
-                        If (workingOnLoopBodyNotDone = True Or workingOnMultipleIdentifiers = True Or actPartOfInsertedText > 1) And (InStr(startParLoop.Range.Text.ToLower(), Replace(secondCicTagInNewParText, "*", CStr(loopKeys(CInt(actPartOfInsertedText - 1)))).ToLower()) > 1) Then
+                        If (workingOnLoopBodyNotDone = True Or workingOnMultipleIdentifiers = True Or actPartOfInsertedText > 1) And (InStr(startParLoop.Range.Text.ToLower(), Replace(secondCicTagInNewParText, "*", loopKeys(actPartOfInsertedText - 1)).ToLower()) > 1) Then
                             Dim textForParStart As String = startParLoop.Range.Text.Substring(0, InStr(startParLoop.Range.Text.ToLower(), Replace(secondCicTagInNewParText, "*", loopKeys(actPartOfInsertedText - 1)).ToLower()) - 1)
                             ReplaceRuns(startParLoop, textForParStart, "", True)
 
 
                         End If
 
-                        ReplaceRuns(startParLoop, Replace(secondCicTagInNewParText, "*", CStr(loopKeys(CInt(actPartOfInsertedText - 1)))), "", True)
+                        ReplaceRuns(startParLoop, Replace(secondCicTagInNewParText, "*", loopKeys(actPartOfInsertedText - 1)), "", True)
 
 
                         Dim loopBodyAnalyzed As Boolean = False
@@ -618,7 +618,7 @@ Partial Public Class docMerger
                             If startParLoop.NodeType = NodeType.Paragraph Then
 
 
-                                If (ClearValue(CStr(startParLoop.Range.Text), True, False) <> "" Or breakLoop2) Then
+                                If (ClearValue(startParLoop.Range.Text, True, False) <> "" Or breakLoop2) Then
                                     loopBodyAnalyzed = True
                                 Else
                                     loopBodyAnalyzed = False
@@ -633,21 +633,21 @@ Partial Public Class docMerger
                                     ' the last one if there are fewer, and Substring(cropEnd + 2)
                                     ' is the text after it. For "a{ß}b{ß}c", cropEnd ends at 6 and
                                     ' the tail is "c".
-                                    cropEnd = InStr(CStr(startParLoop.Range.Text), "{ß}")
+                                    cropEnd = InStr(startParLoop.Range.Text, "{ß}")
 
-                                    If (InStr(CStr(startParLoop.Range.Text.Substring(cropEnd + 2)), "{ß}") > 0L) Then
+                                    If (InStr(startParLoop.Range.Text.Substring(cropEnd + 2), "{ß}") > 0L) Then
 
-                                        cropEnd = cropEnd + 2 + InStr(CStr(startParLoop.Range.Text.Substring(cropEnd + 2)), "{ß}")
+                                        cropEnd = cropEnd + 2 + InStr(startParLoop.Range.Text.Substring(cropEnd + 2), "{ß}")
                                         If (InStr(startParLoop.Range.Text.Substring(cropEnd + 2), "{ß}") > 0L) Then
-                                            cropEnd = cropEnd + 2 + InStr(CStr(startParLoop.Range.Text.Substring(cropEnd + 2)), "{ß}")
+                                            cropEnd = cropEnd + 2 + InStr(startParLoop.Range.Text.Substring(cropEnd + 2), "{ß}")
                                         End If
                                     End If
                                     ' Text after the end tag is removed while further keys remain.
                                     ' In multi-identifier mode it is also removed on the last key.
                                     ' The final copy otherwise keeps the trailing text.
-                                    If ((workingOnxING And (actPartOfInsertedText = parCount)) Or (actPartOfInsertedText < parCount)) AndAlso (ClearValue(CStr(startParLoop.Range.Text.Substring(cropEnd + 2)), True, False) IsNot Nothing) Then
+                                    If ((workingOnxING And (actPartOfInsertedText = parCount)) Or (actPartOfInsertedText < parCount)) AndAlso (ClearValue(startParLoop.Range.Text.Substring(cropEnd + 2), True, False) IsNot Nothing) Then
                                         'bringt die Rumpf auf Einschnitthöhe
-                                        ReplaceRuns(startParLoop, CType(ClearValue(CStr(startParLoop.Range.Text.Substring(cropEnd + 2)), False, False), String), "", True)
+                                        ReplaceRuns(startParLoop, CType(ClearValue(startParLoop.Range.Text.Substring(cropEnd + 2), False, False), String), "", True)
 
                                     End If
                                 End If
@@ -767,7 +767,7 @@ Partial Public Class docMerger
                                 End If
 
                                 parCounter = parCounter + 1
-                                If InStr(CStr(startParLoop.ToString(SaveFormat.Text)), "{ß}") > 0 Then
+                                If InStr(startParLoop.ToString(SaveFormat.Text), "{ß}") > 0 Then
                                     stopWorkingOnForParKey = False
                                 End If
                                 startParLoop = startParLoop.NextSibling
@@ -831,7 +831,7 @@ Partial Public Class docMerger
                                             If InStr(cycledLastActNodeDone.Range.Text.ToLower(), "{ßfk") < InStr(cycledLastActNodeDone.Range.Text.ToLower(), "{ß}") Then
                                                 ' Both branches add one, so each node holding an
                                                 ' opening tag adds one DoForParSub run.
-                                                carriageReturn = CInt(carriageReturn + 1)
+                                                carriageReturn = carriageReturn + 1
                                             Else
                                                 carriageReturn = carriageReturn + 1
                                             End If
@@ -941,7 +941,7 @@ Partial Public Class docMerger
                                 If CharCount(startParLoop.Range.Text, "{ß", False) - CharCount(startParLoop.Range.Text, "{ß}", False) <= 1 Then
                                     While RLCount < numberOfTags3
                                         ReplaceRuns(CType(startParLoop, Paragraph), "{ß}", "", True)
-                                        RLCount = CInt(RLCount + 1)
+                                        RLCount = RLCount + 1
                                     End While
                                 End If
                                 ClearParagraph(doc1, CType(startParLoop, Paragraph))
@@ -976,7 +976,7 @@ Partial Public Class docMerger
 
                         ' The walk moves past this copy unless the next node already holds the tag
                         ' for the new key.
-                        If Not (startParLoop Is Nothing) AndAlso InStr(startParLoop.Range.Text.ToLower(), Replace(secondCicTagInNewParText, "*", CStr(loopKeys(CInt(actPartOfInsertedText - 1)))).ToLower()) <= 0 Then
+                        If Not (startParLoop Is Nothing) AndAlso InStr(startParLoop.Range.Text.ToLower(), Replace(secondCicTagInNewParText, "*", loopKeys(actPartOfInsertedText - 1)).ToLower()) <= 0 Then
                             startParLoop = startParLoop.NextSibling
                         End If
 
@@ -1079,34 +1079,34 @@ Partial Public Class docMerger
                                 ' The branches are chosen by whether the tag starts the paragraph
                                 ' (position 0) and whether the "{ß" count in the loop span is
                                 ' even. An even count means the loop closes in this paragraph.
-                                If ((positionOfSearchTags = 0) And (CharCount(CStr(docParagraph.Range.Text.Substring((positionOfSearchTags + 1), (endLoopNode - positionOfSearchTags + 2))), CStr("{ß}"), False) > 0L) And ((CharCount(CStr(docParagraph.Range.Text.Substring(positionOfSearchTags, (endLoopNode - positionOfSearchTags + 2))), CStr("{ß"), False) Mod 2L) = 0L)) And Not workingInLineNow Then
+                                If ((positionOfSearchTags = 0) And (CharCount(docParagraph.Range.Text.Substring((positionOfSearchTags + 1), (endLoopNode - positionOfSearchTags + 2)), "{ß}", False) > 0L) And ((CharCount(docParagraph.Range.Text.Substring(positionOfSearchTags, (endLoopNode - positionOfSearchTags + 2)), "{ß", False) Mod 2L) = 0L)) And Not workingInLineNow Then
                                     'forPar
                                     numberOfTags2 = (endLoopNode - positionOfSearchTags + 3)
                                     onCloningHoleLastPartText = CType(ClearValue(docParagraph.Range.Text.Substring(positionOfSearchTags, numberOfTags2), False, False), String)
-                                    ReplaceRuns(CType(docParagraph, Paragraph), CType(onCloningHoleLastPartText, String), "", True)
+                                    ReplaceRuns(CType(docParagraph, Paragraph), onCloningHoleLastPartText, "", True)
 
-                                ElseIf ((positionOfSearchTags = 0) And (CharCount(CStr(docParagraph.Range.Text.Substring(positionOfSearchTags, (endLoopNode - positionOfSearchTags + 2))), CStr("{ß}"), False) > 0L) And ((CharCount(CStr(docParagraph.Range.Text.Substring(positionOfSearchTags, (endLoopNode - positionOfSearchTags + 2))), CStr("{ß"), False) Mod 2L) <> 0L)) And Not workingInLineNow Then
+                                ElseIf ((positionOfSearchTags = 0) And (CharCount(docParagraph.Range.Text.Substring(positionOfSearchTags, (endLoopNode - positionOfSearchTags + 2)), "{ß}", False) > 0L) And ((CharCount(docParagraph.Range.Text.Substring(positionOfSearchTags, (endLoopNode - positionOfSearchTags + 2)), "{ß", False) Mod 2L) <> 0L)) And Not workingInLineNow Then
                                     'remove Par
 
                                     RemoveParagraph(doc1, CType(docParagraph, Paragraph), False, False)
-                                ElseIf ((positionOfSearchTags = 0) And (CharCount(CStr(docParagraph.Range.Text.Substring(positionOfSearchTags, (endLoopNode - positionOfSearchTags + 2))), CStr("{ß"), False) > 0L) And (CharCount(CStr(docParagraph.Range.Text.Substring(positionOfSearchTags, (endLoopNode - positionOfSearchTags + 2))), CStr("{ß}"), False) = 0L)) And Not workingInLineNow Then
+                                ElseIf ((positionOfSearchTags = 0) And (CharCount(docParagraph.Range.Text.Substring(positionOfSearchTags, (endLoopNode - positionOfSearchTags + 2)), "{ß", False) > 0L) And (CharCount(docParagraph.Range.Text.Substring(positionOfSearchTags, (endLoopNode - positionOfSearchTags + 2)), "{ß}", False) = 0L)) And Not workingInLineNow Then
                                     'remove par
                                     RemoveParagraph(doc1, CType(docParagraph, Paragraph), False, False)
 
                                     'remove until first carriage Return
-                                ElseIf ((positionOfSearchTags > 0) And (CharCount(CStr(docParagraph.Range.Text.Substring(positionOfSearchTags, (endLoopNode - positionOfSearchTags + 2))), CStr("{ß}"), False) > 0L) And ((CharCount(CStr(docParagraph.Range.Text.Substring(positionOfSearchTags, (endLoopNode - positionOfSearchTags + 2))), CStr("{ß"), False) Mod 2L) <> 0L)) And Not workingInLineNow Then
+                                ElseIf ((positionOfSearchTags > 0) And (CharCount(docParagraph.Range.Text.Substring(positionOfSearchTags, (endLoopNode - positionOfSearchTags + 2)), "{ß}", False) > 0L) And ((CharCount(docParagraph.Range.Text.Substring(positionOfSearchTags, (endLoopNode - positionOfSearchTags + 2)), "{ß", False) Mod 2L) <> 0L)) And Not workingInLineNow Then
                                     'remove start until last ChicTag
                                     onCloningHoleLastPartText = CType(ClearValue(docParagraph.Range.Text.Substring(positionOfSearchTags), False, False), String)
                                     ReplaceRuns(CType(docParagraph, Paragraph), onCloningHoleLastPartText, "", True)
 
-                                ElseIf ((positionOfSearchTags > 0) And (CharCount(CStr(docParagraph.Range.Text.Substring(positionOfSearchTags, (endLoopNode - positionOfSearchTags + 2))), CStr("{ß}"), False) > 0L) And ((CharCount(CStr(docParagraph.Range.Text.Substring(positionOfSearchTags, (endLoopNode - positionOfSearchTags + 2))), CStr("{ß"), False) Mod 2L) = 0L)) And Not workingInLineNow Then
+                                ElseIf ((positionOfSearchTags > 0) And (CharCount(docParagraph.Range.Text.Substring(positionOfSearchTags, (endLoopNode - positionOfSearchTags + 2)), "{ß}", False) > 0L) And ((CharCount(docParagraph.Range.Text.Substring(positionOfSearchTags, (endLoopNode - positionOfSearchTags + 2)), "{ß", False) Mod 2L) = 0L)) And Not workingInLineNow Then
                                     'remove strart until last {ßif}cic{ß}... Tag (if{ßif}cic...{ß}...{ß}{ßfe) in SchleifePar and forPar{ßfk}pk
                                     'counts the positions of the loop tags
                                     numberOfTags2 = (endLoopNode - positionOfSearchTags + 3)
                                     onCloningHoleLastPartText = CType(ClearValue(docParagraph.Range.Text.Substring(positionOfSearchTags, numberOfTags2), False, False), String)
                                     ReplaceRuns(CType(docParagraph, Paragraph), onCloningHoleLastPartText, "", True)
 
-                                ElseIf ((positionOfSearchTags > 0) And (CharCount(CStr(docParagraph.Range.Text.Substring(positionOfSearchTags, (endLoopNode - positionOfSearchTags + 2))), CStr("{ß"), False) > 0L) And (CharCount(CStr(docParagraph.Range.Text.Substring(positionOfSearchTags, (endLoopNode - positionOfSearchTags + 2))), CStr("{ß}"), False) = 0L)) And Not workingInLineNow Then
+                                ElseIf ((positionOfSearchTags > 0) And (CharCount(docParagraph.Range.Text.Substring(positionOfSearchTags, (endLoopNode - positionOfSearchTags + 2)), "{ß", False) > 0L) And (CharCount(docParagraph.Range.Text.Substring(positionOfSearchTags, (endLoopNode - positionOfSearchTags + 2)), "{ß}", False) = 0L)) And Not workingInLineNow Then
                                     'remove start of last {ßif}cic{ß} tag until {fe}
                                     onCloningHoleLastPartText = CType(ClearValue(docParagraph.Range.Text.Substring(positionOfSearchTags), False, False), String)
                                     ReplaceRuns(CType(docParagraph, Paragraph), onCloningHoleLastPartText, "", True)
@@ -1124,33 +1124,33 @@ Partial Public Class docMerger
                                         ' On the last template node the end tag may already be
                                         ' gone, so matching starts at position 0.
                                         positionOfSearchTags = 0
-                                        If ((positionOfSearchTags = 0) And (CharCount(CStr(docParagraph.Range.Text.Substring(positionOfSearchTags, (endLoopNode - positionOfSearchTags + 2))), CStr("{ß}"), False) > 0L) And ((CharCount(CStr(docParagraph.Range.Text.Substring(positionOfSearchTags, (endLoopNode - positionOfSearchTags + 2))), CStr("{ß"), False) Mod 2L) = 0L)) Then
+                                        If ((positionOfSearchTags = 0) And (CharCount(docParagraph.Range.Text.Substring(positionOfSearchTags, (endLoopNode - positionOfSearchTags + 2)), "{ß}", False) > 0L) And ((CharCount(docParagraph.Range.Text.Substring(positionOfSearchTags, (endLoopNode - positionOfSearchTags + 2)), "{ß", False) Mod 2L) = 0L)) Then
                                             'remove paragraph
                                             numberOfTags2 = (endLoopNode - positionOfSearchTags + 3)
                                             onCloningHoleLastPartText = CType(ClearValue(docParagraph.Range.Text.Substring(positionOfSearchTags, numberOfTags2), False, False), String)
                                             ReplaceRuns(CType(docParagraph, Paragraph), onCloningHoleLastPartText, "", True)
 
-                                        ElseIf ((positionOfSearchTags = 0) And (CharCount(CStr(docParagraph.Range.Text.Substring(positionOfSearchTags, (endLoopNode - positionOfSearchTags + 2))), CStr("{ß}"), False) > 0L) And ((CharCount(CStr(docParagraph.Range.Text.Substring(positionOfSearchTags, (endLoopNode - positionOfSearchTags + 2))), CStr("{ß"), False) Mod 2L) <> 0L)) Then
+                                        ElseIf ((positionOfSearchTags = 0) And (CharCount(docParagraph.Range.Text.Substring(positionOfSearchTags, (endLoopNode - positionOfSearchTags + 2)), "{ß}", False) > 0L) And ((CharCount(docParagraph.Range.Text.Substring(positionOfSearchTags, (endLoopNode - positionOfSearchTags + 2)), "{ß", False) Mod 2L) <> 0L)) Then
                                             'remove paragraph
                                             RemoveParagraph(doc1, CType(docParagraph, Paragraph), True, False)
 
-                                        ElseIf ((positionOfSearchTags = 0) And (CharCount(CStr(docParagraph.Range.Text.Substring(positionOfSearchTags, (endLoopNode - positionOfSearchTags + 2))), CStr("{ß"), False) > 0L) And (CharCount(CStr(docParagraph.Range.Text.Substring(positionOfSearchTags, (endLoopNode - positionOfSearchTags + 2))), CStr("{ß}"), False) = 0L)) Then
+                                        ElseIf ((positionOfSearchTags = 0) And (CharCount(docParagraph.Range.Text.Substring(positionOfSearchTags, (endLoopNode - positionOfSearchTags + 2)), "{ß", False) > 0L) And (CharCount(docParagraph.Range.Text.Substring(positionOfSearchTags, (endLoopNode - positionOfSearchTags + 2)), "{ß}", False) = 0L)) Then
                                             'remove paragraph
                                             RemoveParagraph(doc1, CType(docParagraph, Paragraph), True, False)
 
                                             'remove until first carriage Return
-                                        ElseIf ((positionOfSearchTags > 0) And (CharCount(CStr(docParagraph.Range.Text.Substring(positionOfSearchTags, (endLoopNode - positionOfSearchTags + 2))), CStr("{ß}"), False) > 0L) And ((CharCount(CStr(docParagraph.Range.Text.Substring(positionOfSearchTags, (endLoopNode - positionOfSearchTags + 2))), CStr("{ß"), False) Mod 2L) <> 0L)) Then
+                                        ElseIf ((positionOfSearchTags > 0) And (CharCount(docParagraph.Range.Text.Substring(positionOfSearchTags, (endLoopNode - positionOfSearchTags + 2)), "{ß}", False) > 0L) And ((CharCount(docParagraph.Range.Text.Substring(positionOfSearchTags, (endLoopNode - positionOfSearchTags + 2)), "{ß", False) Mod 2L) <> 0L)) Then
 
                                             RemoveParagraph(doc1, CType(docParagraph, Paragraph), True, False)
 
-                                        ElseIf ((positionOfSearchTags > 0) And (CharCount(CStr(docParagraph.Range.Text.Substring(positionOfSearchTags, (endLoopNode - positionOfSearchTags + 2))), CStr("{ß}"), False) > 0L) And ((CharCount(CStr(docParagraph.Range.Text.Substring(positionOfSearchTags, (endLoopNode - positionOfSearchTags + 2))), CStr("{ß"), False) Mod 2L) = 0L)) Then
+                                        ElseIf ((positionOfSearchTags > 0) And (CharCount(docParagraph.Range.Text.Substring(positionOfSearchTags, (endLoopNode - positionOfSearchTags + 2)), "{ß}", False) > 0L) And ((CharCount(docParagraph.Range.Text.Substring(positionOfSearchTags, (endLoopNode - positionOfSearchTags + 2)), "{ß", False) Mod 2L) = 0L)) Then
                                             'remove start until first carriage Return in SchleifePar and forPar{ßf}pk
                                             numberOfTags2 = (endLoopNode - positionOfSearchTags + 3)
                                             onCloningHoleLastPartText = CType(ClearValue(docParagraph.Range.Text.Substring(positionOfSearchTags, numberOfTags2), False, False), String)
                                             ReplaceRuns(CType(docParagraph, Paragraph), onCloningHoleLastPartText, "", True)
 
                                             'remove start until beginning of loop 
-                                        ElseIf ((positionOfSearchTags > 0) And (CharCount(CStr(docParagraph.Range.Text.Substring(positionOfSearchTags, (endLoopNode - positionOfSearchTags + 2))), CStr("{ß"), False) > 0L) And (CharCount(CStr(docParagraph.Range.Text.Substring(positionOfSearchTags, (endLoopNode - positionOfSearchTags + 2))), CStr("{ß}"), False) = 0L)) Then
+                                        ElseIf ((positionOfSearchTags > 0) And (CharCount(docParagraph.Range.Text.Substring(positionOfSearchTags, (endLoopNode - positionOfSearchTags + 2)), "{ß", False) > 0L) And (CharCount(docParagraph.Range.Text.Substring(positionOfSearchTags, (endLoopNode - positionOfSearchTags + 2)), "{ß}", False) = 0L)) Then
                                             RemoveParagraph(doc1, CType(docParagraph, Paragraph), True, False)
 
                                         Else
@@ -1186,7 +1186,7 @@ Partial Public Class docMerger
 
             If (docParagraph.NodeType = NodeType.Paragraph) Then
                 If Not (InStr(docParagraph.Range.Text, "{ß}") = 0) Then
-                    Dim cropLastCicTag As Integer = InStr(CStr(CType(docParagraph, Paragraph).ToString(SaveFormat.Text)), "{ß}")
+                    Dim cropLastCicTag As Integer = InStr(CType(docParagraph, Paragraph).ToString(SaveFormat.Text), "{ß}")
 
                     ' crop is 1-based, so crop + 2 characters reach through "{ß}". For "  {ß}x",
                     ' InStr gives 3, Substring(0, 5) is "  {ß}", and with spaces removed this
@@ -1202,7 +1202,7 @@ Partial Public Class docMerger
                     ' The next paragraph is cleaned only when the current one has no "{" left,
                     ' that is, no open tag that this "{ß}" could close.
                     If Not (InStr(docParagraph.NextSibling.Range.Text, "{ß}") = 0) And (InStr(docParagraph.Range.Text, "{") = 0) Then
-                        Dim cropLastCicTag As Integer = InStr(CStr(CType(docParagraph.NextSibling, Paragraph).ToString(SaveFormat.Text)), "{ß}")
+                        Dim cropLastCicTag As Integer = InStr(CType(docParagraph.NextSibling, Paragraph).ToString(SaveFormat.Text), "{ß}")
 
                         If Replace(Replace((docParagraph.NextSibling.ToString(SaveFormat.Text).Substring(0, (cropLastCicTag + 2))), " ", ""), vbTab, "") = "{ß}" Then
                             ReplaceRuns(CType(docParagraph.NextSibling, Paragraph), "{ß}", "", True)
