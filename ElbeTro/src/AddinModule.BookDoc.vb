@@ -290,7 +290,7 @@ Partial Public Class AddinModule
                 End If
                 If Not docProps.boolIsO365 Then
                     Try
-                        Dim localFolder As String = CType(localTmpPath.Substring(0, localTmpPath.LastIndexOf("\")), String)
+                        Dim localFolder As String = localTmpPath.Substring(0, localTmpPath.LastIndexOf("\"))
                         Dim arrResult() As String = Nothing
 
                         If iswebdav Then
@@ -300,9 +300,9 @@ Partial Public Class AddinModule
                         End If
                         Try
                             'ReOpen the local doc as the WebDAV doc
-                            localFolder = CType(localFolder & "\" & Replace(CType(arrResult(0), String), "OK_", "").Substring(Replace(CType(arrResult(0), String), "OK_", "").LastIndexOf("\")).Substring(1), String)
+                            localFolder = localFolder & "\" & Replace(arrResult(0), "OK_", "").Substring(Replace(arrResult(0), "OK_", "").LastIndexOf("\")).Substring(1)
                         Catch ex As Exception
-                            localFolder = CType(localFolder & "\WebDAV_OPEN_FAILED.docx", String)
+                            localFolder = localFolder & "\WebDAV_OPEN_FAILED.docx"
                         End Try
 
                         'Cleanup local file
@@ -412,7 +412,7 @@ Partial Public Class AddinModule
                                             docProps.boolSkipAfterSaveValue = True
                                             WordApp.ActiveDocument.SaveAs(localFolder, Word.WdSaveFormat.wdFormatDocumentDefault)
                                             docProps.boolSkipAfterSaveValue = False
-                                            SetLock(Replace(CType(arrResult(0), String), "OK_", ""))
+                                            SetLock(Replace(arrResult(0), "OK_", ""))
                                             CleanUpRecentFiles(False)
                                         End If
                                 End Select

@@ -18,7 +18,7 @@ Public Class Settings
         If st.GetRegSetting("Username", "") <> "" Then txtUsername.Text = st.DecryptValue(st.GetRegSetting("Username", ""), False)
         txtTmpFolder.Text = st.GetRegSetting("TMPFolder", "")
         Dim lang As Integer = 0
-        Integer.TryParse(CStr(st.GetRegSetting("Language", "")), lang)
+        Integer.TryParse(st.GetRegSetting("Language", ""), lang)
         cboLanguage.SelectedIndex = If(lang >= 0 And lang <= 2, lang, 0)
         chkEnabled.Checked = CBool(st.GetRegSetting("isEnabled", ""))
         chkTimer.Checked = CBool(st.GetRegSetting("TimerEnabled", ""))
