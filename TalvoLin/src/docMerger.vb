@@ -343,8 +343,7 @@ Partial Public Class docMerger
             Dim newNumberString As Integer = intNumberString + 1
             tmpFileName = Microsoft.VisualBasic.Left(tmpFileName, tmpFileName.Length - 6) & newNumberString & Microsoft.VisualBasic.Right(tmpFileName, 5)
 
-            Dim msgResult As Boolean = System.IO.File.Exists(tmpFileName)
-            If msgResult = True Then
+            If System.IO.File.Exists(tmpFileName) = True Then
                 tmpFileName = updateTMPFileName(tmpFileName)
                 Return tmpFileName
             Else
