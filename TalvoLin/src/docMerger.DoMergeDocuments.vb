@@ -172,8 +172,8 @@ Partial Public Class docMerger
             ' Strips whatever marker text is left after conversion, so none of it appears in the
             ' output.
             Try
-                doc1.Range.Replace(" HYPERLINK " & Chr(34) & "YPERLINK" & Chr(34) & " ", "", getReplaceOptions())
-                doc1.Range.Replace("HYPERLINK " & Chr(34) & "YPERLINK" & Chr(34), "", getReplaceOptions())
+                doc1.Range.Replace(" HYPERLINK " & ControlChars.Quote & "YPERLINK" & ControlChars.Quote & " ", "", getReplaceOptions())
+                doc1.Range.Replace("HYPERLINK " & ControlChars.Quote & "YPERLINK" & ControlChars.Quote, "", getReplaceOptions())
                 doc1.Range.Replace("[|HLSTART|] HYPERLINK ", "", getReplaceOptions())
                 doc1.Range.Replace("[|HLSEPA|]", "", getReplaceOptions())
                 doc1.Range.Replace("[|HLEND|]", "", getReplaceOptions())
@@ -192,7 +192,7 @@ Partial Public Class docMerger
             Dim linkString As Integer = InStr(docParagraph.ToString(SaveFormat.Text).ToUpper, "[|HLSTART|] HYPERLINK") + 22
             ' Length runs up to the closing quote: for "abc" the quote is at position 4 of the
             ' rest, giving 3.
-            Dim linkStringLen As Integer = InStr(docParagraph.ToString(SaveFormat.Text).Substring(linkString), Chr(34)) - 1
+            Dim linkStringLen As Integer = InStr(docParagraph.ToString(SaveFormat.Text).Substring(linkString), ControlChars.Quote) - 1
             Dim linkUrl As String = docParagraph.ToString(SaveFormat.Text).Substring(linkString, linkStringLen)
             Dim cloneHlParagraph As Paragraph = docParagraph.Clone(True)
             ' Blanks every run up to and including the one holding "[|HLSEPA|]", leaving the

@@ -29,7 +29,7 @@ Partial Public Class docMerger
         excludeList(3) = "\"
         excludeList(4) = "{"
         excludeList(5) = "}"
-        excludeList(6) = ChrW(&H22)
+        excludeList(6) = ControlChars.Quote
         excludeList(7) = "?"
         excludeList(8) = "!"
         excludeList(9) = "$"

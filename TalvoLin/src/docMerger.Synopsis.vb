@@ -154,8 +154,8 @@ SynopsisCollected:
         dataAll = Replace(dataAll, vbVerticalTab, "")
         dataAll = Replace(dataAll, vbFormFeed, "")
         dataAll = Replace(dataAll, vbCr, "")
-        dataAll = Replace(dataAll, ChrW(13), "")
-        dataAll = Replace(dataAll, ChrW(10), "")
+        dataAll = Replace(dataAll, vbCr, "")
+        dataAll = Replace(dataAll, vbLf, "")
 
         dataAll = Replace(dataAll, "vbCrLf", vbCrLf)
 
