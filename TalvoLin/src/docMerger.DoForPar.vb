@@ -347,21 +347,21 @@ Partial Public Class docMerger
                             ReplaceRuns(docParagraph, CType(ClearValue(docParagraph.Range.Text, False, False), String), docPar, True)
                         End If
                         Dim startPosSearchTags As Integer = 0
-                        Dim endPosSeaechTags As Integer = 0
+                        Dim endPosSearchTags As Integer = 0
                         startPosSearchTags = InStr(lastActNodeDone.Range.Text.ToLower(), "{ßfk") - 1
 
                         If lastActNodeDone.Range.Text.Substring(startPosSearchTags + 1).IndexOf("{ßfk") = -1 Then
-                            endPosSeaechTags = posNextIfCicTags + 1
+                            endPosSearchTags = posNextIfCicTags + 1
                         Else
-                            endPosSeaechTags = (startPosSearchTags + lastActNodeDone.Range.Text.Substring(startPosSearchTags + 1).IndexOf("{ßfk")) - 1
+                            endPosSearchTags = (startPosSearchTags + lastActNodeDone.Range.Text.Substring(startPosSearchTags + 1).IndexOf("{ßfk")) - 1
                         End If
 
                         ' Only the text after the loop end in this copy is removed. The check uses
                         ' actPar but cuts from lastActNodeDone, which are the same paragraph on
                         ' the first pass.
-                        If ((endPosSeaechTags > 0) And (endPosSeaechTags < lastActNodeDone.Range.Text.Length)) AndAlso (loopKeys.Count >= actPartOfInsertedText + 1) AndAlso ((posInCicData(startCusXing.ToLower(), startCusXingkey.ToLower() & loopKeys(actPartOfInsertedText) & ".", 0) > 0) Or workingOnxING) AndAlso (ClearValue(actPar.Range.Text.Substring(endPosSeaechTags + 2), False, False) <> "") Then
+                        If ((endPosSearchTags > 0) And (endPosSearchTags < lastActNodeDone.Range.Text.Length)) AndAlso (loopKeys.Count >= actPartOfInsertedText + 1) AndAlso ((posInCicData(startCusXing.ToLower(), startCusXingkey.ToLower() & loopKeys(actPartOfInsertedText) & ".", 0) > 0) Or workingOnxING) AndAlso (ClearValue(actPar.Range.Text.Substring(endPosSearchTags + 2), False, False) <> "") Then
                             'chirurgischer Schnitt
-                            ReplaceRuns(lastActNodeDone, CType(ClearValue(lastActNodeDone.Range.Text.Substring(endPosSeaechTags + 2), False, False), String), "", False)
+                            ReplaceRuns(lastActNodeDone, CType(ClearValue(lastActNodeDone.Range.Text.Substring(endPosSearchTags + 2), False, False), String), "", False)
                         End If
 
                     End If

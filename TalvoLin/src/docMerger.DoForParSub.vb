@@ -114,7 +114,7 @@ Partial Public Class docMerger
                 End If
                 'searchString wird immer kürzer (neu definiert)
                 Dim hasData As Boolean = True
-                Dim allreadyHasContent As Boolean = False
+                Dim alreadyHasContent As Boolean = False
                 If nextSubCounter Then
                     ' posInCicData is treated as a one-based position, with 0 meaning not found.
                     ' Cutting searchString to that point makes later lookups hit this entry first.
@@ -124,7 +124,7 @@ Partial Public Class docMerger
                         ' Set when no entry with the next number follows. Each filled paragraph is
                         ' then cleared after filling.
                         If posInCicData(searchString.ToLower, subTxtClear.ToLower & (subParagraphCounter + 1) & ".", 0) = 0 Then
-                            allreadyHasContent = True
+                            alreadyHasContent = True
                         End If
                     Else
                         hasData = False
@@ -134,7 +134,7 @@ Partial Public Class docMerger
                         searchString = searchString.Substring(posInCicData(searchString.ToLower, subTxtClear.ToLower & "." & "", 0) - 1)
                         hasData = True
                         If posInCicData(searchString.ToLower, subTxtClear.ToLower & (subParagraphCounter + 1) & ".", 0) = 0 Then
-                            allreadyHasContent = True
+                            alreadyHasContent = True
                         End If
                     Else
                         hasData = False
@@ -187,7 +187,7 @@ Partial Public Class docMerger
                             ClearParagraph(doc1, parItem)
                         End If
 
-                        If allreadyHasContent Then
+                        If alreadyHasContent Then
                             'remove it if paragraph has previously been mapped (multilines string for example)
                             ClearParagraph(doc1, parItem)
                         End If

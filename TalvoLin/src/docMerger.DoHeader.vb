@@ -349,36 +349,36 @@ Partial Public Class docMerger
         ' A header opening tag is recognised only while cloning. Once header mode is on, every
         ' paragraph goes to DoHeader until it closes.
         If ((InStr(docParagraph.ToString(SaveFormat.Text).ToLower, "{ßheader}") > 0 And workingOnClone) Or workingOnHeader) And workingOnDoIfRemove = False Then
-            Dim orignalText As String = docParagraph.Range.Text
+            Dim originalText As String = docParagraph.Range.Text
             DoHeader(doc1, docParagraph, strCicData, strItem)
             ClearParagraph(doc1, docParagraph)
             ' If a handler leaves the paragraph text unchanged, its tag was not consumed, and the
             ' document is flagged with errors.
-            If docParagraph.Range.Text = orignalText Then docHasErrors = True
+            If docParagraph.Range.Text = originalText Then docHasErrors = True
         ElseIf (doSetCapitals = True Or workingOnCapitals = True) And workingOnDoIfRemove = False Then
             DoCapitals(doc1, docParagraph, strCicData, strItem)
         ElseIf InStr(docParagraph.ToString(SaveFormat.Text).ToLower, "{ßfi") > 0 And workingOnForKey = False And workingOnDoIfRemove = False And isPreRectopReplace = False Then
-            Dim orignalText As String = docParagraph.Range.Text
+            Dim originalText As String = docParagraph.Range.Text
             DoFor(doc1, docParagraph, strCicData, strItem)
             ClearParagraph(doc1, docParagraph)
-            If docParagraph.Range.Text = orignalText Then docHasErrors = True
+            If docParagraph.Range.Text = originalText Then docHasErrors = True
         ElseIf InStr(docParagraph.ToString(SaveFormat.Text).ToLower, "{ßfk") > 0 And workingOnForParKey = False And workingOnDoIfRemove = False Then
-            Dim orignalText As String = docParagraph.Range.Text
+            Dim originalText As String = docParagraph.Range.Text
             DoForPar(doc1, docParagraph, strCicData, strItem, False, False)
             ClearParagraph(doc1, docParagraph)
-            If docParagraph.Range.Text = orignalText Then docHasErrors = True
+            If docParagraph.Range.Text = originalText Then docHasErrors = True
         ElseIf (InStr(docParagraph.ToString(SaveFormat.Text).ToLower, "{ßif") > 0 Or (workingOnDoIf = True And InStr(docParagraph.ToString(SaveFormat.Text).ToLower, "{ß}") > 0)) And isPreRectopReplace = False Then
-            Dim orignalText As String = docParagraph.Range.Text
+            Dim originalText As String = docParagraph.Range.Text
             DoIf(doc1, docParagraph, strCicData, isDoIf, strItem)
             ClearParagraph(doc1, docParagraph)
-            If docParagraph.Range.Text = orignalText Then docHasErrors = True
+            If docParagraph.Range.Text = originalText Then docHasErrors = True
         ElseIf InStr(docParagraph.ToString(SaveFormat.Text).ToLower, "{$date}") > 0 And workingOnDoIfRemove = False Then
-            Dim orignalText As String = docParagraph.Range.Text
+            Dim originalText As String = docParagraph.Range.Text
             ReplaceDate(doc1, docParagraph, strCicData)
             ' Unchanged text after a date replacement ends here, otherwise the recursive call
             ' below would see the same "{$date}" again. When the text has changed, recursion
             ' handles any other tags in the paragraph.
-            If docParagraph.Range.Text = orignalText Then
+            If docParagraph.Range.Text = originalText Then
                 docHasErrors = True
                 Exit Sub
             Else
@@ -415,10 +415,10 @@ Partial Public Class docMerger
                         ' increments the counter. After 1000 unchanged passes the paragraph is
                         ' abandoned and the document is flagged with errors, instead of recursing
                         ' without end.
-                        If strContiniousLoopDetection = docParagraph.ToString(SaveFormat.Text) Then
-                            intContiniousLoopCounter = intContiniousLoopCounter + 1
+                        If strContinuousLoopDetection = docParagraph.ToString(SaveFormat.Text) Then
+                            intContinuousLoopCounter = intContinuousLoopCounter + 1
                         Else
-                            strContiniousLoopDetection = docParagraph.ToString(SaveFormat.Text)
+                            strContinuousLoopDetection = docParagraph.ToString(SaveFormat.Text)
                         End If
 
                         Try
@@ -430,26 +430,26 @@ Partial Public Class docMerger
                             ' are removed ("{}", "{\}", "{ß}"), or while a for-par run is being
                             ' stopped. Those leftovers are not tags this method can consume.
                             If strTagText <> "{}" And strTagText <> "{\}" And strTagText <> "{ß}" And stopWorkingOnForParKey = False Then
-                                If intContiniousLoopCounter < 1000 Then
+                                If intContinuousLoopCounter < 1000 Then
                                     ManipulateParagraph(doc1, docParagraph, strCicData, doWisReeks, isDoIf, "", doSetCapitals, False)
                                 Else
-                                    intContiniousLoopCounter = 0
-                                    strContiniousLoopDetection = ""
+                                    intContinuousLoopCounter = 0
+                                    strContinuousLoopDetection = ""
                                     docHasErrors = True
                                     Exit Sub
                                 End If
                             End If
                         Catch ex As Exception
-                            intContiniousLoopCounter = 0
-                            strContiniousLoopDetection = ""
+                            intContinuousLoopCounter = 0
+                            strContinuousLoopDetection = ""
                         End Try
                     Else
-                        intContiniousLoopCounter = 0
-                        strContiniousLoopDetection = ""
+                        intContinuousLoopCounter = 0
+                        strContinuousLoopDetection = ""
                     End If
                 Else
-                    intContiniousLoopCounter = 0
-                    strContiniousLoopDetection = ""
+                    intContinuousLoopCounter = 0
+                    strContinuousLoopDetection = ""
                 End If
                 ClearParagraph(doc1, docParagraph)
             ElseIf InStr(docParagraph.ToString(SaveFormat.Text).ToLower, "{@") > 0 And workingOnDoIfRemove = False Then

@@ -74,8 +74,8 @@ Partial Public Class docMerger
     Private doMergeCurCicData As String = ""
     Private doCalcMergeCurCicData As String = ""
 
-    Private strContiniousLoopDetection As String = ""
-    Private intContiniousLoopCounter As Int32 = 0
+    Private strContinuousLoopDetection As String = ""
+    Private intContinuousLoopCounter As Int32 = 0
 
     Private workingOnTandem As Boolean = False
     Private setWorkingOnTandem As Boolean = False
