@@ -102,7 +102,7 @@ Partial Public Class docMerger
                     If useLetterHeadFont = True Then
                         Dim logStartRuns As NodeCollection
                         Dim letterHeadFont As String = ""
-                        Dim formField As NodeCollection
+                        Dim typeLetterRuns As NodeCollection
                         ' Takes the font of the first run whose text contains "logstart" (any
                         ' case) and stops at the first section that has one.
                         For Each secEle As Section In docMain.Sections
@@ -122,8 +122,8 @@ Partial Public Class docMerger
                         ' The surrounding Catch means a failure here leaves fonts partly changed
                         ' but does not stop the merge.
                         For Each wordFile As Section In docTypeLetter.Sections
-                            formField = wordFile.GetChildNodes(NodeType.Run, True)
-                            For Each runEle As Run In formField
+                            typeLetterRuns = wordFile.GetChildNodes(NodeType.Run, True)
+                            For Each runEle As Run In typeLetterRuns
                                 If letterHeadFont <> "" Then runEle.Font.Name = letterHeadFont
                             Next
                             For Each formF As FormField In wordFile.Range.FormFields
