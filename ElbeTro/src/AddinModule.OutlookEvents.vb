@@ -258,8 +258,8 @@ Partial Public Class AddinModule
                 AddHandler taskItem.BeforeDelete, AddressOf TaskItem_BeforeDelete
             ElseIf TypeOf item Is Outlook.AppointmentItem Then
                 appointmentItem = item
-                RemoveHandler appointmentItem.BeforeDelete, AddressOf ApppointmentItem_BeforeDelete
-                AddHandler appointmentItem.BeforeDelete, AddressOf ApppointmentItem_BeforeDelete
+                RemoveHandler appointmentItem.BeforeDelete, AddressOf AppointmentItem_BeforeDelete
+                AddHandler appointmentItem.BeforeDelete, AddressOf AppointmentItem_BeforeDelete
             End If
         Catch ex As System.Exception
 
@@ -285,7 +285,7 @@ Partial Public Class AddinModule
 
     End Sub
 
-    Private Sub ApppointmentItem_BeforeDelete(ByVal item As Object, ByRef cancel As Boolean)
+    Private Sub AppointmentItem_BeforeDelete(ByVal item As Object, ByRef cancel As Boolean)
         Try
             Dim objAp As Outlook.AppointmentItem = item
 
