@@ -132,9 +132,9 @@ Partial Public Class AddinModule
 
                         If mItem.SendUsingAccount.AccountType = Microsoft.Office.Interop.Outlook.OlAccountType.olExchange Then
                             Try
-                                Dim objecx As Microsoft.Office.Interop.Outlook.ExchangeUser = OutlookApp.Session.CreateRecipient(mItem.SendUsingAccount.SmtpAddress).AddressEntry.GetExchangeUser()
-                                senderDisplay = objecx.Name
-                                senderEmail = objecx.PrimarySmtpAddress
+                                Dim objEU As Microsoft.Office.Interop.Outlook.ExchangeUser = OutlookApp.Session.CreateRecipient(mItem.SendUsingAccount.SmtpAddress).AddressEntry.GetExchangeUser()
+                                senderDisplay = objEU.Name
+                                senderEmail = objEU.PrimarySmtpAddress
                             Catch ex As Exception
                                 senderEmail = mItem.SendUsingAccount.SmtpAddress
                                 senderDisplay = mItem.SendUsingAccount.DisplayName

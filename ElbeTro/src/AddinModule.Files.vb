@@ -172,8 +172,8 @@ Partial Public Class AddinModule
             ' Saving first makes the copy include unsaved edits.
             WordApp.ActiveDocument.Save()
             File.Copy(stPath, Path)
-            Dim objTest As New TalvoLin.docMerger
-            docProps.strSynopsisValue = objTest.ReplaceSynopsis(Path, docProps.strDosIdValue, docProps.savePathValue, docProps.intTypeIdValue, docProps.strEmailValue, doDistribute, docProps.intUseDescValue, docProps.strUseDocValue, docProps.intParentAgeIdValue, docProps.intSublevelValue)
+            Dim merger As New TalvoLin.docMerger
+            docProps.strSynopsisValue = merger.ReplaceSynopsis(Path, docProps.strDosIdValue, docProps.savePathValue, docProps.intTypeIdValue, docProps.strEmailValue, doDistribute, docProps.intUseDescValue, docProps.strUseDocValue, docProps.intParentAgeIdValue, docProps.intSublevelValue)
 
             If docProps.strSynopsisValue <> "ERROR" Then
                 docProps.boolKeepSessionValue = True
@@ -189,7 +189,7 @@ Partial Public Class AddinModule
             Else
                 retrySynopsis = True
             End If
-            objTest = Nothing
+            merger = Nothing
         Catch ex As Exception
             MsgBox(ex.Message)
         End Try
