@@ -374,9 +374,9 @@ Public Module BankValidation
     ''' </summary>
     Public Function BankBic(ByVal IBAN As String) As String
         If IBAN.StartsWith("BE") AndAlso IBAN.Length > 10 Then
-            Return CStr(db.DbString("select bic_bic from tbic where bic_identification=" & db.QQ.SqlStr(IBAN.Substring(4, 3))))
+            Return db.DbString("select bic_bic from tbic where bic_identification=" & db.QQ.SqlStr(IBAN.Substring(4, 3)))
         ElseIf IBAN.StartsWith("NL") AndAlso IBAN.Length > 10 Then
-            Return CStr(db.DbString("select bic_bic from tbic where bic_identification=" & db.QQ.SqlStr(IBAN.Substring(4, 4))))
+            Return db.DbString("select bic_bic from tbic where bic_identification=" & db.QQ.SqlStr(IBAN.Substring(4, 4)))
         Else
             Return ""
         End If

@@ -672,7 +672,7 @@ Public Class Regsettings
     End Function
     Public Function DtNow() As Integer
         Dim wNow As DateTime = Now
-        Return CInt(wNow.Year * 10000 + wNow.Month * 100 + wNow.Day)
+        Return wNow.Year * 10000 + wNow.Month * 100 + wNow.Day
     End Function
     Public Function DtToDate(ByVal wDt As Integer, Optional ByVal Wtime As Integer = 0) As Object
         On Error GoTo L0
@@ -1097,7 +1097,7 @@ L0:
         Catch ex As Exception
         End Try
 
-        Dim wValueString As String = CStr(FormatNumber(wValueNotFormattedOrNumberFormatted, WdecimalCount, TriState.True, TriState.False, TriState.False))
+        Dim wValueString As String = FormatNumber(wValueNotFormattedOrNumberFormatted, WdecimalCount, TriState.True, TriState.False, TriState.False)
         Return CDec(wValueString).ToString       ' 2013-01-02
     End Function
     Public Function DecRoundStr(ByVal wValueNotFormattedOrNumberFormatted As Object, Optional ByVal wDcmCnt As Integer = -2, Optional ByVal wDecimalSeparator As String = "") As String
