@@ -719,8 +719,7 @@ Function qPitGet(pitKey As String, pitBagEqualTo As String) As String
     If counter = splittedBag.Length Then Return ""
     ' With no "=" on the line, IndexOf gives -1, so the whole line is returned.
     Dim lineEndPos As Integer = splittedBag(counter).IndexOf("=", 0) + 1
-    Dim trimmedValue As String = Trim(splittedBag(counter).ToString.Substring(lineEndPos))
-    Return trimmedValue
+    Return Trim(splittedBag(counter).ToString.Substring(lineEndPos))
 End Function
 
 Public Function qPitGet(pitKey As String) As String
@@ -1553,14 +1552,12 @@ End Function
 #End Region
 #Region "qBuc4Qan"
 Public Function qBuc4Qan(wFieldname As String, Wfldval As Object) As String
-    Dim Wbuc As String = QSEPFLD & Trim(wFieldname) & QSEPTAG & db.QQ.SqlNb(Wfldval)
-    Return Wbuc
+    Return QSEPFLD & Trim(wFieldname) & QSEPTAG & db.QQ.SqlNb(Wfldval)
 End Function
 #End Region
 #Region "qBuc4Tex"
 Public Function qBuc4Tex(wFieldname As String, Wfldval As String) As String
-    Dim Wbuc As String = QSEPFLD & Trim(wFieldname) & QSEPTAG & db.QQ.SqlStr(Wfldval)
-    Return Wbuc
+    Return QSEPFLD & Trim(wFieldname) & QSEPTAG & db.QQ.SqlStr(Wfldval)
 End Function
 #End Region
 #Region "qBuf2Null"
@@ -1783,8 +1780,7 @@ End Function
 #Region "qDay2Weekday"
 Public Function qDay2Weekday(Wdayval As Integer) As Integer
     ' 1 is Sunday and 7 is Saturday.
-    Dim Wweekday As Integer = Weekday(qday2vb(Wdayval), FirstDayOfWeek.Sunday)
-    Return Wweekday
+    Return Weekday(qday2vb(Wdayval), FirstDayOfWeek.Sunday)
 End Function
 #End Region
 #Region "qDay4Now"
@@ -1963,8 +1959,7 @@ End Function
 #End Region
 #Region "qLexTag"
 Public Function qLexTag(Wpagkey As String, Wprefix As String, Optional Wrefus0 As Boolean = True) As String
-    Dim Wtext As String = qLexTagDo(qLex(Wpagkey, Wrefus0), Wpagkey, Wprefix, Wrefus0)
-    Return Wtext
+    Return qLexTagDo(qLex(Wpagkey, Wrefus0), Wpagkey, Wprefix, Wrefus0)
 End Function
 #End Region
 #Region "qLexTagDo"

@@ -910,7 +910,6 @@ End Function
                             Optional ByVal Wreclen As Integer = 0) As Integer
 
     Dim wfilnum As Integer
-    Dim wselect As Integer
 
     ' A missing file is reported before a file number is taken.
     If Not File.Exists(wFilename) Then
@@ -919,8 +918,7 @@ End Function
 
     wfilnum = FreeFile()
 
-    wselect = Woption
-    Select Case wselect
+    Select Case Woption
       Case QFO_READ
         FileOpen(wfilnum, wFilename, OpenMode.Binary, OpenAccess.Read)
       Case QFO_WRITE
@@ -947,7 +945,6 @@ End Function
 '*****************************************************************************************************************
   Public Function qFilePath(ByVal Wfilnam As String) As String
 
-    Dim wpath As String
     Dim wfilepos As Integer
 
     ' The separator is kept: "C:\dir\a.txt" gives "C:\dir\", "C:a.txt" gives "C:", and a bare name
@@ -956,8 +953,7 @@ End Function
     If wfilepos = 0 Then
       wfilepos = InStrRev(Wfilnam, ":")
     End If
-    wpath = Mid$(Wfilnam, 1, wfilepos)
-    qFilePath = wpath
+    qFilePath = Mid$(Wfilnam, 1, wfilepos)
 
   End Function
 

@@ -434,8 +434,7 @@ Public Class Db
 
         Dim wQueryInsert2 As String = DbSelect(wQueryInsert)
         Dim wQuery3 As String = wQueryInsert2 & " IF @@error <> 0 BEGIN SELECT 0 END ELSE SELECT COALESCE(@@Identity, 0)"
-        Dim wIdentity As Integer = Me.DbExecute(wQuery3, throwError, returnNegativeOnError, useAsync)
-        Return wIdentity
+        Return Me.DbExecute(wQuery3, throwError, returnNegativeOnError, useAsync)
     End Function
 
     Public Function DbInt32(ByVal wSelectQuery As String, Optional xDbConnection As SqlClient.SqlConnection = Nothing) As Integer
