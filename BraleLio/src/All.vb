@@ -139,7 +139,7 @@ Public Class All : Implements System.IDisposable
 
         ' Only category 2 (fees) gets the tags appended: label, then office tag, "/", performer
         ' tag when the office is forced, else label and performer tag.
-        If wCatCode = 2 Then
+        If wCatCode = QCAT_FEE Then
             If DcmQid.qid_forceoffice Then
                 AgeBillTitle = AgeBillTitle & wAgecl_office_off_tag & "/" & wAgecl_performer_per_tag
             Else
@@ -585,7 +585,7 @@ End Function ' Function StaffBelongsToOffice
         ' A value on the last line with no CRLF after it is not found and returns "".
         If lf = 0 Then Return ""
 
-        Return Replace(Replace(Mid(wStartupHow, li, lf - li), wParam & "=", ""), Chr(34), "")
+        Return Replace(Replace(Mid(wStartupHow, li, lf - li), wParam & "=", ""), ControlChars.Quote, "")
 
     End Function ' Function StartupGetParam
     Sub XstartupHowSet()

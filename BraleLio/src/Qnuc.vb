@@ -2327,7 +2327,7 @@ Public Function qWinhan4Title(Wprefix As String, Optional Wposhow As String = "P
             End If
         End If
         ' Steps to the next window in Z order (yGW_HWNDNEXT).
-        Wwinhan = yGetWindow(Wwinhan, 2)
+        Wwinhan = yGetWindow(Wwinhan, yGW_HWNDNEXT)
     Loop
     Return Wresult
 End Function
@@ -2336,7 +2336,7 @@ End Function
 Public Sub qWinStart(Wwinhan As Integer)
     If yIsIconic(Wwinhan) <> 0 Then
         ' A minimised window is restored (ySW_RESTORE), and any other is brought to the top.
-        yShowWindow(Wwinhan, 9)
+        yShowWindow(Wwinhan, ySW_RESTORE)
     Else
         yBringWindowToTop(Wwinhan)
     End If

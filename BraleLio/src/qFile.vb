@@ -775,7 +775,7 @@ End Function
           End If
         Case "<", ">"               'Replace '<' With '^, Replace '>' With '^'
           wletdst = "^"
-        Case Chr(34)                  ' Replace '"' With '^'
+        Case ControlChars.Quote       ' Replace '"' With '^'
           wletdst = "^"
         Case ChrW(8217)                'Remove Microsoft Style Apostrophe
           wletdst = ""
@@ -906,7 +906,7 @@ End Function
 ' function    open the file
 '************************************************************************************
   Public Function qFileOpen(ByVal wFilename As String, _
-                            Optional ByVal Woption As Integer = 1, _
+                            Optional ByVal Woption As Integer = QFO_READ, _
                             Optional ByVal Wreclen As Integer = 0) As Integer
 
     Dim wfilnum As Integer
