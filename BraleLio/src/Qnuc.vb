@@ -280,9 +280,9 @@ End Function
 ''' If you only want the file you have filter the slash</param>
 ''' <returns>string without disallowed filenam characters</returns>
 Public Function FileNameClean(ByVal fileName As String, Optional ByVal filterSlash As Boolean = False) As String
-    Dim usePathUnderscores As Boolean = False
+    Dim keepSpaces As Boolean = False
     ' qid_usepathunderscores 1 turns spaces into "_"; any other value keeps them.
-    If AllGlobal.DcmQid.qid_usepathunderscores = 1 Then usePathUnderscores = False Else usePathUnderscores = True
+    If AllGlobal.DcmQid.qid_usepathunderscores = 1 Then keepSpaces = False Else keepSpaces = True
 
     Dim tempText As String = ""
     Dim word As String = ""
@@ -299,7 +299,7 @@ Public Function FileNameClean(ByVal fileName As String, Optional ByVal filterSla
         End If
         Select Case word
             Case " "
-                If usePathUnderscores Then
+                If keepSpaces Then
                     'do nothing
                 Else
                     word = "_"
@@ -341,8 +341,8 @@ End Function
 ''' typographic apostrophe.
 ''' </summary>
 Public Function FilePathNameClean(pathName As String) As String
-    Dim usePathUnderscores As Boolean = False
-    If AllGlobal.DcmQid.qid_usepathunderscores = 1 Then usePathUnderscores = False Else usePathUnderscores = True
+    Dim keepSpaces As Boolean = False
+    If AllGlobal.DcmQid.qid_usepathunderscores = 1 Then keepSpaces = False Else keepSpaces = True
 
     Dim tempText As String = ""
     Dim word As String = ""
@@ -362,7 +362,7 @@ Public Function FilePathNameClean(pathName As String) As String
         End If
         Select Case word
             Case " "
-                If usePathUnderscores Then
+                If keepSpaces Then
                     'do nothing
                 Else
                     word = "_"
@@ -398,8 +398,8 @@ End Function
 ''' folders.
 ''' </summary>
 Public Function FilePathNameCleanGraph(pathName As String) As String
-    Dim usePathUnderscores As Boolean = False
-    If AllGlobal.DcmQid.qid_usepathunderscores = 1 Then usePathUnderscores = False Else usePathUnderscores = True
+    Dim keepSpaces As Boolean = False
+    If AllGlobal.DcmQid.qid_usepathunderscores = 1 Then keepSpaces = False Else keepSpaces = True
 
     Dim tempText As String = ""
     Dim word As String = ""
@@ -419,7 +419,7 @@ Public Function FilePathNameCleanGraph(pathName As String) As String
         End If
         Select Case word
             Case " "
-                If usePathUnderscores Then
+                If keepSpaces Then
                     'do nothing
                 Else
                     word = "_"
