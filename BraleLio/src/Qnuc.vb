@@ -589,13 +589,13 @@ End Function
 #Region "qTim4MSDos"
 Public Function qTim4MSDos(Wdostim As Integer) As Integer
     'retrieves time from a MSDos time value: BEWARE, TIM values are EVEN numbers
-    Dim Whour, WSTDindex, Wsecond As Integer
+    Dim Whour, Wminute, Wsecond As Integer
     ' DOS time bits: hours in 11-15, minutes in 5-10, seconds/2 in 0-4. Example: 27431 gives 13,
     ' 25 and 14, so 132514.
     Whour = ((Wdostim \ (2 ^ 11)) And 31)
-    WSTDindex = ((Wdostim \ (2 ^ 5)) And 63)
+    Wminute = ((Wdostim \ (2 ^ 5)) And 63)
     Wsecond = (Wdostim And 31) * 2
-    Return (Whour * 10000) + (WSTDindex * 100) + Wsecond
+    Return (Whour * 10000) + (Wminute * 100) + Wsecond
 End Function
 #End Region
 #Region "qBufQuote"
