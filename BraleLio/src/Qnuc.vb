@@ -718,8 +718,8 @@ Function qPitGet(pitKey As String, pitBagEqualTo As String) As String
     Next
     If counter = splittedBag.Length Then Return ""
     ' With no "=" on the line, IndexOf gives -1, so the whole line is returned.
-    Dim lineEndPos As Integer = splittedBag(counter).IndexOf("=", 0) + 1
-    Return Trim(splittedBag(counter).ToString.Substring(lineEndPos))
+    Dim valueStartPos As Integer = splittedBag(counter).IndexOf("=", 0) + 1
+    Return Trim(splittedBag(counter).ToString.Substring(valueStartPos))
 End Function
 
 Public Function qPitGet(pitKey As String) As String
