@@ -111,12 +111,12 @@ Public Class Agenda
     ''' </summary>
     Public Function AgendaSetupDominusPerTagFromUser() As String
 
-        Dim wPitId As String
+        Dim wPitBag As String
         Dim wTag As String
 
-        wPitId = Qnuc.qPitGet("XAGENDA.KID." + all.UserNameUpper)
-        If wPitId <> "" Then
-            wTag = Qnuc.qPitBagGetValue(wPitId, "Domnus", "")
+        wPitBag = Qnuc.qPitGet("XAGENDA.KID." + all.UserNameUpper)
+        If wPitBag <> "" Then
+            wTag = Qnuc.qPitBagGetValue(wPitBag, "Domnus", "")
             Return IIf(wTag <> "", wTag, "?")
         Else
             Return "?"
@@ -128,14 +128,14 @@ Public Class Agenda
     ''' </summary>
     Public Function AgendaSetupDominusFromUser() As Integer
 
-        Dim wPitId As String
+        Dim wPitBag As String
         Dim wTag As String
         Dim wDefault As Integer = 1
         Dim wDominusPerson As Integer
 
-        wPitId = Qnuc.qPitGet("XAGENDA.KID." + all.UserNameUpper)
-        If wPitId <> "" Then
-            wTag = Qnuc.qPitBagGetValue(wPitId, "Domnus", "")
+        wPitBag = Qnuc.qPitGet("XAGENDA.KID." + all.UserNameUpper)
+        If wPitBag <> "" Then
+            wTag = Qnuc.qPitBagGetValue(wPitBag, "Domnus", "")
             If wTag <> "" Then
                 wDominusPerson = db.DbInt32("Select per_id From tperson " &
                                             "Where per_tag=" & db.QQ.SqlStr(wTag))
@@ -150,12 +150,12 @@ Public Class Agenda
     End Function
     Public Function AgendaSetupPerformerPerTagFromUser() As String
 
-        Dim wPitId As String
+        Dim wPitBag As String
         Dim wTag As String
 
-        wPitId = Qnuc.qPitGet("XAGENDA.KID." + all.UserNameUpper)
-        If wPitId <> "" Then
-            wTag = Qnuc.qPitBagGetValue(wPitId, "Perfor", "")
+        wPitBag = Qnuc.qPitGet("XAGENDA.KID." + all.UserNameUpper)
+        If wPitBag <> "" Then
+            wTag = Qnuc.qPitBagGetValue(wPitBag, "Perfor", "")
             Return IIf(wTag <> "", wTag, "?")
         Else
             Return "?"
@@ -164,14 +164,14 @@ Public Class Agenda
     End Function
     Public Function AgendaSetupPerformerFromUser() As Integer
 
-        Dim wPitId As String
+        Dim wPitBag As String
         Dim wTag As String
         Dim wDefault As Integer = 1
         Dim wPerformerPerson As Integer
 
-        wPitId = Qnuc.qPitGet("XAGENDA.KID." + all.UserNameUpper)
-        If wPitId <> "" Then
-            wTag = Qnuc.qPitBagGetValue(wPitId, "Perfor", "")
+        wPitBag = Qnuc.qPitGet("XAGENDA.KID." + all.UserNameUpper)
+        If wPitBag <> "" Then
+            wTag = Qnuc.qPitBagGetValue(wPitBag, "Perfor", "")
             If wTag <> "" Then
                 wPerformerPerson = db.DbInt32("Select per_id From tperson " &
                                               "Where per_tag=" & db.QQ.SqlStr(wTag))
