@@ -447,12 +447,12 @@ End Function ' Function StaffBelongsToOffice
         , Optional isEuroAccounting As Boolean = True _
     ) As Integer
         Try
-            Dim doDictonaryLoad As Boolean = False
+            Dim doDictionaryLoad As Boolean = False
             ' Connection values and the dictionary are set up only when the definitions are
             ' missing or empty. Later calls keep the first server and credentials whatever is
             ' passed.
             If DefinitionsDcm.TDcollection Is Nothing Then
-                doDictonaryLoad = True
+                doDictionaryLoad = True
                 BrileRio.DbConn.DbServername = dbServer
                 BrileRio.DbConn.DbDatabasename = dbName
                 BrileRio.DbConn.DbUsername = dbUser
@@ -461,7 +461,7 @@ End Function ' Function StaffBelongsToOffice
                 DefinitionsDcm.CDcollection = New ColumnsDefinitionCollection()
                 DefinitionsDcm.BDcollection = New BrowsersDefinitionCollection()
             ElseIf DefinitionsDcm.TDcollection.Count = 0 Then
-                doDictonaryLoad = True
+                doDictionaryLoad = True
                 BrileRio.DbConn.DbServername = dbServer
                 BrileRio.DbConn.DbDatabasename = dbName
                 BrileRio.DbConn.DbUsername = dbUser
@@ -487,7 +487,7 @@ End Function ' Function StaffBelongsToOffice
                 ' user gets the culture of their sta_language. Load errors are ignored.
                 If UserNameUpper = "?" Then
                     Try
-                        If doDictonaryLoad Then
+                        If doDictionaryLoad Then
                             DefinitionsDcm.DefinitionsLoad("nl-NL")
                         End If
                     Catch ex As Exception
@@ -503,7 +503,7 @@ End Function ' Function StaffBelongsToOffice
                     Else
                         CultureName = LanguageIdGetCultureName(UserStafDataSet.Rows(0)("sta_language"))
                         Try
-                            If doDictonaryLoad Then
+                            If doDictionaryLoad Then
                                 DefinitionsDcm.DefinitionsLoad(CultureName)
                             End If
                         Catch ex As Exception
@@ -512,7 +512,7 @@ End Function ' Function StaffBelongsToOffice
                 End If
             Else
                 Try
-                    If doDictonaryLoad Then
+                    If doDictionaryLoad Then
                         DefinitionsDcm.DefinitionsLoad("nl-NL")
                     End If
                 Catch ex As Exception
@@ -539,7 +539,7 @@ End Function ' Function StaffBelongsToOffice
 
             jCUR = db.DbInt32("SELECT TOP 1 qid_currency FROM tqid WHERE qid_id > 1 ORDER BY qid_id DESC")
             Try
-                If doDictonaryLoad Then
+                If doDictionaryLoad Then
                     ' DcmQid must exist before qJargon, LanIdDefault or qPay2Tex use it. It is
                     ' rebuilt only on a fresh dictionary load, or when it is still Nothing.
                     DcmQid = New Dcm_tqid(Nothing, 2)
