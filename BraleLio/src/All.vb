@@ -590,12 +590,12 @@ End Function ' Function StaffBelongsToOffice
     End Function ' Function StartupGetParam
     Sub XstartupHowSet()
 
-        Dim laster1 As New DataTable
+        Dim languageTable As New DataTable
 
-        laster1 = db.DbDataTable("SELECT * FROM tlanguage WHERE lan_id in (SELECT TOP 1 qid_language FROM tqid ORDER BY qid_id DESC)")
+        languageTable = db.DbDataTable("SELECT * FROM tlanguage WHERE lan_id in (SELECT TOP 1 qid_language FROM tqid ORDER BY qid_id DESC)")
         ' Uses the language of the highest qid_id row. The table needs at least one row.
-        LivingLewkid = laster1.Rows(0)("lan_code")
-        LivingLexkid = laster1.Rows(0)("lan_code")
+        LivingLewkid = languageTable.Rows(0)("lan_code")
+        LivingLexkid = languageTable.Rows(0)("lan_code")
 
     End Sub ' Sub XstartupHowSet
 
