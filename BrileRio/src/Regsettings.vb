@@ -615,9 +615,9 @@ Public Class Regsettings
         Return DtPlusDays(wDateM1, -1)
     End Function
     Public Function DateSkipWeekend(ByVal Wdate As Date) As Date
-        Dim G As Integer = 8 - Weekday(Wdate, vbMonday)
-        If G < 3 = True Then
-            Return DateAdd("d", G, Wdate)
+        Dim daysToMonday As Integer = 8 - Weekday(Wdate, vbMonday)
+        If daysToMonday < 3 = True Then
+            Return DateAdd("d", daysToMonday, Wdate)
         Else
             Return Wdate
         End If
@@ -1462,8 +1462,8 @@ L0:
     Public Function StrInvariantCulture(ByVal Wmad As Object) As String
         Dim oldCulture As CultureInfo = Threading.Thread.CurrentThread.CurrentCulture
         Threading.Thread.CurrentThread.CurrentCulture = CultureInfo.InvariantCulture
-        Dim F As String = Wmad.ToString
+        Dim invariantText As String = Wmad.ToString
         Threading.Thread.CurrentThread.CurrentCulture = oldCulture
-        Return F
+        Return invariantText
     End Function
 End Class
