@@ -26,10 +26,10 @@ Public Module Compta
         Try
             Dim fraction As Decimal
             fraction = CDec(wGM.ToString.Substring(0, Len(wGM) - 2)) / 97
-            Dim Rest As Long
-            Rest = CLng(Math.Floor(fraction)) * 97
+            Dim multipleOf97 As Long
+            multipleOf97 = CLng(Math.Floor(fraction)) * 97
             Dim Reste As Integer
-            Reste = CLng(wGM.ToString.Substring(0, Len(wGM) - 2)) - Rest
+            Reste = CLng(wGM.ToString.Substring(0, Len(wGM) - 2)) - multipleOf97
             If CDbl(Reste.ToString) <> CInt(Right(wGM.ToString, 2)) Then
                 If Reste = 0 And Right(wGM.ToString, 2) = "97" Then
                 Else
