@@ -204,10 +204,7 @@ Partial Public Class docMerger
                 ' Each saved closing node is appended at the end of the last section's body,
                 ' so the nodes end up in their original order.
                 If nodeList.Count > 0 Then
-                    Dim docSecCountList As Integer = docMain.Sections.Count
-                    Dim addParaList As Integer = docMain.Sections(docSecCountList - 1).Body.Paragraphs.Count
                     For Each nodeL As Node In nodeList
-                        addParaList = docMain.Sections(docSecCountList - 1).Body.Paragraphs.Count
                         docMain.Sections(docMain.Sections.Count - 1).Body.AppendChild(nodeL)
                     Next
                 End If
