@@ -154,8 +154,6 @@ SynopsisCollected:
         dataAll = Replace(dataAll, vbVerticalTab, "")
         dataAll = Replace(dataAll, vbFormFeed, "")
         dataAll = Replace(dataAll, vbCr, "")
-        dataAll = Replace(dataAll, vbCr, "")
-        dataAll = Replace(dataAll, vbLf, "")
 
         dataAll = Replace(dataAll, "vbCrLf", vbCrLf)
 

@@ -473,8 +473,6 @@ doneReading:
         str = Replace(str, vbVerticalTab, "")
         str = Replace(str, vbFormFeed, "")
         str = Replace(str, vbCr, "")
-        str = Replace(str, vbCr, "")
-        str = Replace(str, vbLf, "")
         str = Replace(str, "vbCrLf", vbCrLf)
         reader1 = Nothing
         Return str
