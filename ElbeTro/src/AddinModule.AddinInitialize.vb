@@ -229,7 +229,7 @@ Partial Public Class AddinModule
         ' An empty decrypted user name yields the shared root or the configured TMP folder itself,
         ' so fall back to UNKNOWN rather than treating the shared folder as one user's private
         ' folder.
-        If PathTmpGet = "C:\CLIDOCS\" Or PathTmpGet = "C:\CLIDOCS" Or PathTmpGet = "C:\CLIDOCS\\" Or PathTmpGet = st.GetRegSetting("TMPFolder", "") Or PathTmpGet.TrimEnd("\"c) = st.GetRegSetting("TMPFolder", "").TrimEnd("\"c) Then
+        If PathTmpGet = "C:\CLIDOCS\" Or PathTmpGet = "C:\CLIDOCS" Or PathTmpGet = "C:\CLIDOCS\\" Or PathTmpGet.TrimEnd("\"c) = st.GetRegSetting("TMPFolder", "").TrimEnd("\"c) Then
             PathTmpGet = "C:\CLIDOCS\UNKNOWN\"
         End If
         Try

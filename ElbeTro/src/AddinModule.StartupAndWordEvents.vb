@@ -72,7 +72,7 @@ Partial Public Class AddinModule
 
         ' If the path still resolves to the bare root or to the configured TMPFolder itself, for
         ' example when the user name is empty, the UNKNOWN folder is used instead of the root.
-        If Qpattmp = "C:\CLIDOCS\" Or Qpattmp = "C:\CLIDOCS" Or Qpattmp = "C:\CLIDOCS\\" Or Qpattmp.TrimEnd("\"c) = (st.GetRegSetting("TMPFolder", "") & "").TrimEnd("\"c) Then
+        If Qpattmp = "C:\CLIDOCS\" Or Qpattmp = "C:\CLIDOCS" Or Qpattmp = "C:\CLIDOCS\\" Or Qpattmp.TrimEnd("\"c) = st.GetRegSetting("TMPFolder", "").TrimEnd("\"c) Then
             Qpattmp = "C:\CLIDOCS\UNKNOWN\"
         End If
 
