@@ -179,7 +179,6 @@ Partial Public Class AddinModule
                 docProps.boolKeepSessionValue = True
 
                 Dim objdoc As Word.Document
-                objdoc = Nothing
 
                 With WordApp.Documents
                     ' Opens the merged temp copy, not the original document.
