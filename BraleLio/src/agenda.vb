@@ -283,6 +283,8 @@ Public Class Agenda
             wBillOnDossierId = dcmDos.dos_id
         End If
         Dim drStaffP As DataRow = StaffRowFromPerson(dcmAge.age_performer)
+        ' A performer without a staff record is booked on the owner's staff record.
+        If drStaffP Is Nothing Then drStaffP = StaffRowFromPerson(dcmAge.age_owner)
         Dim wBillOnStaffId As Integer
         ' The performer is billed as staff only if they are a dominus. Otherwise the owner's staff
         ' record is used.

@@ -199,6 +199,13 @@ Public Class JobsTests
         Assert.Equal(janStaff, agenda.SetBillOnStaff(jan, anna))
         Assert.Equal(janStaff, agenda.SetBillOnStaff(anna, jan))
         Assert.Equal(1, agenda.SetBillOnStaff(999999, jan))
+
+        ' A performer without a staff row is booked on the owner's staff row.
+        Dim noStaffTag As String = JobsDb.UniqueTag("JOBS_NOSTA")
+        JobsDb.Exec("INSERT INTO tperson (per_tag) VALUES (@p0)", noStaffTag)
+        Dim noStaff As Integer = data.Id("tperson", "per_tag", noStaffTag)
+        id = agenda.AgendaBookMe(dos, 2, task, noStaff, 1, New Date(2026, 12, 15), New Date(1, 1, 1, 9, 0, 0), 0D, 1D, 1D, "Advies", "")
+        Assert.Equal(data.Id("tstaff", "sta_tag", "JOBS_ANNA"), New Dcm_tagenda(Nothing, id).age_billonstaff)
     End Sub
 
     <Fact>
