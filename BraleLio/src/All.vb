@@ -994,10 +994,11 @@ End Function ' Function StaffBelongsToOffice
             If key.StartsWith(idFieldName) AndAlso key <> idColumn Then
                 Dim value As Object = entry.Value
                 If TypeOf value Is String Then
-                    ' SqlCurStr runs after quoting, so every comma inside a string value becomes a
-                    ' dot. Values that are not strings go in as their ToString under the current
-                    ' culture.
-                    value = SqlCurStr(db.QQ.SqlStr(value))
+                    ' A string value is quoted and keeps its commas. Values that are not strings go
+                    ' in as their text under the current culture, with a decimal comma made a dot.
+                    value = db.QQ.SqlStr(value)
+                Else
+                    value = SqlCurStr(CStr(value))
                 End If
                 ' Columns and values are built in the same pass, so they stay paired whatever
                 ' order the Hashtable gives.

@@ -96,6 +96,10 @@ Public Class JobsTests
         Assert.Equal(2.5D, again.age_quantity)
         Assert.False(again.age_isdeclared)
         Assert.Equal("row test", again.age_description)
+        ' An inserted text keeps its commas, and a decimal goes in with its decimals.
+        Dim text As String = JobsDb.UniqueTag("Peeters, Jan ")
+        db.DbExecute(New All().QueryToInsert(New Hashtable From {{"age_description", text}, {"age_quantity", 2.5D}}, "age_", "tagenda"))
+        Assert.Equal(2.5D, CDec(db.DbDataRow("SELECT age_quantity FROM tagenda WHERE age_description=" & db.QQ.SqlStr(text))("age_quantity")))
         ' A missing row reads as nothing.
         Assert.Null(New Dcm_tagenda(Nothing, 999999).dcm.Dr)
     End Sub
