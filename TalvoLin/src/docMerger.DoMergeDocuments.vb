@@ -298,7 +298,9 @@ Partial Public Class docMerger
     End Sub
 
     Public Function DoMergeDocuments(Optional ByVal docPath1 As String = "", Optional ByVal docPath2 As String = "", Optional ByVal tempPath As String = "", Optional ByVal savePath As String = "", Optional ByVal dosId As Integer = 0, Optional ByVal typeId As Integer = 1, Optional ByVal emailAddress As String = "", Optional ByVal pathCicData As String = "", Optional ByVal strCicDataValue As String = "", Optional ByVal mergeDocPath As String = "", Optional ByVal skipDocUpdates As Boolean = False, Optional ByVal useDesc As Integer = 0, Optional ByVal useDoc As String = "", Optional ByVal addElbeTroTag As Boolean = True, Optional ByVal countDoc As Integer = 0, Optional ByVal parentAgeId As Integer = 1, Optional ByVal subLevel As Integer = 0, Optional ByVal useLetterHeadFont As Boolean = False, Optional ByVal removeLogStartLogStop As Boolean = False, Optional ByVal isO365 As Boolean = False, Optional ByVal processHyperlinks As Boolean = False) As String
-        MergeDocuments(docPath1, docPath2, tempPath, savePath, dosId, typeId, emailAddress, pathCicData, strCicDataValue, mergeDocPath, skipDocUpdates, useDesc, useDoc, addElbeTroTag, countDoc, parentAgeId, subLevel, useLetterHeadFont, removeLogStartLogStop, isO365, processHyperlinks)
+        Dim mergeResult As String = MergeDocuments(docPath1, docPath2, tempPath, savePath, dosId, typeId, emailAddress, pathCicData, strCicDataValue, mergeDocPath, skipDocUpdates, useDesc, useDoc, addElbeTroTag, countDoc, parentAgeId, subLevel, useLetterHeadFont, removeLogStartLogStop, isO365, processHyperlinks)
+        ' A failed merge is passed on with its "[ERROR]" text instead of the path.
+        If mergeResult.StartsWith("[ERROR]") Then Return mergeResult
         Dim prevCicData As String = ""
         ' Each length guard is the marker length plus 2. When the marker is absent, InStr gives 0
         ' and the Substring start of marker length plus one still lies inside the string.
@@ -360,7 +362,7 @@ Partial Public Class docMerger
                 prevCicData = doMergeCurCicData
             End While
         End If
-        ' Returns the tempPath argument as it was passed.
+        ' After a successful first merge, returns the tempPath argument as it was passed.
         Return tempPath
     End Function
 

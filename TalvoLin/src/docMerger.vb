@@ -305,10 +305,10 @@ Partial Public Class docMerger
         Return cValue
     End Function
 
-    Public Sub Merge(ByVal strTempPath As String, ByVal strSavePath As String, ByVal intDosId As Integer, ByVal intTypeId As Integer, ByVal strEmail As String, ByVal pathCicData As String, Optional ByVal skipDocUpdates As Boolean = False, Optional ByVal useDesc As Integer = 0, Optional ByVal useDoc As String = "", Optional ByVal addElbeTroTag As Boolean = True, Optional ByVal countDoc As Integer = 0, Optional ByVal parentAgeId As Integer = 1, Optional ByVal subLevel As Integer = 0, Optional ByVal isDocExport As Boolean = False, Optional ByVal useLetterHeadFont As Boolean = False, Optional ByVal removeLogStartLogStop As Boolean = False, Optional ByVal isO365 As Boolean = False, Optional ByVal processHyperlinks As Boolean = False)
+    Public Function Merge(ByVal strTempPath As String, ByVal strSavePath As String, ByVal intDosId As Integer, ByVal intTypeId As Integer, ByVal strEmail As String, ByVal pathCicData As String, Optional ByVal skipDocUpdates As Boolean = False, Optional ByVal useDesc As Integer = 0, Optional ByVal useDoc As String = "", Optional ByVal addElbeTroTag As Boolean = True, Optional ByVal countDoc As Integer = 0, Optional ByVal parentAgeId As Integer = 1, Optional ByVal subLevel As Integer = 0, Optional ByVal isDocExport As Boolean = False, Optional ByVal useLetterHeadFont As Boolean = False, Optional ByVal removeLogStartLogStop As Boolean = False, Optional ByVal isO365 As Boolean = False, Optional ByVal processHyperlinks As Boolean = False) As String
 
-        ' Every exception is swallowed, so a caller cannot tell from Merge itself whether the
-        ' merge succeeded.
+        ' Returns the path merged to, or "[ERROR]" followed by the message when the merge failed,
+        ' as MergeDocuments does.
         Try
             ' isExport is Shared, so each Merge call changes it for all instances in the process.
             isExport = isDocExport
@@ -327,10 +327,11 @@ Partial Public Class docMerger
             If intTypeId = 2 Then
                 forceMonoRec = True
             End If
-            DoMergeDocuments("", "", strTempPath, strSavePath, intDosId, intTypeId, strEmail, "", "", "", skipDocUpdates, useDesc, useDoc, addElbeTroTag, countDoc, parentAgeId, subLevel, useLetterHeadFont, removeLogStartLogStop, isO365, processHyperlinks)
+            Return DoMergeDocuments("", "", strTempPath, strSavePath, intDosId, intTypeId, strEmail, "", "", "", skipDocUpdates, useDesc, useDoc, addElbeTroTag, countDoc, parentAgeId, subLevel, useLetterHeadFont, removeLogStartLogStop, isO365, processHyperlinks)
         Catch ex As Exception
+            Return "[ERROR]" & ex.Message
         End Try
-    End Sub
+    End Function
 
     ''' <summary>
     ''' Expects a path ending in one digit followed by ".DOCX" in any case; any other character there

@@ -168,9 +168,9 @@ Public Class DocMergerMergeTests
         Dim result = m.MergeDocuments(tpl, "", outPath, "", 12, 1, "", dataPath)
         Assert.StartsWith("[ERROR]", result)
         Assert.Contains("refused", result)
-        ' Merge swallows the refusal; DoMergeDocuments hands back the path it was given.
-        m.Merge(tpl, outPath, 12, 1, "", dataPath)
-        Assert.Equal(outPath, m.DoMergeDocuments(tpl, "", outPath, "", 12, 1, "", dataPath))
+        ' Merge and DoMergeDocuments pass the refusal on in the same form, not the path.
+        Assert.Equal(result, m.Merge(tpl, outPath, 12, 1, "", dataPath))
+        Assert.Equal(result, m.DoMergeDocuments(tpl, "", outPath, "", 12, 1, "", dataPath))
         Assert.False(File.Exists(outPath))
     End Sub
 
