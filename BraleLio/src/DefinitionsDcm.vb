@@ -197,11 +197,10 @@ Public Module DefinitionsDcm
         Dim columnname As String = wColumnName.ToLower
         ' Names with the "ghost_" prefix never have a definition.
         If columnname.StartsWith("ghost_") Then Return Nothing
-        ' Every "text" in the name is removed, not just a trailing one, so "cust_nametext" looks
-        ' up "cust_name" and "context_text" looks up "con_". A name that contains "text" but does
-        ' not end with it gets the base column's definition back unchanged.
-        If columnname.Contains("text") Then
-            columnname = wColumnName.ToLower.Replace("text", "")
+        ' Only a trailing "text" is removed, so "cust_nametext" looks up "cust_name". A name that
+        ' contains "text" but does not end with it is looked up as it is.
+        If columnname.EndsWith("text") Then
+            columnname = columnname.Substring(0, columnname.Length - 4)
         End If
         Dim columndefinition As ColumnDefinition
         Try

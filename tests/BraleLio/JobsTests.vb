@@ -24,6 +24,10 @@ Public Class JobsTests
         Assert.Equal(6, DefinitionsDcm.CDget("age_date").control)
         Assert.Equal(7, DefinitionsDcm.CDget("age_time").control)
         Assert.Equal(15, DefinitionsDcm.CDget("per_plural").control)
+        ' A column with "text" inside its name is found under that name; a trailing "text" gives the text form.
+        DefinitionsDcm.CDcollection("jobs_textsize") = New ColumnDefinition With {.tag = "jobs_textsize", .control = 15}
+        Assert.Equal(15, DefinitionsDcm.CDget("jobs_textsize").control)
+        Assert.Equal(19, DefinitionsDcm.CDget("per_pluraltext").control)
         Assert.Equal("per_id", DefinitionsDcm.BDget("person").primaryKey)
         Assert.Equal("FIRM", AllGlobal.DcmQid.qid_tag)
         Assert.Equal(2, AllGlobal.jEUR)
