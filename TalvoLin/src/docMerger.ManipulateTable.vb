@@ -219,7 +219,7 @@ Partial Public Class docMerger
                     End If
                 Else
                     If Left(cell.ToString(SaveFormat.Text).Trim, 2) = "{}" Then
-                        stripCell(cell, doc1).Range.Replace(cell.ToString(SaveFormat.Text), "", getReplaceOptions)
+                        stripCell(cell, doc1).Range.Replace(Replace(cell.ToString(SaveFormat.Text), vbCrLf, ""), "", getReplaceOptions)
                     End If
                 End If
 

@@ -77,6 +77,7 @@ Public Class DocMergerMergeTests
             P("{ßfk,x,ART.*}"), P("Item {#NAME}"), P("{ß}"),
             Tbl({"Name", "{#1}"}, {"Empty", "{\2}"}),
             Tbl({"Art", "Price"}, {"{ßfk,x,ART.*}{#NAME}", "{#PRICE}{ß}"}),
+            Tbl({"{}Gone", "Stay"}),
             FieldP("Visit ", " HYPERLINK ""http://example.org/"" ", "site", " now"),
             P("{!firsttray3}{!othertray2}Bye"))
 
@@ -85,7 +86,7 @@ Public Class DocMergerMergeTests
         Dim today = Now.ToString("dd\/MM\/yyyy")
         Assert.Equal({"Dear Jan Peeters,", "Street Kerkstraat 1, " & today, "ACME only", "Rec R-one", "Rec R-two",
                       "Shown block", "Street: Kerkstraat 1", "Peeters ", "Remark {?Your text}", "Item Bolt", "Item Nut",
-                      "Name|ACME NV", "Art|Price", "Bolt|1,50", "Nut|0,20", "Visit site now", "Bye"}, BodyLines(outPath))
+                      "Name|ACME NV", "Art|Price", "Bolt|1,50", "Nut|0,20", "|Stay", "Visit site now", "Bye"}, BodyLines(outPath))
         Using wd = WordprocessingDocument.Open(outPath, False)
             Dim main = wd.MainDocumentPart
             Assert.Equal("Ref Jan Peeters", main.HeaderParts.Single().Header.InnerText)
