@@ -115,13 +115,13 @@ Partial Public Class docMerger
                                             For i As Integer = 0 To rlCount - 1
                                                 ReplaceRuns(para, "[|RL|]", "[|RLC|]", True)
                                             Next
-                                        Else
-                                            If InStr(para.ToString(SaveFormat.Text).ToUpper, "[|RL|]") > 0 Then
-                                                Dim rlCount As Integer = CharCount(para.ToString(SaveFormat.Text).ToUpper, "[|RL|]")
-                                                For i As Integer = 0 To rlCount - 1
-                                                    ReplaceRuns(para, "[|RL|]", "[|RLS|]", True)
-                                                Next
-                                            End If
+                                        End If
+                                    Else
+                                        If InStr(para.ToString(SaveFormat.Text).ToUpper, "[|RL|]") > 0 Then
+                                            Dim rlCount As Integer = CharCount(para.ToString(SaveFormat.Text).ToUpper, "[|RL|]")
+                                            For i As Integer = 0 To rlCount - 1
+                                                ReplaceRuns(para, "[|RL|]", "[|RLS|]", True)
+                                            Next
                                         End If
                                     End If
                                 Next

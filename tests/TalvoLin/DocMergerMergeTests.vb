@@ -78,6 +78,7 @@ Public Class DocMergerMergeTests
             Tbl({"Name", "{#1}"}, {"Empty", "{\2}"}),
             Tbl({"Art", "Price"}, {"{ßfk,x,ART.*}{#NAME}", "{#PRICE}{ß}"}),
             Tbl({"{}Gone", "Stay"}),
+            New W.Table(New W.TableProperties(), New W.TableRow(New W.TableCell(P("{ßfk,x,ART.*}{#NAME}{ß}"), P("{}Line {\2}")), New W.TableCell(P("z")))),
             FieldP("Visit ", " HYPERLINK ""http://example.org/"" ", "site", " now"),
             P("{!firsttray3}{!othertray2}Bye"))
 
