@@ -1222,9 +1222,9 @@ End Function ' Function StaffBelongsToOffice
 
         Dim payText As String
 
-        ' QKILPAY is never printed as a number: it becomes Wtotsiz blanks. Wempty0 does the same
-        ' for zero.
-        If Wvarian = QKILPAY Then Return Space(CInt(Wtotsiz))
+        ' QKILPAY is never printed as a number: it becomes as many blanks as the width Wtotsiz
+        ' gives, whatever its sign. Wempty0 does the same for zero.
+        If Wvarian = QKILPAY Then Return Space(CInt(Math.Abs(Wtotsiz)))
         If Wempty0 AndAlso Wvarian = 0D Then Return Space(CInt(Math.Abs(Wtotsiz)))
 
         ' Wdcmcnt -1 uses the company decimals from DcmQid, -2 keeps the decimals the value

@@ -223,6 +223,12 @@ Public Class JobsTests
     End Sub
 
     <Fact>
+    Public Sub BlankAmountAsText()
+        ' The blank marker prints as blanks of the width asked, a negative width included.
+        Assert.Equal("     ", New All().qPay2Tex(All.QKILPAY, 2, -5))
+    End Sub
+
+    <Fact>
     Public Sub CurrencyFromRates()
         Dim cur As New Lcur
         Assert.Equal(110D, cur.GetValuta(100D, 2, 3, 20260301))          ' EUR -> USD, last rate before
