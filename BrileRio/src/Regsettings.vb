@@ -525,11 +525,12 @@ Public Class Regsettings
                 wHour = wTime.Hour
                 wMinute = wTime.Minute
             Else
-                'Convert 12 clock time to 24 clock time
+                'The hour of a Date is already on the 24 clock, whatever the culture shows
+                wMinute = wTime.Minute
                 If wTime.Hour = 12 AndAlso wTime.ToString.Contains(qqTimeAMSymbol) = True Then
                     wHour = 0                                               ' 00:30 AM
                 ElseIf wTime.Hour <> 12 AndAlso wTime.ToString.Contains(qqTimePMSymbol) = True Then
-                    wHour = wTime.Hour + 12                                 ' 8:30 PM
+                    wHour = wTime.Hour                                      ' 8:30 PM
                 Else
                     wHour = wTime.Hour                                      ' 12:30 PM
                 End If
@@ -713,7 +714,7 @@ L0:
         ' 2008-03-25: Found that on the server side the GetFieldDagType(Wdagboek, Wscherm, Wsteun, Wlocatie, wISO20022specific, "DT") AS displayString  is CASTed to NVARCHAR
         ' this causes wrong formatted dates. Solution is made first CAST::DATETIME, formatting is done here:
         Dim wDate As Date = DtToDate(wDt)
-        If wDate = Nothing Then
+        If DateToDt(wDate) = 0 Then
             If wEmptyDate.ToString.Length <> 8 Then
                 Return String.Empty
             Else
@@ -993,14 +994,15 @@ L0:
         Dim x As Integer = DecimalPart(wValueNotFormatted, False)
         Dim wMinusStr As String = CStr(IIf(wValueNotFormatted.Contains("-") AndAlso wMinusSign, "-", ""))
         If x > 0 Then
-            Return wMinusStr & "0" & NbDecimalSeparator() & x.ToString
+            Return wMinusStr & "0" & wValueNotFormatted.Substring(wValueNotFormatted.IndexOf(NbDecimalSeparator))
         Else
             Return ""
         End If
     End Function
     Public Function Decimals(ByVal wValueNotFormatted As String) As Integer
         If String.IsNullOrEmpty(wValueNotFormatted) Then Return 0
-        Return DecimalPartString(wValueNotFormatted).Length
+        If DecimalPart(wValueNotFormatted) = 0 Then Return 0
+        Return wValueNotFormatted.Length - wValueNotFormatted.IndexOf(NbDecimalSeparator) - 1
     End Function
     Public Function DecToCurNotRounded(ByVal wDecimalValueNotFormatted As String) As String
         If String.IsNullOrEmpty(wDecimalValueNotFormatted) Then Return ""
@@ -1079,7 +1081,7 @@ L0:
     End Function
     Public Function DecRoundStr(ByVal wValueNotFormattedOrNumberFormatted As Object, Optional ByVal wDcmCnt As Long = -2) As String
         If String.IsNullOrEmpty(CStr(wValueNotFormattedOrNumberFormatted)) Then Return CStr(0)
-        If Val(Numeric(CStr(wValueNotFormattedOrNumberFormatted))) = 0 Then Return CStr(0)    ' MET FORMATEREN VAN NUMMERSTRING
+        If CtDec(CStr(wValueNotFormattedOrNumberFormatted)) = 0 Then Return CStr(0)    ' MET FORMATEREN VAN NUMMERSTRING
 
         Dim WdecimalCount As Long = wDcmCnt
         If wDcmCnt = -2 OrElse wDcmCnt = -3 Then
@@ -1102,9 +1104,9 @@ L0:
     End Function
     Public Function DecRoundStr(ByVal wValueNotFormattedOrNumberFormatted As Object, Optional ByVal wDcmCnt As Integer = -2, Optional ByVal wDecimalSeparator As String = "") As String
         ' Decimalseparator 2015-10-12 voor Webgebruik
-        If String.IsNullOrEmpty(CStr(wValueNotFormattedOrNumberFormatted)) OrElse Val(Numeric(CStr(wValueNotFormattedOrNumberFormatted))) = 0 Then
+        If String.IsNullOrEmpty(CStr(wValueNotFormattedOrNumberFormatted)) OrElse CtDec(CStr(wValueNotFormattedOrNumberFormatted)) = 0 Then
             If wDcmCnt = -2 Then Return CStr(0)
-            FormatNumber(0, wDcmCnt, TriState.True, TriState.False, TriState.False)
+            wValueNotFormattedOrNumberFormatted = FormatNumber(0, wDcmCnt, TriState.True, TriState.False, TriState.False)
         End If    ' MET FORMATEREN VAN NUMMERSTRING
 
         Dim WdecimalCount As Integer = wDcmCnt
@@ -1306,7 +1308,7 @@ L0:
     Public Function SqlType(ByVal wValueNotFormatted As Object) As String
         Dim wValueObject As Object = Nothing
         wValueObject = wValueNotFormatted
-        If TypeOf (wValueNotFormatted) Is String AndAlso CStr(wValueNotFormatted).StartsWith("@") Then Return wValueNotFormatted
+        If TypeOf (wValueNotFormatted) Is String AndAlso Text.RegularExpressions.Regex.IsMatch(CStr(wValueNotFormatted), "^@\w+$") Then Return wValueNotFormatted
 
         If TypeOf wValueObject Is String Then Return SqlStr(CStr(wValueObject))
         If TypeOf wValueObject Is Boolean Then Return IIf(wValueObject = True, "1", "0")

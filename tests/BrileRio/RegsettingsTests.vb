@@ -30,6 +30,7 @@ Public Class RegsettingsTests
         Assert.Equal(0, qq.DateToDt(qq.DtToDate(0)))                 ' empty dt is 1900-01-01, back to 0
         Assert.Equal(New Date(2026, 7, 5, 9, 0, 0), qq.DtToDate(20260705))   ' no time: 09:00
         Assert.Equal("05-07-2026", qq.DtToString(20260705))
+        Assert.Equal("", qq.DtToString(0))                          ' empty dt shows nothing
     End Sub
 
     <Fact>
@@ -61,6 +62,9 @@ Public Class RegsettingsTests
         Assert.Equal(143015, qq.TimeStringToTm("14:30:15"))
         Assert.Equal("09:30:00", qq.TmToTimeString(93000))
         Assert.Equal("09:30", qq.TmTo24ClockString(93000))
+        Thread.CurrentThread.CurrentCulture = New CultureInfo("en-US")   ' a 12-hour clock
+        qq.Init()
+        Assert.Equal("20:30", qq.TmTo24ClockString(203000))
     End Sub
 
     <Fact>
@@ -75,6 +79,12 @@ Public Class RegsettingsTests
         Assert.Equal("1.234,56", qq.CurFormatToNbFormat("1.234,56"))
         Assert.Equal("2,35", qq.DecToCurRounded("2,345"))
         Assert.Equal(2, qq.Decimals("12,34"))
+        Assert.Equal(2, qq.Decimals("1,05"))
+        Assert.Equal(2, qq.Decimals("-1,25"))
+        Assert.Equal("0,05", qq.DecimalPartDec("1,05"))
+        Assert.Equal("0,5", qq.DecRoundStr("0,5", 1L))
+        Assert.Equal("0,5", qq.DecRoundStr("0,5", -2, ""))
+        Assert.Equal("0,00", qq.DecRoundStr("", 2, ""))
         Assert.Equal(90, qq.HoursMinutesToMinutes(1.3D))
         Assert.Equal(1.3D, qq.MinutesToHoursMinutes(90))
         Assert.Equal(2.5D, qq.DPStrToDec("2.5"))
@@ -99,6 +109,7 @@ Public Class RegsettingsTests
         Assert.Equal("1234.57", qq.SqlCur("1234,567"))
         Assert.Equal("1", qq.SqlType(True))
         Assert.Equal("N'x'", qq.SqlType("x"))
+        Assert.Equal("N'@ the office'", qq.SqlType("@ the office"))   ' only a parameter name stays bare
         Assert.Equal("20261214", qq.SqlDateToDt(New Date(2026, 12, 14)))
     End Sub
 End Class
