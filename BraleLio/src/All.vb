@@ -994,10 +994,11 @@ End Function ' Function StaffBelongsToOffice
             If key.StartsWith(idFieldName) AndAlso key <> idColumn Then
                 Dim value As Object = entry.Value
                 If TypeOf value Is String Then
-                    ' SqlCurStr runs after quoting, so every comma inside a string value becomes a
-                    ' dot. Values that are not strings go in as their ToString under the current
-                    ' culture.
-                    value = SqlCurStr(db.QQ.SqlStr(value))
+                    ' A string value is quoted and keeps its commas. Values that are not strings go
+                    ' in as their text under the current culture, with a decimal comma made a dot.
+                    value = db.QQ.SqlStr(value)
+                Else
+                    value = SqlCurStr(CStr(value))
                 End If
                 ' Columns and values are built in the same pass, so they stay paired whatever
                 ' order the Hashtable gives.
@@ -1221,9 +1222,9 @@ End Function ' Function StaffBelongsToOffice
 
         Dim payText As String
 
-        ' QKILPAY is never printed as a number: it becomes Wtotsiz blanks. Wempty0 does the same
-        ' for zero.
-        If Wvarian = QKILPAY Then Return Space(CInt(Wtotsiz))
+        ' QKILPAY is never printed as a number: it becomes as many blanks as the width Wtotsiz
+        ' gives, whatever its sign. Wempty0 does the same for zero.
+        If Wvarian = QKILPAY Then Return Space(CInt(Math.Abs(Wtotsiz)))
         If Wempty0 AndAlso Wvarian = 0D Then Return Space(CInt(Math.Abs(Wtotsiz)))
 
         ' Wdcmcnt -1 uses the company decimals from DcmQid, -2 keeps the decimals the value

@@ -24,6 +24,10 @@ Public Class JobsTests
         Assert.Equal(6, DefinitionsDcm.CDget("age_date").control)
         Assert.Equal(7, DefinitionsDcm.CDget("age_time").control)
         Assert.Equal(15, DefinitionsDcm.CDget("per_plural").control)
+        ' A column with "text" inside its name is found under that name; a trailing "text" gives the text form.
+        DefinitionsDcm.CDcollection("jobs_textsize") = New ColumnDefinition With {.tag = "jobs_textsize", .control = 15}
+        Assert.Equal(15, DefinitionsDcm.CDget("jobs_textsize").control)
+        Assert.Equal(19, DefinitionsDcm.CDget("per_pluraltext").control)
         Assert.Equal("per_id", DefinitionsDcm.BDget("person").primaryKey)
         Assert.Equal("FIRM", AllGlobal.DcmQid.qid_tag)
         Assert.Equal(2, AllGlobal.jEUR)
@@ -96,6 +100,10 @@ Public Class JobsTests
         Assert.Equal(2.5D, again.age_quantity)
         Assert.False(again.age_isdeclared)
         Assert.Equal("row test", again.age_description)
+        ' An inserted text keeps its commas, and a decimal goes in with its decimals.
+        Dim text As String = JobsDb.UniqueTag("Peeters, Jan ")
+        db.DbExecute(New All().QueryToInsert(New Hashtable From {{"age_description", text}, {"age_quantity", 2.5D}}, "age_", "tagenda"))
+        Assert.Equal(2.5D, CDec(db.DbDataRow("SELECT age_quantity FROM tagenda WHERE age_description=" & db.QQ.SqlStr(text))("age_quantity")))
         ' A missing row reads as nothing.
         Assert.Null(New Dcm_tagenda(Nothing, 999999).dcm.Dr)
     End Sub
@@ -199,12 +207,25 @@ Public Class JobsTests
         Assert.Equal(janStaff, agenda.SetBillOnStaff(jan, anna))
         Assert.Equal(janStaff, agenda.SetBillOnStaff(anna, jan))
         Assert.Equal(1, agenda.SetBillOnStaff(999999, jan))
+
+        ' A performer without a staff row is booked on the owner's staff row.
+        Dim noStaffTag As String = JobsDb.UniqueTag("JOBS_NOSTA")
+        JobsDb.Exec("INSERT INTO tperson (per_tag) VALUES (@p0)", noStaffTag)
+        Dim noStaff As Integer = data.Id("tperson", "per_tag", noStaffTag)
+        id = agenda.AgendaBookMe(dos, 2, task, noStaff, 1, New Date(2026, 12, 15), New Date(1, 1, 1, 9, 0, 0), 0D, 1D, 1D, "Advies", "")
+        Assert.Equal(data.Id("tstaff", "sta_tag", "JOBS_ANNA"), New Dcm_tagenda(Nothing, id).age_billonstaff)
     End Sub
 
     <Fact>
     Public Sub MinutesToHoursMinutes()
         Assert.Equal(2.15D, New Agenda().MinutesToHoursMinutes(135))
         Assert.Equal(2D, New Agenda().UrenMinuten(1.6D))
+    End Sub
+
+    <Fact>
+    Public Sub BlankAmountAsText()
+        ' The blank marker prints as blanks of the width asked, a negative width included.
+        Assert.Equal("     ", New All().qPay2Tex(All.QKILPAY, 2, -5))
     End Sub
 
     <Fact>

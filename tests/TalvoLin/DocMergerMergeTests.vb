@@ -77,6 +77,8 @@ Public Class DocMergerMergeTests
             P("{ßfk,x,ART.*}"), P("Item {#NAME}"), P("{ß}"),
             Tbl({"Name", "{#1}"}, {"Empty", "{\2}"}),
             Tbl({"Art", "Price"}, {"{ßfk,x,ART.*}{#NAME}", "{#PRICE}{ß}"}),
+            Tbl({"{}Gone", "Stay"}),
+            New W.Table(New W.TableProperties(), New W.TableRow(New W.TableCell(P("{ßfk,x,ART.*}{#NAME}{ß}"), P("{}Line {\2}")), New W.TableCell(P("z")))),
             FieldP("Visit ", " HYPERLINK ""http://example.org/"" ", "site", " now"),
             P("{!firsttray3}{!othertray2}Bye"))
 
@@ -85,7 +87,7 @@ Public Class DocMergerMergeTests
         Dim today = Now.ToString("dd\/MM\/yyyy")
         Assert.Equal({"Dear Jan Peeters,", "Street Kerkstraat 1, " & today, "ACME only", "Rec R-one", "Rec R-two",
                       "Shown block", "Street: Kerkstraat 1", "Peeters ", "Remark {?Your text}", "Item Bolt", "Item Nut",
-                      "Name|ACME NV", "Art|Price", "Bolt|1,50", "Nut|0,20", "Visit site now", "Bye"}, BodyLines(outPath))
+                      "Name|ACME NV", "Art|Price", "Bolt|1,50", "Nut|0,20", "|Stay", "Visit site now", "Bye"}, BodyLines(outPath))
         Using wd = WordprocessingDocument.Open(outPath, False)
             Dim main = wd.MainDocumentPart
             Assert.Equal("Ref Jan Peeters", main.HeaderParts.Single().Header.InnerText)
@@ -168,9 +170,9 @@ Public Class DocMergerMergeTests
         Dim result = m.MergeDocuments(tpl, "", outPath, "", 12, 1, "", dataPath)
         Assert.StartsWith("[ERROR]", result)
         Assert.Contains("refused", result)
-        ' Merge swallows the refusal; DoMergeDocuments hands back the path it was given.
-        m.Merge(tpl, outPath, 12, 1, "", dataPath)
-        Assert.Equal(outPath, m.DoMergeDocuments(tpl, "", outPath, "", 12, 1, "", dataPath))
+        ' Merge and DoMergeDocuments pass the refusal on in the same form, not the path.
+        Assert.Equal(result, m.Merge(tpl, outPath, 12, 1, "", dataPath))
+        Assert.Equal(result, m.DoMergeDocuments(tpl, "", outPath, "", 12, 1, "", dataPath))
         Assert.False(File.Exists(outPath))
     End Sub
 
